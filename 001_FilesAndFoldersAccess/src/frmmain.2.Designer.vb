@@ -1,0 +1,56 @@
+Partial Class frmmain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents AddFolderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents RemoveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ChangeAccessToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents dlgfolder As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents dlgfile As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents SeeWindowsUserToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents LogInToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LogOutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ManageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FileToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FolderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ReloadListToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents EditToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents UsersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ChangeWithoutAddToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AboutFilesFoldersAccessToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AccessesTypeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintListToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PrintACLToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PrintSettingsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PageSetup As System.Windows.Forms.PageSetupDialog
+    Friend WithEvents PrintDialog As System.Windows.Forms.PrintDialog
+    Friend WithEvents Document As System.Drawing.Printing.PrintDocument
+    Friend WithEvents lblstring As System.Windows.Forms.Label
+    Friend WithEvents ACLList As System.Drawing.Printing.PrintDocument
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader5 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents lstlist As System.Windows.Forms.ListView
+    Friend WithEvents ExportListToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportListToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Save As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents Open As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents ToolStripMenuItem9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AuthenticateAsSystemToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SettingsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem11 As System.Windows.Forms.ToolStripSeparator
+End Class

@@ -1,0 +1,492 @@
+Partial Public Class frmmain
+    Inherits System.Windows.Forms.Form
+
+#Region "Update History"
+
+    Sub mnulist2_0_Click(sender As Object, e As System.EventArgs) Handles mnulist2_0.Click
+        Select Case DataType
+            Case FileTypes.List10
+                Dim FData As New List1_0
+                Dim NewData As New List2_0
+                FileOpen(1, txtpath.Text, OpenMode.Binary)
+                FileGet(1, FData)
+                FileClose(1)
+                ReDim NewData.Files(FData.Files.GetUpperBound(0))
+                ReDim NewData.Folders(FData.Folders.GetUpperBound(0))
+                NewData.FileVersion = "2.0"
+                For i As Integer = 0 To FData.Files.GetUpperBound(0)
+                    NewData.Files(i).Name = FData.Files(i).Name
+                    NewData.Files(i).Path = FData.Files(i).Path
+                    NewData.Files(i).Adder.AddItems = FData.Files(i).Adder.AddItems
+                    NewData.Files(i).Adder.AutoLogIn = FData.Files(i).Adder.AutoLogIn
+                    NewData.Files(i).Adder.ChangeOther = FData.Files(i).Adder.ChangeOther
+
+                    NewData.Files(i).Adder.ChangeSettings = False
+                    NewData.Files(i).Adder.ChangeWinUser = False
+
+                    NewData.Files(i).Adder.EditACL = FData.Files(i).Adder.EditACL
+
+                    NewData.Files(i).Adder.Level = 1S
+
+                    NewData.Files(i).Adder.LoadList = FData.Files(i).Adder.LoadList
+                    NewData.Files(i).Adder.LoadUser = FData.Files(i).Adder.LoadUser
+                    NewData.Files(i).Adder.Name = FData.Files(i).Adder.Name
+
+                    NewData.Files(i).Adder.PrintACL = False
+                    NewData.Files(i).Adder.PrintList = False
+
+                    Dim C As New Crypt
+                    C.AValue = 1
+                    C.BValue = 86
+                    C.CValue = 15
+                    C.DValue = i + 2
+                    C.MValue = 5
+                    C.QValue = 4
+                    NewData.Files(i).Adder.PWD = C.Encrypt(FData.Files(i).Adder.PWD)
+
+                    NewData.Files(i).Adder.RAS = False
+                    NewData.Files(i).Adder.RemoveItems = FData.Files(i).Adder.RemoveItems
+                    NewData.Files(i).Adder.SaveList = FData.Files(i).Adder.SaveList
+                    NewData.Files(i).Adder.SaveUser = FData.Files(i).Adder.SaveUser
+                    NewData.Files(i).Adder.SeeACL = FData.Files(i).Adder.SeeACL
+
+                    NewData.Files(i).Adder.SeeWinUsers = False
+                    NewData.Files(i).Adder.SidManager = False
+                Next
+                For i As Integer = 0 To FData.Folders.GetUpperBound(0)
+                    NewData.Folders(i).Name = FData.Folders(i).Name
+                    NewData.Folders(i).Path = FData.Folders(i).Path
+                    NewData.Folders(i).Adder.AddItems = FData.Folders(i).Adder.AddItems
+                    NewData.Folders(i).Adder.AutoLogIn = FData.Folders(i).Adder.AutoLogIn
+                    NewData.Folders(i).Adder.ChangeOther = FData.Folders(i).Adder.ChangeOther
+
+                    NewData.Folders(i).Adder.ChangeSettings = False
+                    NewData.Folders(i).Adder.ChangeWinUser = False
+
+                    NewData.Folders(i).Adder.EditACL = FData.Folders(i).Adder.EditACL
+
+                    NewData.Folders(i).Adder.Level = 1S
+
+                    NewData.Folders(i).Adder.LoadList = FData.Folders(i).Adder.LoadList
+                    NewData.Folders(i).Adder.LoadUser = FData.Folders(i).Adder.LoadUser
+                    NewData.Folders(i).Adder.Name = FData.Folders(i).Adder.Name
+
+                    NewData.Folders(i).Adder.PrintACL = False
+                    NewData.Folders(i).Adder.PrintList = False
+
+                    Dim C As New Crypt
+                    C.AValue = 1
+                    C.BValue = 86
+                    C.CValue = 15
+                    C.DValue = i + 2
+                    C.MValue = 5
+                    C.QValue = 4
+                    NewData.Folders(i).Adder.PWD = C.Encrypt(FData.Folders(i).Adder.PWD)
+
+                    NewData.Folders(i).Adder.RAS = False
+                    NewData.Folders(i).Adder.RemoveItems = FData.Folders(i).Adder.RemoveItems
+                    NewData.Folders(i).Adder.SaveList = FData.Folders(i).Adder.SaveList
+                    NewData.Folders(i).Adder.SaveUser = FData.Folders(i).Adder.SaveUser
+                    NewData.Folders(i).Adder.SeeACL = FData.Folders(i).Adder.SeeACL
+
+                    NewData.Folders(i).Adder.SeeWinUsers = False
+                    NewData.Folders(i).Adder.SidManager = False
+                Next
+                If cmdlineUpdate = False Then
+                    Save.Title = "Select a file"
+                    Save.Filter = "FilesAndFolders Access list|*.FFA"
+                    Save.FilterIndex = 0
+                    If Save.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
+                    OutputPath = Save.FileName
+                End If
+
+                FileOpen(1, OutputPath, OpenMode.Binary)
+                FilePut(1, NewData)
+                FileClose(1)
+            Case FileTypes.List11
+                Dim FData As New List1_1
+                Dim NewData As New List2_0
+                FileOpen(1, txtpath.Text, OpenMode.Binary)
+                FileGet(1, FData)
+                FileClose(1)
+                ReDim NewData.Files(FData.Files.GetUpperBound(0))
+                ReDim NewData.Folders(FData.Folders.GetUpperBound(0))
+                NewData.FileVersion = "2.0"
+                For i As Integer = 0 To FData.Files.GetUpperBound(0)
+                    NewData.Files(i).Name = FData.Files(i).Name
+                    NewData.Files(i).Path = FData.Files(i).Path
+                    NewData.Files(i).Adder.AddItems = FData.Files(i).Adder.AddItems
+                    NewData.Files(i).Adder.AutoLogIn = FData.Files(i).Adder.AutoLogIn
+                    NewData.Files(i).Adder.ChangeOther = FData.Files(i).Adder.ChangeOther
+
+                    NewData.Files(i).Adder.ChangeSettings = False
+                    NewData.Files(i).Adder.ChangeWinUser = False
+
+                    NewData.Files(i).Adder.EditACL = FData.Files(i).Adder.EditACL
+
+                    NewData.Files(i).Adder.Level = 1S
+
+                    NewData.Files(i).Adder.LoadList = FData.Files(i).Adder.LoadList
+                    NewData.Files(i).Adder.LoadUser = FData.Files(i).Adder.LoadUser
+                    NewData.Files(i).Adder.Name = FData.Files(i).Adder.Name
+
+                    NewData.Files(i).Adder.PrintACL = False
+                    NewData.Files(i).Adder.PrintList = False
+
+                    Dim C As New Crypt
+                    C.AValue = 1
+                    C.BValue = 86
+                    C.CValue = 15
+                    C.DValue = i + 2
+                    C.MValue = 5
+                    C.QValue = 4
+                    NewData.Files(i).Adder.PWD = C.Encrypt(FData.Files(i).Adder.PWD)
+
+                    NewData.Files(i).Adder.RAS = False
+                    NewData.Files(i).Adder.RemoveItems = FData.Files(i).Adder.RemoveItems
+                    NewData.Files(i).Adder.SaveList = FData.Files(i).Adder.SaveList
+                    NewData.Files(i).Adder.SaveUser = FData.Files(i).Adder.SaveUser
+                    NewData.Files(i).Adder.SeeACL = FData.Files(i).Adder.SeeACL
+
+                    NewData.Files(i).Adder.SeeWinUsers = False
+                    NewData.Files(i).Adder.SidManager = False
+                Next
+                For i As Integer = 0 To FData.Folders.GetUpperBound(0)
+                    NewData.Folders(i).Name = FData.Folders(i).Name
+                    NewData.Folders(i).Path = FData.Folders(i).Path
+                    NewData.Folders(i).Adder.AddItems = FData.Folders(i).Adder.AddItems
+                    NewData.Folders(i).Adder.AutoLogIn = FData.Folders(i).Adder.AutoLogIn
+                    NewData.Folders(i).Adder.ChangeOther = FData.Folders(i).Adder.ChangeOther
+
+                    NewData.Folders(i).Adder.ChangeSettings = False
+                    NewData.Folders(i).Adder.ChangeWinUser = False
+
+                    NewData.Folders(i).Adder.EditACL = FData.Folders(i).Adder.EditACL
+
+                    NewData.Folders(i).Adder.Level = 1S
+
+                    NewData.Folders(i).Adder.LoadList = FData.Folders(i).Adder.LoadList
+                    NewData.Folders(i).Adder.LoadUser = FData.Folders(i).Adder.LoadUser
+                    NewData.Folders(i).Adder.Name = FData.Folders(i).Adder.Name
+
+                    NewData.Folders(i).Adder.PrintACL = False
+                    NewData.Folders(i).Adder.PrintList = False
+
+                    Dim C As New Crypt
+                    C.AValue = 1
+                    C.BValue = 86
+                    C.CValue = 15
+                    C.DValue = i + 2
+                    C.MValue = 5
+                    C.QValue = 4
+                    NewData.Folders(i).Adder.PWD = C.Encrypt(FData.Folders(i).Adder.PWD)
+
+                    NewData.Folders(i).Adder.RAS = False
+                    NewData.Folders(i).Adder.RemoveItems = FData.Folders(i).Adder.RemoveItems
+                    NewData.Folders(i).Adder.SaveList = FData.Folders(i).Adder.SaveList
+                    NewData.Folders(i).Adder.SaveUser = FData.Folders(i).Adder.SaveUser
+                    NewData.Folders(i).Adder.SeeACL = FData.Folders(i).Adder.SeeACL
+
+                    NewData.Folders(i).Adder.SeeWinUsers = False
+                    NewData.Folders(i).Adder.SidManager = False
+                Next
+                If cmdlineUpdate = False Then
+                    Save.Title = "Select a file"
+                    Save.Filter = "FilesAndFolders Access list|*.FFA"
+                    Save.FilterIndex = 0
+                    If Save.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
+                    OutputPath = Save.FileName
+                End If
+
+                FileOpen(1, OutputPath, OpenMode.Binary)
+                FilePut(1, NewData)
+                FileClose(1)
+            Case FileTypes.List12
+                Dim FData As New List1_1
+                Dim NewData As New List2_0
+                FileOpen(1, txtpath.Text, OpenMode.Binary)
+                FileGet(1, FData)
+                FileClose(1)
+                ReDim NewData.Files(FData.Files.GetUpperBound(0))
+                ReDim NewData.Folders(FData.Folders.GetUpperBound(0))
+                NewData.FileVersion = "2.0"
+                For i As Integer = 0 To FData.Files.GetUpperBound(0)
+                    NewData.Files(i).Name = FData.Files(i).Name
+                    NewData.Files(i).Path = FData.Files(i).Path
+                    NewData.Files(i).Adder.AddItems = FData.Files(i).Adder.AddItems
+                    NewData.Files(i).Adder.AutoLogIn = FData.Files(i).Adder.AutoLogIn
+                    NewData.Files(i).Adder.ChangeOther = FData.Files(i).Adder.ChangeOther
+
+                    NewData.Files(i).Adder.ChangeSettings = False
+                    NewData.Files(i).Adder.ChangeWinUser = False
+
+                    NewData.Files(i).Adder.EditACL = FData.Files(i).Adder.EditACL
+
+                    NewData.Files(i).Adder.Level = 1S
+
+                    NewData.Files(i).Adder.LoadList = FData.Files(i).Adder.LoadList
+                    NewData.Files(i).Adder.LoadUser = FData.Files(i).Adder.LoadUser
+                    NewData.Files(i).Adder.Name = FData.Files(i).Adder.Name
+
+                    NewData.Files(i).Adder.PrintACL = False
+                    NewData.Files(i).Adder.PrintList = False
+
+                    Dim C As New Crypt
+                    C.AValue = 1
+                    C.BValue = 86
+                    C.CValue = 15
+                    C.DValue = i + 2
+                    C.MValue = 5
+                    C.QValue = 4
+                    NewData.Files(i).Adder.PWD = C.Encrypt(FData.Files(i).Adder.PWD)
+
+                    NewData.Files(i).Adder.RAS = False
+                    NewData.Files(i).Adder.RemoveItems = FData.Files(i).Adder.RemoveItems
+                    NewData.Files(i).Adder.SaveList = FData.Files(i).Adder.SaveList
+                    NewData.Files(i).Adder.SaveUser = FData.Files(i).Adder.SaveUser
+                    NewData.Files(i).Adder.SeeACL = FData.Files(i).Adder.SeeACL
+
+                    NewData.Files(i).Adder.SeeWinUsers = False
+                    NewData.Files(i).Adder.SidManager = False
+                Next
+                For i As Integer = 0 To FData.Folders.GetUpperBound(0)
+                    NewData.Folders(i).Name = FData.Folders(i).Name
+                    NewData.Folders(i).Path = FData.Folders(i).Path
+                    NewData.Folders(i).Adder.AddItems = FData.Folders(i).Adder.AddItems
+                    NewData.Folders(i).Adder.AutoLogIn = FData.Folders(i).Adder.AutoLogIn
+                    NewData.Folders(i).Adder.ChangeOther = FData.Folders(i).Adder.ChangeOther
+
+                    NewData.Folders(i).Adder.ChangeSettings = False
+                    NewData.Folders(i).Adder.ChangeWinUser = False
+
+                    NewData.Folders(i).Adder.EditACL = FData.Folders(i).Adder.EditACL
+
+                    NewData.Folders(i).Adder.Level = 1S
+
+                    NewData.Folders(i).Adder.LoadList = FData.Folders(i).Adder.LoadList
+                    NewData.Folders(i).Adder.LoadUser = FData.Folders(i).Adder.LoadUser
+                    NewData.Folders(i).Adder.Name = FData.Folders(i).Adder.Name
+
+                    NewData.Folders(i).Adder.PrintACL = False
+                    NewData.Folders(i).Adder.PrintList = False
+
+                    Dim C As New Crypt
+                    C.AValue = 1
+                    C.BValue = 86
+                    C.CValue = 15
+                    C.DValue = i + 2
+                    C.MValue = 5
+                    C.QValue = 4
+                    NewData.Folders(i).Adder.PWD = C.Encrypt(FData.Folders(i).Adder.PWD)
+
+                    NewData.Folders(i).Adder.RAS = False
+                    NewData.Folders(i).Adder.RemoveItems = FData.Folders(i).Adder.RemoveItems
+                    NewData.Folders(i).Adder.SaveList = FData.Folders(i).Adder.SaveList
+                    NewData.Folders(i).Adder.SaveUser = FData.Folders(i).Adder.SaveUser
+                    NewData.Folders(i).Adder.SeeACL = FData.Folders(i).Adder.SeeACL
+
+                    NewData.Folders(i).Adder.SeeWinUsers = False
+                    NewData.Folders(i).Adder.SidManager = False
+                Next
+                If cmdlineUpdate = False Then
+                    Save.Title = "Select a file"
+                    Save.Filter = "FilesAndFolders Access list|*.FFA"
+                    Save.FilterIndex = 0
+                    If Save.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
+                    OutputPath = Save.FileName
+                End If
+
+                FileOpen(1, OutputPath, OpenMode.Binary)
+                FilePut(1, NewData)
+                FileClose(1)
+        End Select
+
+        RaiseEvent UpdateCompleted()
+    End Sub
+
+#End Region
+
+#Region "Users List"
+
+    Private Sub mnuusers1_0_Click(sender As System.Object, e As System.EventArgs) Handles mnuusers1_0.Click
+        Select Case DataType
+            Case FileTypes.UsersList10
+                Dim FData1_1 As New UsersList1_1
+                Dim FData1_0 As New UsersList1_0
+
+                FileOpen(1, txtpath.Text, OpenMode.Binary)
+                FileGet(1, FData1_1)
+                FileClose(1)
+
+                ReDim FData1_0.Users(FData1_1.Users.GetUpperBound(0))
+                For i As Integer = 0 To FData1_1.Users.GetUpperBound(0)
+                    FData1_0.Users(i).AddItems = FData1_1.Users(i).AddItems
+                    FData1_0.Users(i).AutoLogIn = FData1_1.Users(i).AutoLogIn
+                    FData1_0.Users(i).ChangeOther = FData1_1.Users(i).ChangeOther
+                    FData1_0.Users(i).EditACL = FData1_1.Users(i).EditACL
+                    FData1_0.Users(i).LoadList = FData1_1.Users(i).LoadList
+                    FData1_0.Users(i).LoadUser = FData1_1.Users(i).LoadUser
+                    FData1_0.Users(i).Name = FData1_1.Users(i).Name
+                    FData1_0.Users(i).PWD = FData1_1.Users(i).PWD
+                    FData1_0.Users(i).RemoveItems = FData1_1.Users(i).RemoveItems
+                    FData1_0.Users(i).SaveList = FData1_1.Users(i).SaveList
+                    FData1_0.Users(i).SaveUser = FData1_1.Users(i).SaveUser
+                    FData1_0.Users(i).SeeACL = FData1_1.Users(i).SeeACL
+                Next
+                FData1_0.Users(0).AddItems = True
+                FData1_0.Users(0).AutoLogIn = False
+                FData1_0.Users(0).EditACL = True
+                FData1_0.Users(0).LoadList = True
+                FData1_0.Users(0).Name = "Admin"
+                FData1_0.Users(0).PWD = "Admin"
+                FData1_0.Users(0).RemoveItems = True
+                FData1_0.Users(0).SaveList = True
+                FData1_0.Users(0).SeeACL = True
+                FData1_0.Users(0).LoadUser = True
+                FData1_0.Users(0).SaveUser = True
+                FData1_0.Users(0).ChangeOther = False
+
+                Dim FindLast As Integer = 0
+                For i As Integer = 0 To FData1_1.Users.GetUpperBound(0)
+                    If FData1_1.LastUser.Name = FData1_1.Users(i).Name Then
+                        FindLast = i
+                        Exit For
+                    End If
+                Next
+                FData1_0.LastUser = FData1_0.Users(FindLast)
+                If cmdlineUpdate = False Then
+                    Save.Title = "Select a file"
+                    Save.Filter = "FilesAndFolders Access list|*.FFA"
+                    Save.FilterIndex = 0
+                    If Save.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
+                    OutputPath = Save.FileName
+                End If
+
+                FileOpen(1, OutputPath, OpenMode.Binary)
+                FilePut(1, FData1_0)
+                FileClose(1)
+            Case FileTypes.UsersList11
+                Dim FData1_1 As New UsersList1_1
+                Dim FData1_0 As New UsersList1_0
+
+                FileOpen(1, txtpath.Text, OpenMode.Binary)
+                FileGet(1, FData1_1)
+                FileClose(1)
+
+                ReDim FData1_0.Users(FData1_1.Users.GetUpperBound(0))
+                For i As Integer = 0 To FData1_1.Users.GetUpperBound(0)
+                    FData1_0.Users(i).AddItems = FData1_1.Users(i).AddItems
+                    FData1_0.Users(i).AutoLogIn = FData1_1.Users(i).AutoLogIn
+                    FData1_0.Users(i).ChangeOther = FData1_1.Users(i).ChangeOther
+                    FData1_0.Users(i).EditACL = FData1_1.Users(i).EditACL
+                    FData1_0.Users(i).LoadList = FData1_1.Users(i).LoadList
+                    FData1_0.Users(i).LoadUser = FData1_1.Users(i).LoadUser
+                    FData1_0.Users(i).Name = FData1_1.Users(i).Name
+                    FData1_0.Users(i).PWD = FData1_1.Users(i).PWD
+                    FData1_0.Users(i).RemoveItems = FData1_1.Users(i).RemoveItems
+                    FData1_0.Users(i).SaveList = FData1_1.Users(i).SaveList
+                    FData1_0.Users(i).SaveUser = FData1_1.Users(i).SaveUser
+                    FData1_0.Users(i).SeeACL = FData1_1.Users(i).SeeACL
+                Next
+                FData1_0.Users(0).AddItems = True
+                FData1_0.Users(0).AutoLogIn = False
+                FData1_0.Users(0).EditACL = True
+                FData1_0.Users(0).LoadList = True
+                FData1_0.Users(0).Name = "Admin"
+                FData1_0.Users(0).PWD = "Admin"
+                FData1_0.Users(0).RemoveItems = True
+                FData1_0.Users(0).SaveList = True
+                FData1_0.Users(0).SeeACL = True
+                FData1_0.Users(0).LoadUser = True
+                FData1_0.Users(0).SaveUser = True
+                FData1_0.Users(0).ChangeOther = False
+
+                Dim FindLast As Integer = 0
+                For i As Integer = 0 To FData1_1.Users.GetUpperBound(0)
+                    If FData1_1.LastUser.Name = FData1_1.Users(i).Name Then
+                        FindLast = i
+                        Exit For
+                    End If
+                Next
+                FData1_0.LastUser = FData1_0.Users(FindLast)
+                If cmdlineUpdate = False Then
+                    Save.Title = "Select a file"
+                    Save.Filter = "FilesAndFolders Access list|*.FFA"
+                    Save.FilterIndex = 0
+                    If Save.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
+                    OutputPath = Save.FileName
+                End If
+
+                FileOpen(1, OutputPath, OpenMode.Binary)
+                FilePut(1, FData1_0)
+                FileClose(1)
+            Case FileTypes.UsersList12
+                Dim FData1_2 As New UsersList2_0
+                Dim FData1_0 As New UsersList1_0
+
+                FileOpen(1, txtpath.Text, OpenMode.Binary)
+                FileGet(1, FData1_2)
+                FileClose(1)
+
+                ReDim FData1_0.Users(FData1_2.Users.GetUpperBound(0))
+                Dim C As New Crypt
+                For i As Integer = 0 To FData1_2.Users.GetUpperBound(0)
+                    FData1_0.Users(i).AddItems = FData1_2.Users(i).AddItems
+                    FData1_0.Users(i).AutoLogIn = FData1_2.Users(i).AutoLogIn
+                    FData1_0.Users(i).ChangeOther = FData1_2.Users(i).ChangeOther
+                    FData1_0.Users(i).EditACL = FData1_2.Users(i).EditACL
+                    FData1_0.Users(i).LoadList = FData1_2.Users(i).LoadList
+                    FData1_0.Users(i).LoadUser = FData1_2.Users(i).LoadUser
+                    FData1_0.Users(i).Name = FData1_2.Users(i).Name
+                    C.AValue = 1
+                    C.BValue = 86
+                    C.CValue = 15
+                    C.DValue = i + 2
+                    C.MValue = 5
+                    C.QValue = 4
+                    FData1_0.Users(i).PWD = C.Decrypt(FData1_2.Users(i).PWD)
+                    FData1_0.Users(i).RemoveItems = FData1_2.Users(i).RemoveItems
+                    FData1_0.Users(i).SaveList = FData1_2.Users(i).SaveList
+                    FData1_0.Users(i).SaveUser = FData1_2.Users(i).SaveUser
+                    FData1_0.Users(i).SeeACL = FData1_2.Users(i).SeeACL
+                Next
+                FData1_0.Users(0).AddItems = True
+                FData1_0.Users(0).AutoLogIn = False
+                FData1_0.Users(0).EditACL = True
+                FData1_0.Users(0).LoadList = True
+                FData1_0.Users(0).Name = "Admin"
+                FData1_0.Users(0).PWD = "Admin"
+                FData1_0.Users(0).RemoveItems = True
+                FData1_0.Users(0).SaveList = True
+                FData1_0.Users(0).SeeACL = True
+                FData1_0.Users(0).LoadUser = True
+                FData1_0.Users(0).SaveUser = True
+                FData1_0.Users(0).ChangeOther = False
+
+                Dim FindLast As Integer = 0
+                For i As Integer = 0 To FData1_2.Users.GetUpperBound(0)
+                    If FData1_2.LastUser.Name = FData1_2.Users(i).Name Then
+                        FindLast = i
+                        Exit For
+                    End If
+                Next
+                FData1_0.LastUser = FData1_0.Users(FindLast)
+                If cmdlineUpdate = False Then
+                    Save.Title = "Select a file"
+                    Save.Filter = "FilesAndFolders Access list|*.FFA"
+                    Save.FilterIndex = 0
+                    If Save.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
+                    OutputPath = Save.FileName
+                End If
+
+                FileOpen(1, OutputPath, OpenMode.Binary)
+                FilePut(1, FData1_0)
+                FileClose(1)
+        End Select
+
+        RaiseEvent UpdateCompleted()
+    End Sub
+
+#End Region
+
+End Class

@@ -1,0 +1,152 @@
+Partial Public Class frmmain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cmdcheck As System.Windows.Forms.Button
+    Friend WithEvents cmdfull As System.Windows.Forms.Button
+    Friend WithEvents cmdcreatebackup As System.Windows.Forms.Button
+    Friend WithEvents cmdunpackbackup As System.Windows.Forms.Button
+    Friend WithEvents cmdupdate As System.Windows.Forms.Button
+    Friend WithEvents mnuupdate As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ItemsListToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnulist1_0 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnulist1_1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnulist1_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UsersListToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuusers1_0 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuusers1_1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuusers1_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LibraryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnulib1_0 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnulib1_1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents txtpath As System.Windows.Forms.TextBox
+    Friend WithEvents mnulist2_0 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuusers2_0 As System.Windows.Forms.ToolStripMenuItem
+
+#Region "SIDLib Files Versions"
+    ''' <summary>
+    ''' Version string stored in 1.1 headers. The detectors compare against it for every 1.1 format,
+    ''' so changing it changes which files count as 1.1.
+    ''' </summary>
+    Private Const SIDLibFileVer As String = "1.1"
+#End Region
+
+#Region "Update Checked Event"
+    Private Event UpdateCompleted As UpdateCompletedEventHandler
+#End Region
+
+    ''' <summary>
+    ''' Layouts are tried oldest first. The 2.0 layout is read only when reading as 1.1 throws, so a
+    ''' file that reads cleanly as 1.1 is never checked against 2.0.
+    ''' </summary>
+    Private Function DetectListFileVer(ByVal Path) As FileTypes
+        Try
+            Dim ListFile1_1 As New List1_1
+            ' File number 1 is shared by every probe. Each path closes it before the next FileOpen
+            ' reuses it.
+            FileOpen(1, CStr(Path), OpenMode.Binary)
+            FileGet(1, ListFile1_1)
+            FileClose(1)
+            Select Case ListFile1_1.FileVersion
+                Case SIDLibFileVer : Return FileTypes.FFAList1_1
+                Case "1.2" : Return FileTypes.FFAList1_2
+            End Select
+        Catch
+            ' The failed read can leave number 1 open, and reopening it would throw.
+            FileClose(1)
+            Try
+                Dim ListFile2_0 As New List2_0
+                FileOpen(1, CStr(Path), OpenMode.Binary)
+                FileGet(1, ListFile2_0)
+                FileClose(1)
+                Select Case ListFile2_0.FileVersion
+                    Case "2.0" : Return FileTypes.FFAList2_0
+                End Select
+            Catch
+                FileClose(1)
+                ' Unknown comes only from every layout failing to read.
+                Return FileTypes.Unkown
+            End Try
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Same oldest-first order as the list detector, with a 1.0 layout tried before 1.1.
+    ''' </summary>
+    Private Function DetectUsersFileVer(ByVal Path) As FileTypes
+        Try
+            Dim UsersFile1_0 As New UsersList1_0
+            FileOpen(1, CStr(Path), OpenMode.Binary)
+            FileGet(1, UsersFile1_0)
+            FileClose(1)
+            ' A file that reads without error as the 1.0 layout counts as 1.0 with no version
+            ' check, so this probe must stay first.
+            Return FileTypes.FFAUsers1_0
+        Catch
+            FileClose(1)
+            Try
+                Dim UsersFile1_1 As New UsersList1_1
+                FileOpen(1, CStr(Path), OpenMode.Binary)
+                FileGet(1, UsersFile1_1)
+                FileClose(1)
+                Select Case UsersFile1_1.FileVersion
+                    Case SIDLibFileVer : Return FileTypes.FFAUsers1_1
+                    Case "1.2" : Return FileTypes.FFAUsers1_2
+                End Select
+            Catch
+                FileClose(1)
+                Try
+                    Dim UsersFile2_0 As New UsersList2_0
+                    FileOpen(1, CStr(Path), OpenMode.Binary)
+                    FileGet(1, UsersFile2_0)
+                    FileClose(1)
+                    Select Case UsersFile2_0.FileVersion
+                        Case "2.0" : Return FileTypes.FFAUsers2_0
+                    End Select
+                Catch
+                    FileClose(1)
+                    Return FileTypes.Unkown
+                End Try
+            End Try
+        End Try
+    End Function
+
+    Private Function DetectBackUpFileVer(ByVal Path) As FileTypes
+        Try
+            Dim BackUpFile1_0 As New BackUp1_0
+            FileOpen(1, CStr(Path), OpenMode.Binary)
+            FileGet(1, BackUpFile1_0)
+            FileClose(1)
+            ' Any error-free read counts as 1.0 here too, so this probe must stay first.
+            Return FileTypes.FFABackUp1_0
+        Catch
+            FileClose(1)
+            Try
+                Dim BackUpFile1_1 As New BackUp1_1
+                FileOpen(1, CStr(Path), OpenMode.Binary)
+                FileGet(1, BackUpFile1_1)
+                FileClose(1)
+                ' Backups carry their version in the embedded users list, not in a header of their
+                ' own.
+                Select Case BackUpFile1_1.Users.FileVersion
+                    Case SIDLibFileVer : Return FileTypes.FFABackUp1_1
+                    Case "1.2" : Return FileTypes.FFABackUp1_2
+                End Select
+            Catch
+                FileClose(1)
+                Try
+                    Dim BackUpFile2_0 As New BackUp2_0
+                    FileOpen(1, CStr(Path), OpenMode.Binary)
+                    FileGet(1, BackUpFile2_0)
+                    FileClose(1)
+                    Select Case BackUpFile2_0.Users.FileVersion
+                        Case "2.0" : Return FileTypes.FFABackUp2_0
+                    End Select
+                Catch
+                    FileClose(1)
+                    Return FileTypes.Unkown
+                End Try
+            End Try
+        End Try
+    End Function
+
+End Class
