@@ -25,7 +25,7 @@ Partial Public Class frmupdate
         cmblang.SelectedIndex = Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("Language")
 Exit Sub
 Errore:
-Select Case MsgError.MsgError(Me, Err)
+Select Case MsgError.MsgError.MsgError(Me, Err)
     Case 0 'Riprova
         ' Resume Next carries on after the failing statement; it does not run that statement
         ' again.
@@ -57,7 +57,7 @@ End Select
         Next
         Exit Sub
 err:
-        Select Case MsgError.MsgError(Me, Err)
+        Select Case MsgError.MsgError.MsgError(Me, Err)
             Case 0 'Riprova
                 Resume Next
             Case 1 'Ignora
@@ -76,7 +76,7 @@ err:
         End If
 Exit Sub
 Errore:
-Select Case MsgError.MsgError(Me, Err)
+Select Case MsgError.MsgError.MsgError(Me, Err)
     Case 0 'Riprova
         Resume Next
     Case 1 'Ignora
@@ -94,7 +94,7 @@ End Select
         Me.Close()
 Exit Sub
 Errore:
-Select Case MsgError.MsgError(Me, Err)
+Select Case MsgError.MsgError.MsgError(Me, Err)
     Case 0 'Riprova
         Resume Next
     Case 1 'Ignora
@@ -185,7 +185,7 @@ End Select
         Progress.Value = 0
         MsgBox(Languages.Installer.Update.Messages.Msgs.Completed(Lang), MsgBoxStyle.Information)
 Exit Sub
-Select Case MsgError.MsgError(Me, Err)
+Select Case MsgError.MsgError.MsgError(Me, Err)
     Case 0 'Riprova
         Resume Next
     Case 1 'Ignora

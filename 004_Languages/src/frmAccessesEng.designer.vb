@@ -1,3 +1,4 @@
+Namespace FilesAndFoldersAccess.AccessesDetailsEng
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmAccessesEng
     Inherits System.Windows.Forms.Form
@@ -123,3 +124,4 @@ Partial Class frmAccessesEng
     Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader5 As System.Windows.Forms.ColumnHeader
 End Class
+End Namespace

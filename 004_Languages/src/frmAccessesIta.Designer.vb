@@ -1,3 +1,4 @@
+Namespace FilesAndFoldersAccess.AccessesDetailsIta
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmAccessesIta
     Inherits System.Windows.Forms.Form
@@ -126,3 +127,4 @@ Partial Class frmAccessesIta
     Friend WithEvents ColumnHeader5 As System.Windows.Forms.ColumnHeader
     Friend WithEvents Label1 As System.Windows.Forms.Label
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace FilesAndFoldersAccess.AccessesDetailsIta
 Friend Class frmAccessesIta
 
     ''' <summary>
@@ -7,3 +8,4 @@ Friend Class frmAccessesIta
 
     End Sub
 End Class
+End Namespace

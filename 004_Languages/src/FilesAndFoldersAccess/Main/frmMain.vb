@@ -134,16 +134,16 @@ Public Module frmMain
         ' Case Else opens the English window, so any unknown ID still shows the access types.
         Select Case LangID
             Case 0
-                Dim Informations As New Languages.FilesAndFoldersAccess.AccessesDetailsEng.frmAccessesEng
+                Dim Informations As New Global.Languages.FilesAndFoldersAccess.AccessesDetailsEng.frmAccessesEng
                 ' Show(Owner) is modeless and returns at once. The window stays above its owner
                 ' and closes with it. Every call makes a new instance, so repeated calls open more
                 ' windows.
                 Informations.Show(Owner)
             Case 1
-                Dim Informations As New Languages.FilesAndFoldersAccess.AccessesDetailsIta.frmAccessesIta
+                Dim Informations As New Global.Languages.FilesAndFoldersAccess.AccessesDetailsIta.frmAccessesIta
                 Informations.Show(Owner)
             Case Else
-                Dim Informations As New Languages.FilesAndFoldersAccess.AccessesDetailsEng.frmAccessesEng
+                Dim Informations As New Global.Languages.FilesAndFoldersAccess.AccessesDetailsEng.frmAccessesEng
                 Informations.Show(Owner)
         End Select
     End Sub
@@ -157,7 +157,7 @@ Public Module frmMain
         ' Case Else shows the English about window, so any unknown ID still gets one.
         Select Case LangID
             Case 0
-                Dim frmabout As New Languages.FilesAndFoldersAccess.AboutEng.frmAboutEng
+                Dim frmabout As New Global.Languages.FilesAndFoldersAccess.AboutEng.frmAboutEng
                 With frmabout
                     .lblversion.Text = Infos.Version.Major & "." & Infos.Version.Minor & "." & Infos.Version.Build & "." & Infos.Version.Revision
                     ' CompanyName is shown as the developer.
@@ -168,7 +168,7 @@ Public Module frmMain
                 ' closes.
                 frmabout.ShowDialog(Owner)
             Case 1
-                Dim frmabout As New Languages.FilesAndFoldersAccess.AboutIta.frmAboutIta
+                Dim frmabout As New Global.Languages.FilesAndFoldersAccess.AboutIta.frmAboutIta
                 With frmabout
                     .lblversion.Text = Infos.Version.Major & "." & Infos.Version.Minor & "." & Infos.Version.Build & "." & Infos.Version.Revision
                     .lbldeveloper.Text = Infos.CompanyName
@@ -178,7 +178,7 @@ Public Module frmMain
                 End With
                 frmabout.ShowDialog(Owner)
             Case Else
-                Dim frmabout As New Languages.FilesAndFoldersAccess.AboutEng.frmAboutEng
+                Dim frmabout As New Global.Languages.FilesAndFoldersAccess.AboutEng.frmAboutEng
                 With frmabout
                     .lblversion.Text = Infos.Version.Major & "." & Infos.Version.Minor & "." & Infos.Version.Build & "." & Infos.Version.Revision
                     .lbldeveloper.Text = Infos.CompanyName
