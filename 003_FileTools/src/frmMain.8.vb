@@ -1,7 +1,6 @@
 Partial Public Class frmmain
     Inherits System.Windows.Forms.Form
     Public cmdlineUpdate As Boolean
-    Private Const SIDLibFileVer As String = "1.1"
     Public OutputPath As String
     Public DataType As FileTypes
 

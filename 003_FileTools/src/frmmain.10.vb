@@ -310,7 +310,7 @@ Partial Public Class frmmain
 
     Private Sub mnuusers1_0_Click(sender As System.Object, e As System.EventArgs) Handles mnuusers1_0.Click
         Select Case DataType
-            Case FileTypes.UsersList10
+            Case FileTypes.UsersList1_1
                 Dim FData1_1 As New UsersList1_1
                 Dim FData1_0 As New UsersList1_0
 
@@ -365,7 +365,7 @@ Partial Public Class frmmain
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, FData1_0)
                 FileClose(1)
-            Case FileTypes.UsersList11
+            Case FileTypes.UsersList1_2
                 Dim FData1_1 As New UsersList1_1
                 Dim FData1_0 As New UsersList1_0
 
@@ -420,7 +420,7 @@ Partial Public Class frmmain
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, FData1_0)
                 FileClose(1)
-            Case FileTypes.UsersList12
+            Case FileTypes.UsersList2_0
                 Dim FData1_2 As New UsersList2_0
                 Dim FData1_0 As New UsersList1_0
 

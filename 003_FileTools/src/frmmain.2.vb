@@ -2,11 +2,7 @@ Partial Public Class frmmain
     Inherits System.Windows.Forms.Form
 
     Public LangID As Integer
-    Private Msg As Messages
-    ''' <summary>
-    ''' This is compared with the FileVersion field read from 1.1 library files.
-    ''' </summary>
-    Private Const SIDLibFileVer As String = "1.1"
+    Private Msg As New Messages
 
     Friend WithEvents cmdbrowse As System.Windows.Forms.Button
 

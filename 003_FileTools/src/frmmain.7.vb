@@ -3,16 +3,6 @@ Imports Languages.FileTools.Main.MsgLog
 Partial Public Class frmmain
     Inherits System.Windows.Forms.Form
 
-#Region "Variables"
-
-    ''' <summary>
-    ''' Version strings recorded for SIDLib and ACL files. They are compared as text when the
-    ''' list and users versions are matched for a backup.
-    ''' </summary>
-    Const SIDLibFileVer As String = "1.1"
-    Const ACLFileVer As String = "1.0"
-#End Region
-
 #Region "Controls"
 #End Region
 

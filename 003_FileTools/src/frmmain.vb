@@ -22,14 +22,6 @@ Partial Public Class frmmain
     Friend WithEvents mnulist2_0 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuusers2_0 As System.Windows.Forms.ToolStripMenuItem
 
-#Region "SIDLib Files Versions"
-    ''' <summary>
-    ''' Version string stored in 1.1 headers. The detectors compare against it for every 1.1 format,
-    ''' so changing it changes which files count as 1.1.
-    ''' </summary>
-    Private Const SIDLibFileVer As String = "1.1"
-#End Region
-
 #Region "Update Checked Event"
     Private Event UpdateCompleted As UpdateCompletedEventHandler
 #End Region

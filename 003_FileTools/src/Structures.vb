@@ -1,0 +1,204 @@
+Partial Public Class frmmain
+    Inherits System.Windows.Forms.Form
+
+    Public Delegate Sub UpdateCompletedEventHandler()
+
+    ''' <summary>
+    ''' Kinds and versions of the files this tool reads. The parts of this form spell the same kind
+    ''' in several ways, so each value has several names.
+    ''' </summary>
+    Public Enum FileTypes
+        Unknown = 0
+        Unkown = 0
+        NoFoundFile = 0
+        NoFFAFile = 0
+        NotFFAFile = 0
+        FFAList1_0 = 1
+        List1_0 = 1
+        Lists1_0 = 1
+        ACL_List = 1
+        List_1_0 = 1
+        List10 = 1
+        FFAList1_1 = 2
+        List1_1 = 2
+        Lists1_1 = 2
+        SIDLib_List = 2
+        List_1_1 = 2
+        List11 = 2
+        FFAList1_2 = 3
+        List1_2 = 3
+        Lists1_2 = 3
+        Net12_List = 3
+        List1_1_1 = 3
+        List12 = 3
+        FFAList2_0 = 4
+        List2_0 = 4
+        Lists2_0 = 4
+        Net20_List = 4
+        List_2_0 = 4
+        FFAUsers1_0 = 5
+        UsersList1_0 = 5
+        ACL_UsersList = 5
+        FFAUsers1_1 = 6
+        UsersList1_1 = 6
+        SIDLib_UsersList = 6
+        FFAUsers1_2 = 7
+        UsersList1_2 = 7
+        Net12_UsersList = 7
+        UsersList1_1_1 = 7
+        FFAUsers2_0 = 8
+        UsersList2_0 = 8
+        Users2_0 = 8
+        Net20_UsersList = 8
+        FFABackUp1_0 = 9
+        BackUp1_0 = 9
+        ACL_Backup = 9
+        FFABackUp1_1 = 10
+        BackUp1_1 = 10
+        SIDLib_Backup = 10
+        FFABackUp1_2 = 11
+        BackUp1_2 = 11
+        Net12_Backup = 11
+        BackUp1_1_1 = 11
+        FFABackUp2_0 = 12
+        BackUp2_0 = 12
+        Net20_Backup = 12
+        FFAACLFile1_0 = 13
+        ACL1_0 = 13
+        NoInfo = 13
+        NetX_Backup = 13
+        FFASIDLibFile1_0 = 14
+        Library1_0 = 14
+        ACL_Library = 14
+        FFASIDLibFile1_1 = 15
+        Library1_1 = 15
+        SIDLib_Library = 15
+        FFASIDFile1_0 = 16
+        Sid1_0 = 16
+        LibraryNoInfo = 16
+        Net12_Library = 16
+    End Enum
+
+#Region "Structures"
+    ' Every file is one whole structure written and read with FilePut/FileGet in Binary mode, so
+    ' field order and types are the file layout. The 2.0, ACL, SID and 1.1 library layouts are
+    ' those of Files & Folders Access and its installer; 1.2 files use the 1.1 layouts.
+    Public Structure User1_0
+        Dim Name As String
+        Dim PWD As String
+        Dim LoadList, SaveList, AddItems, RemoveItems, SeeACL, EditACL, AutoLogIn, LoadUser, SaveUser, ChangeOther As Boolean
+    End Structure
+    Public Structure User1_1
+        Dim Name As String
+        Dim PWD As String
+        Dim LoadList, SaveList, AddItems, RemoveItems, SeeACL, EditACL, AutoLogIn, LoadUser, SaveUser, ChangeOther As Boolean
+    End Structure
+    Public Structure User2_0
+        Dim Name As String
+        Dim PWD As String
+        Dim LoadList, SaveList, AddItems, RemoveItems, SeeACL, EditACL, AutoLogIn, LoadUser, SaveUser, ChangeOther, RAS, SeeWinUsers, ChangeWinUser, SidManager, PrintList, PrintACL, ChangeSettings As Boolean
+        Dim Level As Decimal
+    End Structure
+    ''' <summary>A file or folder of a list.</summary>
+    Public Structure Item1_0
+        Dim Name As String
+        Dim Path As String
+        Dim Adder As User1_0
+    End Structure
+    Public Structure Item1_1
+        Dim Name As String
+        Dim Path As String
+        Dim Adder As User1_1
+    End Structure
+    Public Structure Item2_0
+        Dim Name As String
+        Dim Path As String
+        Dim Adder As User2_0
+    End Structure
+    Public Structure List1_0
+        Dim Files() As Item1_0
+        Dim Folders() As Item1_0
+    End Structure
+    Public Structure List1_1
+        Dim FileVersion As String
+        Dim Files() As Item1_1
+        Dim Folders() As Item1_1
+    End Structure
+    Public Structure List2_0
+        Dim FileVersion As String
+        Dim Files() As Item2_0
+        Dim Folders() As Item2_0
+    End Structure
+    Public Structure UsersList1_0
+        Dim Users() As User1_0
+        Dim LastUser As User1_0
+    End Structure
+    Public Structure UsersList1_1
+        Dim FileVersion As String
+        Dim Users() As User1_1
+        Dim LastUser As User1_1
+    End Structure
+    Public Structure UsersList2_0
+        Dim FileVersion As String
+        Dim Users() As User2_0
+        Dim LastUser As User2_0
+    End Structure
+    Public Structure BackUp1_0
+        Dim BakDate As Date
+        Dim List As List1_0
+        Dim Users As UsersList1_0
+    End Structure
+    Public Structure BackUp1_1
+        Dim BakDate As Date
+        Dim List As List1_1
+        Dim Users As UsersList1_1
+    End Structure
+    Public Structure BackUp2_0
+        Dim BakDate As Date
+        Dim List As List2_0
+        Dim Users As UsersList2_0
+    End Structure
+    ''' <summary>An ACL export (*.acl).</summary>
+    Public Structure ElementACL1_0
+        Dim FileVersion As String
+        Dim RulesList() As RuleItem1_0
+    End Structure
+    Public Structure RuleItem1_0
+        Dim EventId As System.Security.AccessControl.FileSystemRights
+        Dim Type As System.Security.AccessControl.AccessControlType
+        Dim User As String
+    End Structure
+    ''' <summary>A Windows account exported with its SID.</summary>
+    Public Structure Sid1_0
+        Dim PCName As String
+        Dim UserName As String
+        Dim Sid() As Byte
+    End Structure
+    ''' <summary>A SID library (*.SLib); 1.1 adds the version.</summary>
+    Public Structure Library1_0
+        Dim Name As String
+        Dim Description As String
+        Dim CreationDate As Date
+        Dim PCs() As LibraryPC
+    End Structure
+    Public Structure Library1_1
+        Dim FileVersion As String
+        Dim Name As String
+        Dim Description As String
+        Dim CreationDate As Date
+        Dim PCs() As LibraryPC
+    End Structure
+    Public Structure LibraryPC
+        Dim Name As String
+        Dim Description As String
+        Dim Users() As LibraryUser
+    End Structure
+    Public Structure LibraryUser
+        Dim Name As String
+        Dim Description As String
+        Dim Group As String
+        Dim Sid() As Byte
+    End Structure
+#End Region
+
+End Class
