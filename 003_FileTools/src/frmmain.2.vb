@@ -15,14 +15,15 @@ Partial Public Class frmmain
     ''' <returns>FileType</returns>
     ''' <remarks>Used by "DetectFile" function</remarks>
     Private Function DetectOthersFileVer(ByVal Path) As FileTypes
-        ' Each candidate layout is tried in turn, and the first one whose FileGet completes
-        ' without an exception decides the type. The order of the nested tries therefore sets
-        ' which type wins when a file fits more than one layout.
+        ' Each candidate layout is tried in turn, and the first one that reads without an exception
+        ' and fits (its version, or the whole file where it has none) decides the type. The order of
+        ' the nested tries therefore sets which type wins when a file fits more than one layout.
         Try
             Dim ACL1_0 As ElementACL1_0 = Nothing
             ' File Access Control List
             FileOpen(1, Path, OpenMode.Binary)
             FileGet(1, ACL1_0)
+            If ACL1_0.FileVersion <> ACLFileVer Then Throw New FormatException
             FileClose(1)
             Return FileTypes.FFAACLFile1_0
         Catch
@@ -34,6 +35,7 @@ Partial Public Class frmmain
                 ' SID file
                 FileOpen(1, Path, OpenMode.Binary)
                 FileGet(1, SIDFile1_0)
+                If Not EOF(1) Then Throw New FormatException
                 FileClose(1)
                 Return FileTypes.FFASIDFile1_0
             Catch
@@ -43,6 +45,7 @@ Partial Public Class frmmain
                     ' SID library file 1.0
                     FileOpen(1, Path, OpenMode.Binary)
                     FileGet(1, Lib1_0)
+                    If Not EOF(1) Then Throw New FormatException
                     FileClose(1)
                     Return FileTypes.FFASIDLibFile1_0
                 Catch
@@ -58,6 +61,8 @@ Partial Public Class frmmain
                         Select Case Lib1_1.FileVersion
                             Case SIDLibFileVer
                                 Return FileTypes.FFASIDLibFile1_1
+                            Case Else
+                                Throw New FormatException
                         End Select
                     Catch
                         FileClose(1)

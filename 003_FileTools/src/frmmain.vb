@@ -27,8 +27,8 @@ Partial Public Class frmmain
 #End Region
 
     ''' <summary>
-    ''' Layouts are tried oldest first. The 2.0 layout is read only when reading as 1.1 throws, so a
-    ''' file that reads cleanly as 1.1 is never checked against 2.0.
+    ''' Layouts are tried oldest first. The 2.0 layout is read when reading as 1.1 throws; a 2.0 file
+    ''' that reads cleanly as 1.1 (an empty list does) is known by its version.
     ''' </summary>
     Private Function DetectListFileVer(ByVal Path) As FileTypes
         Try
@@ -41,6 +41,7 @@ Partial Public Class frmmain
             Select Case ListFile1_1.FileVersion
                 Case SIDLibFileVer : Return FileTypes.FFAList1_1
                 Case "1.2" : Return FileTypes.FFAList1_2
+                Case "2.0" : Return FileTypes.FFAList2_0
             End Select
         Catch
             ' The failed read can leave number 1 open, and reopening it would throw.
@@ -69,9 +70,9 @@ Partial Public Class frmmain
             Dim UsersFile1_0 As New UsersList1_0
             FileOpen(1, CStr(Path), OpenMode.Binary)
             FileGet(1, UsersFile1_0)
+            ' A 1.0 file has no version, so it counts as 1.0 when it reads without error to its end.
+            If Not EOF(1) Then Throw New FormatException
             FileClose(1)
-            ' A file that reads without error as the 1.0 layout counts as 1.0 with no version
-            ' check, so this probe must stay first.
             Return FileTypes.FFAUsers1_0
         Catch
             FileClose(1)
@@ -83,6 +84,7 @@ Partial Public Class frmmain
                 Select Case UsersFile1_1.FileVersion
                     Case SIDLibFileVer : Return FileTypes.FFAUsers1_1
                     Case "1.2" : Return FileTypes.FFAUsers1_2
+                    Case "2.0" : Return FileTypes.FFAUsers2_0
                 End Select
             Catch
                 FileClose(1)
@@ -122,6 +124,7 @@ Partial Public Class frmmain
                 Select Case BackUpFile1_1.Users.FileVersion
                     Case SIDLibFileVer : Return FileTypes.FFABackUp1_1
                     Case "1.2" : Return FileTypes.FFABackUp1_2
+                    Case "2.0" : Return FileTypes.FFABackUp2_0
                 End Select
             Catch
                 FileClose(1)
