@@ -150,7 +150,7 @@ err:
             FileOpen(1, LogPath, OpenMode.Append)
             Dim i As Integer
             For i = 0 To Log.GetUpperBound(0)
-                Print(1, Log(i) & vbCrLf)
+                FileSystem.Print(1, Log(i) & vbCrLf)
             Next
             FileClose(1)
         End If

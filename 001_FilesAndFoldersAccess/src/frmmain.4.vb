@@ -405,4 +405,13 @@ ErrorHandler:
                 End
         End Select
     End Sub
+    Private Function TextToPrint(ByVal Text As String, ByVal Width As Integer) As String
+        ' The hidden label lblstring has the form's Font, which the page is printed with, so it
+        ' measures the text; characters are cut from the end until it fits in Width.
+        lblstring.Text = Text
+        Do While lblstring.PreferredWidth > Width And lblstring.Text.Length > 0
+            lblstring.Text = lblstring.Text.Substring(0, lblstring.Text.Length - 1)
+        Loop
+        Return lblstring.Text
+    End Function
 End Class

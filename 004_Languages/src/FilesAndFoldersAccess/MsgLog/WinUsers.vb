@@ -48,9 +48,9 @@ Public Module WinUsers
     End Function
     Public Function SaveSID(ByVal LangID As Integer) As String
         Select Case LangID
-            Case 0 : Return "Exporting a Sid ..."
-            Case 1 : Return "Esportazione di un Sid ..."
-            Case Else : Return "Exporting a Sid ..." '0
+            Case 0 : Return "Saving Sid data ..."
+            Case 1 : Return "Salvataggio dei dati Sid ..."
+            Case Else : Return "Saving Sid data ..." '0
         End Select
     End Function
     Public Function UserChanged(ByVal LangID As Integer) As String

@@ -1,0 +1,30 @@
+''' <summary>
+''' Sid Manager › Library properties: the name and description of the library.
+''' </summary>
+Public Class frmLibdata
+    Private Sub cmdok_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdok.Click
+        frmsidmanager.Canceled = False
+        frmsidmanager.LibName = txtname.Text
+        frmsidmanager.LibDesc = txtdesc.Text
+        Me.Close()
+    End Sub
+
+    Private Sub cmdcancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdcancel.Click
+        frmsidmanager.Canceled = True
+        Me.Close()
+    End Sub
+
+    Private Sub frmLibdata_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        On Error GoTo Err
+        Languages.FilesAndFoldersAccess.Libdata.frmLibdata.InterfaceTexts(Me, frmmain.LangID)
+        Exit Sub
+Err:    Select Case MsgError.MsgError.MsgError(Me, Err)
+            Case Is = 0
+                Resume Next
+            Case Is = 1
+                Exit Sub
+            Case Is = 2
+                End
+        End Select
+    End Sub
+End Class
