@@ -27,8 +27,8 @@ Partial Public Class frmmain
 #End Region
 
     ''' <summary>
-    ''' Layouts are tried oldest first. The 2.0 layout is read when reading as 1.1 throws; a 2.0 file
-    ''' that reads cleanly as 1.1 (an empty list does) is known by its version.
+    ''' Layouts are tried oldest first. The 2.0 layout is read when reading as 1.1 throws or gives
+    ''' another version, as a 2.0 file that reads cleanly as 1.1 (an empty list does) gives "2.0".
     ''' </summary>
     Private Function DetectListFileVer(ByVal Path) As FileTypes
         Try
@@ -41,7 +41,7 @@ Partial Public Class frmmain
             Select Case ListFile1_1.FileVersion
                 Case SIDLibFileVer : Return FileTypes.FFAList1_1
                 Case "1.2" : Return FileTypes.FFAList1_2
-                Case "2.0" : Return FileTypes.FFAList2_0
+                Case Else : Throw New FormatException
             End Select
         Catch
             ' The failed read can leave number 1 open, and reopening it would throw.
@@ -84,7 +84,7 @@ Partial Public Class frmmain
                 Select Case UsersFile1_1.FileVersion
                     Case SIDLibFileVer : Return FileTypes.FFAUsers1_1
                     Case "1.2" : Return FileTypes.FFAUsers1_2
-                    Case "2.0" : Return FileTypes.FFAUsers2_0
+                    Case Else : Throw New FormatException
                 End Select
             Catch
                 FileClose(1)
@@ -109,8 +109,9 @@ Partial Public Class frmmain
             Dim BackUpFile1_0 As New BackUp1_0
             FileOpen(1, CStr(Path), OpenMode.Binary)
             FileGet(1, BackUpFile1_0)
+            ' No version here either, so a 1.0 backup must read without error to the end of the file.
+            If Not EOF(1) Then Throw New FormatException
             FileClose(1)
-            ' Any error-free read counts as 1.0 here too, so this probe must stay first.
             Return FileTypes.FFABackUp1_0
         Catch
             FileClose(1)
@@ -124,7 +125,7 @@ Partial Public Class frmmain
                 Select Case BackUpFile1_1.Users.FileVersion
                     Case SIDLibFileVer : Return FileTypes.FFABackUp1_1
                     Case "1.2" : Return FileTypes.FFABackUp1_2
-                    Case "2.0" : Return FileTypes.FFABackUp2_0
+                    Case Else : Throw New FormatException
                 End Select
             Catch
                 FileClose(1)
