@@ -172,7 +172,7 @@ err_Renamed:
                 path3 = Path.Split("\")
                 Dim TPath As String = ""
 
-                TPath = path3(0) & "\"
+                TPath = path3(0)
 
                 For I = 1 To path3.GetUpperBound(0)
                     TPath = TPath & "\" & path3(I)
@@ -439,7 +439,7 @@ err_Renamed:
             Progress.Value += 1
 
             'Delete Help Files
-            My.Computer.FileSystem.DeleteDirectory(ProgPath + "\Help", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
+            My.Computer.FileSystem.DeleteDirectory(PPath + "\Help", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
 
             'Path
             Dim Tpath As String
@@ -499,10 +499,10 @@ err_Renamed:
             Progress.Value += 1
 
             'Shortcuts
-            If My.Computer.FileSystem.FileExists(AllProgPath + "\Files & Folders Access\Files & Folders Access.lnk") Then
-                My.Computer.FileSystem.DeleteFile(AllProgPath + "\Files & Folders Access\Files & Folders Access.lnk", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
+            If My.Computer.FileSystem.FileExists(AllProgPath + "\Files & Folders Access.lnk") Then
+                My.Computer.FileSystem.DeleteFile(AllProgPath + "\Files & Folders Access.lnk", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
 
-                Tpath = AllProgPath & "\Files & Folders Access"
+                Tpath = AllProgPath
                 path2 = Tpath.Split("\")
 
                 ' Same cumulative-path walk as above for the shortcut folder and its parents.
