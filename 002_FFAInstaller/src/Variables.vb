@@ -5,7 +5,7 @@ Friend Module Variables
     Public Lang As Integer = 0 'Lingua per l'installer
     Public ProgLang As Integer = 0 ' Lingua di FFA
     ''' <summary>
-    ''' Starts empty; the update builds the Help and data file paths from it.
+    ''' Starts empty; the settings page sets it to the folder to install into.
     ''' </summary>
     Public Path As String = "" 'Percorso di programma
     Public AllProg As Boolean = True 'Metti il programma sotto Programmi (o toglilo)

@@ -111,15 +111,15 @@ End Select
         ' are converted.
         Progress.Maximum = 12
 
-        ' Help is emptied first so files dropped from the new Help don't remain; Help and the data
-        ' files go under Variables.Path, program files under txtpath.
-        My.Computer.FileSystem.DeleteDirectory(Variables.Path & "\Help", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+        ' Help is emptied first so files dropped from the new Help don't remain; Help, the data files
+        ' and the program files go under txtpath, the installed folder.
+        My.Computer.FileSystem.DeleteDirectory(txtpath.Text & "\Help", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
 
         Progress.Value += 1
-        My.Computer.FileSystem.CopyDirectory(My.Application.Info.DirectoryPath & "\Help", Variables.Path & "\Help", True)
+        My.Computer.FileSystem.CopyDirectory(My.Application.Info.DirectoryPath & "\Help", txtpath.Text & "\Help", True)
 
         ' Assigning Archive alone clears any read-only or hidden flag on the folder itself.
-        My.Computer.FileSystem.GetDirectoryInfo(Variables.Path & "\Help").Attributes = IO.FileAttributes.Archive
+        My.Computer.FileSystem.GetDirectoryInfo(txtpath.Text & "\Help").Attributes = IO.FileAttributes.Archive
 
         Progress.Value += 1
         FileCopy(My.Application.Info.DirectoryPath & "\FilesAndFolders Access.exe", txtpath.Text & "\FilesAndFolders Access.exe")
@@ -158,8 +158,8 @@ End Select
         If chkusers.Checked Then
             With printerfile
                 .DataType = BFFAIToFT.Update.FileTypes.Users
-                .InputPath = Variables.Path & "\Users.FFA"
-                .OutputPath = Variables.Path & "\Users.FFA"
+                .InputPath = txtpath.Text & "\Users.FFA"
+                .OutputPath = txtpath.Text & "\Users.FFA"
                 lret = .UpdateUsers
             End With
 
@@ -172,8 +172,8 @@ End Select
         If chklist.Checked Then
             With printerfile
                 .DataType = BFFAIToFT.Update.FileTypes.List
-                .InputPath = Variables.Path & "\List.FFA"
-                .OutputPath = Variables.Path & "\List.FFA"
+                .InputPath = txtpath.Text & "\List.FFA"
+                .OutputPath = txtpath.Text & "\List.FFA"
                 lret = .UpdateList
             End With
 
