@@ -1,0 +1,179 @@
+Imports FilesAndFolders_Access
+
+''' <summary>
+''' The jobs of the main window, each through its own menu handler.
+''' </summary>
+Public Class JobTests
+
+    Private Shared Function Text(ByVal Form As Form, ByVal Name As String) As String
+        Return CType(Ffa.Part(Form, Name), Object).Text
+    End Function
+
+    <Fact>
+    Public Sub LogIn_RefusesAWrongPassword()
+        Dim Messages As Integer = 0
+        Dim Answer As Action(Of Form) = Nothing
+        Answer = Sub(f)
+                     If TypeOf f Is frmmain Then Return
+                     If TypeOf f Is frmlogwin Then
+                         CType(Ffa.Part(f, "cmbname"), Control).Text = "Admin"
+                         CType(Ffa.Part(f, "txtpwd"), Control).Text = "admin"
+                         Dialogs.WithAnswers(Sub() Dialogs.Click(f, "LogIn"), Answer)
+                         Dialogs.Click(f, "Close")
+                     Else
+                         Messages += 1
+                         Dialogs.Click(f, "OK")
+                     End If
+                 End Sub
+        Dim Main As frmmain = Ffa.Start(0, Answer)
+        Try
+            Assert.False(Main.Logged)
+            Assert.Equal("", Main.LoggedUser.Name)
+            ' The wrong password, then the list that cannot be loaded without a log-in.
+            Assert.Equal(2, Messages)
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ViewLog_ShowsTheSessionLogAndItsNewLines()
+        Dim Main As frmmain = Ffa.Start(0)
+        Try
+            Ffa.Click(Main, "ViewLogToolStripMenuItem")
+            Dim Log As Form = Ffa.Window("frmlog")
+            Dim Lines As ListBox = CType(Ffa.Part(Log, "lstlog"), ListBox)
+            Assert.True(Log.Visible)
+            Assert.Equal(Main.Log, Lines.Items.Cast(Of String)())
+            Dialogs.WithAnswers(Sub() Ffa.Click(Main, "LogOutToolStripMenuItem"), Sub(f) Dialogs.Click(f, "OK"))
+            Assert.False(Main.Logged)
+            Assert.Equal(Main.Log, Lines.Items.Cast(Of String)())
+            Assert.EndsWith(" - Logged out.", Main.Log.Last())
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SaveLog_WritesTheSessionLogToTheChosenFileWhenTheProgramCloses()
+        Dim Main As frmmain = Ffa.Start(1)
+        Dim Path As String = IO.Path.Combine(Main.ProgPath, "session.log")
+        Try
+            Dialogs.WithAnswers(Sub() Ffa.Click(Main, "SaveLogToolStripMenuItem"), Sub(f) Ffa.ChooseFile(f, Path))
+        Finally
+            Main.Close()
+        End Try
+        Assert.Equal(Main.Log, IO.File.ReadAllLines(Path))
+        Assert.Contains(" - Lista caricata.", IO.File.ReadAllText(Path))
+    End Sub
+
+    <Fact>
+    Public Sub LogInInformation_ShowsTheLoggedUserAndItsRights()
+        Dim Main As frmmain = Ffa.Start(0)
+        Try
+            Dim User As String = ""
+            Dim Rights As New List(Of String)
+            Dialogs.WithAnswers(Sub() Ffa.Click(Main, "LogInInformationToolStripMenuItem"),
+                                Sub(f)
+                                    User = Text(f, "lbluser")
+                                    Rights.AddRange(CType(Ffa.Part(f, "lstrights"), CheckedListBox).CheckedItems.Cast(Of String)())
+                                    Dialogs.Click(f, "Close")
+                                End Sub)
+            Assert.Equal("Admin", User)
+            Assert.Equal(14, Rights.Count)
+            Assert.Contains("Can use the Sid Manager", Rights)
+            Assert.DoesNotContain("Auto Log-In", Rights)
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PrintPage_PrintsEveryRowOfTheListOnAsManyPagesAsNeeded()
+        Dim Main As frmmain = Ffa.Start(0, Nothing, 120)
+        Try
+            ' The list's own PrintPage handler, called as Print list's Document.Print() calls it, on
+            ' pages of 650 units between the margins (49 rows each); Mono prints only with a printer.
+            Dim PrintPage As Reflection.MethodInfo = GetType(frmmain).GetMethod("Document_PrintPage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim Pages As Integer = 0
+            Main.Page = 1
+            Main.LineN = 0
+            Using Sheet As New Drawing.Bitmap(1100, 850), Graphics As Drawing.Graphics = Drawing.Graphics.FromImage(Sheet)
+                Dim Seen = Dialogs.WithAnswers(Sub()
+                                                   Dim e As Drawing.Printing.PrintPageEventArgs
+                                                   Do
+                                                       e = New Drawing.Printing.PrintPageEventArgs(Graphics, New Drawing.Rectangle(100, 100, 900, 650), New Drawing.Rectangle(0, 0, 1100, 850), Nothing)
+                                                       PrintPage.Invoke(Main, {Ffa.Part(Main, "Document"), e})
+                                                       Pages += 1
+                                                   Loop While e.HasMorePages
+                                               End Sub, Sub(f) Dialogs.Click(f, "Cancel"))
+                Assert.Empty(Seen)
+            End Using
+            Assert.Equal(3, Pages)
+            Assert.Equal(120, Main.LineN)
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Manage_OpensTheUsersManagerWithTheUsers()
+        Dim Main As frmmain = Ffa.Start(0)
+        Try
+            Dim Users As New List(Of String)
+            Dialogs.WithAnswers(Sub() Ffa.Click(Main, "ManageToolStripMenuItem"),
+                                Sub(f)
+                                    Users.AddRange(CType(Ffa.Part(f, "lstusers"), ListBox).Items.Cast(Of String)())
+                                    Dialogs.Click(f, "Close")
+                                End Sub)
+            Assert.Equal({"Admin"}, Users)
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SaveATempList_OpensTheTempListWithTheListItems()
+        Dim Main As frmmain = Ffa.Start(0, Nothing, 2)
+        Try
+            Dim Files As Integer = -1
+            Dialogs.WithAnswers(Sub() Ffa.Click(Main, "SaveATempListToolStripMenuItem"),
+                                Sub(f)
+                                    Files = CType(Ffa.Part(f, "lstfiles"), CheckedListBox).Items.Count
+                                    Dialogs.Click(f, "Cancel")
+                                End Sub)
+            Assert.Equal(2, Files)
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+
+    <Theory>
+    <InlineData(0, "Version:")>
+    <InlineData(1, "Versione:")>
+    Public Sub About_OpensTheAboutWindowOfTheLanguage(ByVal LangID As Integer, ByVal Caption As String)
+        Dim Main As frmmain = Ffa.Start(LangID)
+        Try
+            Dim Label As String = ""
+            Dialogs.WithAnswers(Sub() Ffa.Click(Main, "AboutFilesFoldersAccessToolStripMenuItem"),
+                                Sub(f)
+                                    Label = f.Controls.Find("Label1", True)(0).Text
+                                    Dialogs.Click(f, "OK")
+                                End Sub)
+            Assert.Equal(Caption, Label)
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AccessesType_OpensTheAccessTypesWindow()
+        Dim Main As frmmain = Ffa.Start(1)
+        Try
+            Ffa.Click(Main, "AccessesTypeToolStripMenuItem")
+            Assert.Equal("Tipi di accesso", Main.OwnedForms.Single().Text)
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+End Class

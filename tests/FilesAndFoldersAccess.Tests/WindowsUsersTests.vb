@@ -1,0 +1,92 @@
+Imports FilesAndFolders_Access
+
+''' <summary>
+''' Users › See Windows Users and the Sid Manager it opens, with the Sid Manager's dialogs.
+''' </summary>
+Public Class WindowsUsersTests
+
+    ''' <summary>
+    ''' Answers the error window of what Mono lacks (the Windows profile list) with Continue.
+    ''' </summary>
+    Private Shared Function IsMsgError(ByVal Form As Form) As Boolean
+        If TypeName(Form) <> "MsgError" Then Return False
+        Dialogs.Click(Form, "Continue")
+        Return True
+    End Function
+
+    <Fact>
+    Public Sub SeeWindowsUsers_ListsTheBuiltInGroupsTickedInBIG()
+        Dim Main As frmmain = Ffa.Start(0)
+        Try
+            Dim Users As New List(Of ListViewItem)
+            Dialogs.WithAnswers(Sub() Ffa.Click(Main, "SeeWindowsUserToolStripMenuItem"),
+                                Sub(f)
+                                    If IsMsgError(f) Then Return
+                                    Ffa.AfterLoad(f, Sub()
+                                                         Users.AddRange(CType(Ffa.Part(f, "lstusers"), ListView).Items.Cast(Of ListViewItem)())
+                                                         Dialogs.Click(f, "Close")
+                                                     End Sub)
+                                End Sub)
+            Assert.Equal("S-1-5-32-545", New Security.Principal.SecurityIdentifier(CType(Users.Single().Tag, Byte()), 0).Value)
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SidManager_BuildsALibraryWithAPCAndAUserFromASidFile()
+        Dim Main As frmmain = Ffa.Start(0)
+        Try
+            Dim SidFile As String = IO.Path.Combine(Main.ProgPath, "Bob.sid")
+            Dim Bob As New frmmain.Sid With {.PCName = "PC1", .UserName = "Bob"}
+            Dim Id As New Security.Principal.SecurityIdentifier("S-1-5-21-1-2-3-1001")
+            ReDim Bob.a(Id.BinaryLength - 1)
+            Id.GetBinaryForm(Bob.a, 0)
+            FileOpen(1, SidFile, OpenMode.Binary) : FilePut(1, Bob) : FileClose(1)
+
+            Dim Tip As String = "", PCs As String = "", Users As String = ""
+            Dim Answer As Action(Of Form) = Nothing
+            Answer = Sub(f)
+                         If IsMsgError(f) Then Return
+                         Select Case f.Name
+                             Case "frmwinusers"
+                                 ' The Sid Manager opens after the list is loaded and is answered
+                                 ' by the same (outer) answer.
+                                 Ffa.AfterLoad(f, Sub()
+                                                      Dialogs.Click(f, "Sid Manager")
+                                                      Dialogs.Click(f, "Close")
+                                                  End Sub)
+                             Case "frmsidmanager"
+                                 Ffa.Click(f, "NewToolStripMenuItem")
+                                 Dialogs.WithAnswers(Sub() Ffa.Click(f, "LibraryPropertyToolStripMenuItem"), Answer)
+                                 Dialogs.WithAnswers(Sub() Ffa.Click(f, "AddToolStripMenuItem"), Answer)
+                                 Dim Tree As TreeView = CType(Ffa.Part(f, "TreeLibrary"), TreeView)
+                                 Tree.SelectedNode = Tree.Nodes(0).Nodes(0)
+                                 Dialogs.WithAnswers(Sub() Ffa.Click(f, "AddToolStripMenuItem1"), Answer)
+                                 Tip = Tree.Nodes(0).ToolTipText
+                                 PCs = CType(Ffa.Part(f, "lblpcs"), ToolStripItem).Text
+                                 Users = CType(Ffa.Part(f, "lblusers"), ToolStripItem).Text
+                                 Ffa.Click(f, "CloseToolStripMenuItem")
+                             Case "frmLibdata", "frmPCdata"
+                                 CType(Ffa.Part(f, "txtname"), Control).Text = If(f.Name = "frmPCdata", "PC1", "Office")
+                                 Dialogs.Click(f, "Ok")
+                             Case "frmUserdata"
+                                 Dialogs.WithAnswers(Sub() Dialogs.Click(f, "Load Sid"), Sub(o) Ffa.ChooseFile(o, SidFile))
+                                 CType(Ffa.Part(f, "txtgroup"), Control).Text = "Staff"
+                                 Dialogs.Click(f, "Ok")
+                         End Select
+                     End Sub
+            Dialogs.WithAnswers(Sub() Ffa.Click(Main, "SeeWindowsUserToolStripMenuItem"), Answer)
+
+            Dim Manager As frmsidmanager = CType(Ffa.Window("frmsidmanager"), frmsidmanager)
+            Assert.StartsWith("Name: Office", Tip)
+            Assert.Equal("1", PCs)
+            Assert.Equal("1", Users)
+            Assert.Equal("Bob", Manager.UserName)
+            Assert.Equal("Staff", Manager.UserGroup)
+            Assert.Equal(Bob.a, Manager.UserSid)
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+End Class
