@@ -1,0 +1,57 @@
+Imports FilesAndFolders_Access
+
+''' <summary>
+''' The jobs that change the list of files and folders (List.FFA).
+''' </summary>
+Public Class ListTests
+
+    Private Shared Function SavedFiles(ByVal Main As frmmain) As String()
+        Dim List As New frmmain.List
+        FileOpen(1, IO.Path.Combine(Main.ProgPath, "List.FFA"), OpenMode.Binary) : FileGet(1, List) : FileClose(1)
+        Return List.Files.Select(Function(f) f.Name).ToArray()
+    End Function
+
+    Private Shared Function Rows(ByVal Main As frmmain) As ListView
+        Return CType(Ffa.Part(Main, "lstlist"), ListView)
+    End Function
+
+    <Fact>
+    Public Sub AddFile_AddsAndSavesTheFileWhileTheAccessListCannotBeRead()
+        Dim Main As frmmain = Ffa.Start(0, Nothing, 1)
+        Try
+            Dim Added As String = IO.Path.Combine(Main.ProgPath, "BIG.FFA")
+            ' Mono cannot read the file's access list: the error window is answered with Continue.
+            Dialogs.WithAnswers(Sub() Ffa.Click(Main, "AddFileToolStripMenuItem"),
+                                Sub(f) If TypeName(f) = "MsgError" Then Dialogs.Click(f, "Continue") Else Ffa.ChooseFile(f, Added))
+            Assert.Equal({"file0.txt", "BIG.FFA"}, SavedFiles(Main))
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Remove_RemovesTheSelectedItemAndSavesTheList()
+        Dim Main As frmmain = Ffa.Start(0, Nothing, 3)
+        Try
+            Rows(Main).Items(1).Selected = True
+            Ffa.Click(Main, "RemoveToolStripMenuItem")
+            Assert.Equal({"file0.txt", "file2.txt"}, SavedFiles(Main))
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AddATempList_ShowsTheListWithTheItemsOfTheChosenList()
+        Dim Main As frmmain = Ffa.Start(0, Nothing, 2)
+        Try
+            Dim Other As String = IO.Path.Combine(Ffa.WriteData(3), "List.FFA")
+            Dialogs.WithAnswers(Sub() Ffa.Click(Main, "AddATempListToolStripMenuItem"), Sub(f) Ffa.ChooseFile(f, Other))
+            Assert.True(Main.AddedTmpList)
+            Assert.Equal(5, Rows(Main).Items.Count)
+            Assert.Equal({"file0.txt", "file1.txt"}, SavedFiles(Main))
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+End Class
