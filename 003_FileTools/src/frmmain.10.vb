@@ -487,6 +487,198 @@ Partial Public Class frmmain
         RaiseEvent UpdateCompleted()
     End Sub
 
+    Private Sub mnuusers1_1_Click(sender As System.Object, e As System.EventArgs) Handles mnuusers1_1.Click
+        Dim NewData As UsersList1_1 = ReadUsers1_1()
+        If Not IsNothing(NewData.Users) Then
+            NewData.FileVersion = SIDLibFileVer
+            SaveUpdate(NewData, "FilesAndFolders Access list|*.FFA")
+        End If
+        RaiseEvent UpdateCompleted()
+    End Sub
+
+    Private Sub mnuusers1_2_Click(sender As System.Object, e As System.EventArgs) Handles mnuusers1_2.Click
+        Dim NewData As UsersList1_1 = ReadUsers1_1()
+        If Not IsNothing(NewData.Users) Then
+            NewData.FileVersion = "1.2"
+            SaveUpdate(NewData, "FilesAndFolders Access list|*.FFA")
+        End If
+        RaiseEvent UpdateCompleted()
+    End Sub
+
+    ''' <summary>
+    ''' Users list 1.0, 1.1 or 1.2 -> 2.0. The seven newer rights are off, the passwords are
+    ''' encrypted as Files &amp; Folders Access expects, and only Admin keeps level 0.
+    ''' </summary>
+    Sub mnuusers2_0_Click(sender As Object, e As System.EventArgs) Handles mnuusers2_0.Click
+        Dim FData As UsersList1_1 = ReadUsers1_1()
+        If Not IsNothing(FData.Users) Then
+            Dim NewData As New UsersList2_0
+            Dim C As New Crypt
+            C.AValue = 1
+            C.BValue = 86
+            C.CValue = 15
+            C.MValue = 5
+            C.QValue = 4
+            NewData.FileVersion = "2.0"
+            ReDim NewData.Users(FData.Users.GetUpperBound(0))
+            For i As Integer = 0 To FData.Users.GetUpperBound(0)
+                NewData.Users(i).Name = FData.Users(i).Name
+                C.DValue = i + 2
+                NewData.Users(i).PWD = C.Encrypt(FData.Users(i).PWD)
+                NewData.Users(i).AddItems = FData.Users(i).AddItems
+                NewData.Users(i).AutoLogIn = FData.Users(i).AutoLogIn
+                NewData.Users(i).ChangeOther = FData.Users(i).ChangeOther
+                NewData.Users(i).EditACL = FData.Users(i).EditACL
+                NewData.Users(i).LoadList = FData.Users(i).LoadList
+                NewData.Users(i).LoadUser = FData.Users(i).LoadUser
+                NewData.Users(i).RemoveItems = FData.Users(i).RemoveItems
+                NewData.Users(i).SaveList = FData.Users(i).SaveList
+                NewData.Users(i).SaveUser = FData.Users(i).SaveUser
+                NewData.Users(i).SeeACL = FData.Users(i).SeeACL
+                NewData.Users(i).ChangeSettings = False
+                NewData.Users(i).ChangeWinUser = False
+                NewData.Users(i).PrintACL = False
+                NewData.Users(i).PrintList = False
+                NewData.Users(i).RAS = False
+                NewData.Users(i).SeeWinUsers = False
+                NewData.Users(i).SidManager = False
+                If NewData.Users(i).Name = "Admin" Then NewData.Users(i).Level = 0 Else NewData.Users(i).Level = 1
+                If FData.LastUser.Name = NewData.Users(i).Name Then NewData.LastUser = NewData.Users(i)
+            Next
+            SaveUpdate(NewData, "FilesAndFolders Access list|*.FFA")
+        End If
+        RaiseEvent UpdateCompleted()
+    End Sub
+
+    ''' <summary>
+    ''' Reads the users list in txtpath of the DataType version into the 1.1 layout, with plain
+    ''' passwords; Users stays Nothing for a DataType that is no users list.
+    ''' </summary>
+    Private Function ReadUsers1_1() As UsersList1_1
+        Dim Data As New UsersList1_1
+        Select Case DataType
+            Case FileTypes.UsersList1_0
+                Dim FData As New UsersList1_0
+                FileOpen(1, txtpath.Text, OpenMode.Binary)
+                FileGet(1, FData)
+                FileClose(1)
+                ReDim Data.Users(FData.Users.GetUpperBound(0))
+                For i As Integer = 0 To FData.Users.GetUpperBound(0)
+                    Data.Users(i).Name = FData.Users(i).Name
+                    Data.Users(i).PWD = FData.Users(i).PWD
+                    Data.Users(i).AddItems = FData.Users(i).AddItems
+                    Data.Users(i).AutoLogIn = FData.Users(i).AutoLogIn
+                    Data.Users(i).ChangeOther = FData.Users(i).ChangeOther
+                    Data.Users(i).EditACL = FData.Users(i).EditACL
+                    Data.Users(i).LoadList = FData.Users(i).LoadList
+                    Data.Users(i).LoadUser = FData.Users(i).LoadUser
+                    Data.Users(i).RemoveItems = FData.Users(i).RemoveItems
+                    Data.Users(i).SaveList = FData.Users(i).SaveList
+                    Data.Users(i).SaveUser = FData.Users(i).SaveUser
+                    Data.Users(i).SeeACL = FData.Users(i).SeeACL
+                Next
+                Data.LastUser.Name = FData.LastUser.Name
+            Case FileTypes.UsersList1_1, FileTypes.UsersList1_2
+                FileOpen(1, txtpath.Text, OpenMode.Binary)
+                FileGet(1, Data)
+                FileClose(1)
+            Case FileTypes.UsersList2_0
+                Dim FData As New UsersList2_0
+                Dim C As New Crypt
+                C.AValue = 1
+                C.BValue = 86
+                C.CValue = 15
+                C.MValue = 5
+                C.QValue = 4
+                FileOpen(1, txtpath.Text, OpenMode.Binary)
+                FileGet(1, FData)
+                FileClose(1)
+                ReDim Data.Users(FData.Users.GetUpperBound(0))
+                For i As Integer = 0 To FData.Users.GetUpperBound(0)
+                    C.DValue = i + 2
+                    Data.Users(i).Name = FData.Users(i).Name
+                    Data.Users(i).PWD = C.Decrypt(FData.Users(i).PWD)
+                    Data.Users(i).AddItems = FData.Users(i).AddItems
+                    Data.Users(i).AutoLogIn = FData.Users(i).AutoLogIn
+                    Data.Users(i).ChangeOther = FData.Users(i).ChangeOther
+                    Data.Users(i).EditACL = FData.Users(i).EditACL
+                    Data.Users(i).LoadList = FData.Users(i).LoadList
+                    Data.Users(i).LoadUser = FData.Users(i).LoadUser
+                    Data.Users(i).RemoveItems = FData.Users(i).RemoveItems
+                    Data.Users(i).SaveList = FData.Users(i).SaveList
+                    Data.Users(i).SaveUser = FData.Users(i).SaveUser
+                    Data.Users(i).SeeACL = FData.Users(i).SeeACL
+                Next
+                Data.LastUser.Name = FData.LastUser.Name
+            Case Else
+                Return Data
+        End Select
+        Dim FindLast As Integer = 0
+        For i As Integer = 0 To Data.Users.GetUpperBound(0)
+            If Data.LastUser.Name = Data.Users(i).Name Then
+                FindLast = i
+                Exit For
+            End If
+        Next
+        Data.LastUser = Data.Users(FindLast)
+        Return Data
+    End Function
+
+    ''' <summary>
+    ''' Writes a converted file to OutputPath, which the Save dialog sets unless cmdlineUpdate is on.
+    ''' </summary>
+    Private Sub SaveUpdate(ByVal Data As ValueType, ByVal Filter As String)
+        If Not cmdlineUpdate Then
+            Save.Title = "Select a file"
+            Save.Filter = Filter
+            Save.FilterIndex = 0
+            If Save.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
+            OutputPath = Save.FileName
+        End If
+        FileOpen(1, OutputPath, OpenMode.Binary)
+        FilePut(1, Data)
+        FileClose(1)
+    End Sub
+
+#End Region
+
+#Region "Library"
+
+    Private Sub mnulib1_0_Click(sender As System.Object, e As System.EventArgs) Handles mnulib1_0.Click
+        Select Case DataType
+            Case FileTypes.Library1_1
+                Dim FData As New Library1_1
+                Dim NewData As New Library1_0
+                FileOpen(1, txtpath.Text, OpenMode.Binary)
+                FileGet(1, FData)
+                FileClose(1)
+                NewData.Name = FData.Name
+                NewData.Description = FData.Description
+                NewData.CreationDate = FData.CreationDate
+                NewData.PCs = FData.PCs
+                SaveUpdate(NewData, "FilesAndFolders Access library|*.SLib")
+        End Select
+        RaiseEvent UpdateCompleted()
+    End Sub
+
+    Private Sub mnulib1_1_Click(sender As System.Object, e As System.EventArgs) Handles mnulib1_1.Click
+        Select Case DataType
+            Case FileTypes.Library1_0
+                Dim FData As New Library1_0
+                Dim NewData As New Library1_1
+                FileOpen(1, txtpath.Text, OpenMode.Binary)
+                FileGet(1, FData)
+                FileClose(1)
+                NewData.FileVersion = SIDLibFileVer
+                NewData.Name = FData.Name
+                NewData.Description = FData.Description
+                NewData.CreationDate = FData.CreationDate
+                NewData.PCs = FData.PCs
+                SaveUpdate(NewData, "FilesAndFolders Access library|*.SLib")
+        End Select
+        RaiseEvent UpdateCompleted()
+    End Sub
+
 #End Region
 
 End Class

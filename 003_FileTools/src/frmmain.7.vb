@@ -361,10 +361,10 @@ Partial Public Class frmmain
             Case FileTypes.SIDLib_UsersList : mnuusers1_0.Enabled = True : mnuusers1_2.Enabled = True : mnuusers2_0.Enabled = True
             Case FileTypes.Net12_UsersList : mnuusers1_0.Enabled = True : mnuusers1_1.Enabled = True : mnuusers2_0.Enabled = True
             Case FileTypes.Net20_UsersList : mnuusers1_0.Enabled = True : mnuusers1_1.Enabled = True : mnuusers1_2.Enabled = True
-            ' An ACL library enables only the 1.0 library entry.
-            Case FileTypes.ACL_Library : mnulib1_0.Enabled = True
-            ' A SIDLib library enables only the 1.1 library entry.
-            Case FileTypes.SIDLib_Library : mnulib1_1.Enabled = True
+            ' A 1.0 library enables only the 1.1 library entry.
+            Case FileTypes.ACL_Library : mnulib1_1.Enabled = True
+            ' A 1.1 library enables only the 1.0 library entry.
+            Case FileTypes.SIDLib_Library : mnulib1_0.Enabled = True
         End Select
         ' The path and browse button are locked while the conversion menu is open. This keeps
         ' the path matching the DataType the menu was built from.
