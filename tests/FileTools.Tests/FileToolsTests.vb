@@ -1,0 +1,282 @@
+Imports System.Reflection
+Imports FileTools
+Imports FileTools.frmmain
+Imports Microsoft.Win32
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Each job through frmmain's own buttons and menu, on the form instance that FileTools itself
+''' starts (My.Forms.frmmain, where its log is written), in a folder of its own.
+''' </summary>
+Public Class FileToolsTests
+    Implements IDisposable
+
+    Private Const KeyName As String = "Software\TelriVio\Files&Folders Access"
+    Private ReadOnly Dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "FileToolsTests" & Guid.NewGuid.ToString("N"))
+    Private ReadOnly KeyExisted As Boolean = Registry.CurrentUser.OpenSubKey(KeyName) IsNot Nothing
+    Private ReadOnly OldValues As New Dictionary(Of String, Object)
+    Private Form As frmmain
+
+    Public Sub New()
+        IO.Directory.CreateDirectory(Dir)
+        Dim Key As RegistryKey = Registry.CurrentUser.CreateSubKey(KeyName)
+        For Each Name As String In {"Language", "FFAPath"}
+            OldValues(Name) = Key.GetValue(Name)
+        Next
+        Key.Close()
+    End Sub
+
+    ''' <summary>Puts back the shared registry key as it was and removes the folder.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Form IsNot Nothing Then Form.Close()
+        If KeyExisted Then
+            Dim Key As RegistryKey = Registry.CurrentUser.OpenSubKey(KeyName, True)
+            For Each Pair In OldValues
+                If Pair.Value Is Nothing Then Key.DeleteValue(Pair.Key, False) Else Key.SetValue(Pair.Key, Pair.Value)
+            Next
+            Key.Close()
+        Else
+            Registry.CurrentUser.DeleteSubKeyTree(KeyName)
+        End If
+        IO.Directory.Delete(Dir, True)
+    End Sub
+
+    Private Function Path(ByVal Name As String) As String
+        Return IO.Path.Combine(Dir, Name)
+    End Function
+
+    ''' <summary>Sets the registry values that FileTools reads and shows its main form.</summary>
+    Private Function Start(Optional ByVal Language As Integer = 0) As frmmain
+        Dim Key As RegistryKey = Registry.CurrentUser.OpenSubKey(KeyName, True)
+        Key.SetValue("Language", Language)
+        Key.SetValue("FFAPath", Dir)
+        Key.Close()
+        Dim MyForms As Object = GetType(frmmain).Assembly.GetType("FileTools.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Form = CType(MyForms.GetType().GetProperty("frmmain").GetValue(MyForms), frmmain)
+        ' Mono's file dialogs open in the folder last used, which another run may have deleted.
+        For Each Dialog As String In {"Open", "Save"}
+            CType(GetType(frmmain).GetProperty(Dialog, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Form), FileDialog).InitialDirectory = Dir
+        Next
+        Form.Show()
+        Return Form
+    End Function
+
+    Private Function Control(ByVal Name As String) As Control
+        Return Form.Controls.Find(Name, False)(0)
+    End Function
+
+    Private Sub Click(ByVal Name As String)
+        CType(Control(Name), Button).PerformClick()
+    End Sub
+
+    Private Function Log() As String
+        Return String.Join(vbLf, CType(Control("lstnotes"), ListView).Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+    End Function
+
+    ''' <summary>Sets txtpath and clicks Information, which stores the detected kind in DataType.</summary>
+    Private Function Info(ByVal File As String) As FileTypes
+        Form.txtpath.Text = File
+        Click("cmdinfo")
+        Return Form.DataType
+    End Function
+
+    ''' <summary>
+    ''' Runs Action and answers its Open and Save dialogs with Files, in order; a dialog shown again
+    ''' (one FileDialog keeps its window) is answered again. Returns the number of dialogs.
+    ''' </summary>
+    Private Function Answer(ByVal Action As Action, ByVal ParamArray Files() As String) As Integer
+        Dim Queue As New Queue(Of String)(Files)
+        Dim Count As Integer = 0
+        Dim Fill As Action(Of Form) = Sub(Dialog)
+                                          Count += 1
+                                          If Queue.Count = 0 Then Dialogs.Click(Dialog, "Cancel") : Return
+                                          Dialog.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = Queue.Dequeue()
+                                          CType(Dialog.AcceptButton, Button).PerformClick()
+                                      End Sub
+        Dialogs.WithAnswers(Action, Sub(f)
+                                        AddHandler f.VisibleChanged, Sub() If f.Visible Then f.BeginInvoke(Fill, f)
+                                        Fill(f)
+                                    End Sub)
+        Return Count
+    End Function
+
+    <Theory>
+    <InlineData(FileTypes.List1_0, 1)> <InlineData(FileTypes.List1_0, 0)>
+    <InlineData(FileTypes.List1_1, 1)> <InlineData(FileTypes.List1_2, 1)>
+    <InlineData(FileTypes.List2_0, 1)> <InlineData(FileTypes.List2_0, 0)>
+    <InlineData(FileTypes.UsersList1_0, 1)> <InlineData(FileTypes.UsersList1_1, 1)>
+    <InlineData(FileTypes.UsersList1_2, 1)> <InlineData(FileTypes.UsersList2_0, 1)>
+    <InlineData(FileTypes.BackUp1_0, 1)> <InlineData(FileTypes.BackUp1_1, 1)>
+    <InlineData(FileTypes.BackUp1_2, 1)> <InlineData(FileTypes.BackUp2_0, 1)> <InlineData(FileTypes.BackUp2_0, 0)>
+    <InlineData(FileTypes.ACL1_0, 1)> <InlineData(FileTypes.Library1_0, 1)> <InlineData(FileTypes.Library1_1, 1)>
+    <InlineData(FileTypes.Sid1_0, 1)> <InlineData(FileTypes.Unknown, 1)>
+    Public Sub Info_RecognisesEachKindAndVersion(ByVal Kind As FileTypes, ByVal Count As Integer)
+        Start()
+        Samples.Write(Kind, Path("file"), Count)
+        Assert.Equal(Kind, Info(Path("file")))
+        Assert.EndsWith("Completed", Log())
+    End Sub
+
+    <Fact>
+    Public Sub Info_LogsTheUsersOfTheInstallersUsersFile()
+        Start()
+        Samples.Write(FileTypes.UsersList2_0, Path("Users.FFA"))
+        Info(Path("Users.FFA"))
+        Assert.Contains("The kind of file you have selected is: ", Log())
+        Assert.Contains("The last user is: bob", Log())
+        Assert.Contains("The file contains the data of users: 2", Log())
+        Assert.True(Control("cmddetails").Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub Details_ListsTheItemsOfTheFileFoundByInfo()
+        Start()
+        Samples.Write(FileTypes.List2_0, Path("List.FFA"), 2)
+        Info(Path("List.FFA"))
+        Click("cmddetails")
+        Assert.Contains("d1    " & Dir & "    bob", Log())
+        Assert.Contains("f1    " & Dir & "\f1    bob", Log())
+    End Sub
+
+    <Fact>
+    Public Sub Browse_PutsTheChosenFileInThePath()
+        Start()
+        IO.File.WriteAllText(Path("a.FFA"), "")
+        Assert.Equal(1, Answer(Sub() Click("cmdbrowse"), Path("a.FFA")))
+        Assert.Equal(Path("a.FFA"), Form.txtpath.Text)
+        Assert.Contains("A file has been selected", Log())
+    End Sub
+
+    <Fact>
+    Public Sub Check_RepairsLevelsAndPasswordsOfA2_0UsersFile()
+        Start()
+        Dim Data As New UsersList2_0 With {.FileVersion = "2.0", .Users = {
+            New User2_0 With {.Name = "Admin", .PWD = Crypt(Crypt("Admin", 2, True), 2, True)},
+            New User2_0 With {.Name = "bob", .PWD = "pw", .Level = 0}}}
+        Samples.Put(Path("Users.FFA"), Data)
+        Form.txtpath.Text = Path("Users.FFA")
+        Click("cmdcheck")
+        Data = Samples.Get(Path("Users.FFA"), Data)
+        Assert.Equal({"Admin", "pw"}, {Crypt(Data.Users(0).PWD, 2, False), Crypt(Data.Users(1).PWD, 3, False)})
+        Assert.Equal({0D, 1D}, {Data.Users(0).Level, Data.Users(1).Level})
+        Assert.Contains("The password is corrupted", Log())
+        Assert.Contains("The password of the user has not been encrypted", Log())
+    End Sub
+
+    <Fact>
+    Public Sub Check_GivesAListItemWhoseAdderIsNotInTheInstalledUsersFileToItsFirstUser()
+        Start()
+        Samples.Write(FileTypes.UsersList2_0, Path("Users.FFA"))
+        Dim List As New List2_0 With {.FileVersion = "2.0", .Folders = {},
+            .Files = {New Item2_0 With {.Name = "gone", .Path = Path("gone"), .Adder = New User2_0 With {.Name = "eve"}}}}
+        Samples.Put(Path("List.FFA"), List)
+        Form.txtpath.Text = Path("List.FFA")
+        Dim Seen = Dialogs.WithAnswers(Sub() Click("cmdcheck"), Sub(f) Dialogs.Click(f, "Yes"))
+        Assert.Single(Seen)
+        Assert.Equal("Admin", CType(Samples.Get(Path("List.FFA"), List), List2_0).Files(0).Adder.Name)
+        Assert.Contains("Unable to find the path", Log())
+        Assert.Contains("Unable to find the user", Log())
+    End Sub
+
+    <Fact>
+    Public Sub Full_RunsInfoDetailsAndCheck()
+        Start()
+        Samples.Write(FileTypes.UsersList2_0, Path("Users.FFA"))
+        Form.txtpath.Text = Path("Users.FFA")
+        Click("cmdfull")
+        Assert.Contains("The last user is: bob", Log())
+        Assert.Contains("    List of the users:", Log())
+        Assert.Contains("The password of the user is correct", Log())
+    End Sub
+
+    <Fact>
+    Public Sub CreateBackup_PacksAListAndAUsersFileOfOneVersion()
+        Start()
+        Samples.Write(FileTypes.List2_0, Path("List.FFA"))
+        Samples.Write(FileTypes.UsersList2_0, Path("Users.FFA"))
+        Assert.Equal(3, Answer(Sub() Click("cmdcreatebackup"), Path("List.FFA"), Path("Users.FFA"), Path("b.FFAB")))
+        Dim Bak As BackUp2_0 = Samples.Get(Path("b.FFAB"), New BackUp2_0)
+        Assert.Equal({"f0", "bob"}, {Bak.List.Files(0).Name, Bak.Users.LastUser.Name})
+        Assert.Equal(FileTypes.BackUp2_0, Info(Path("b.FFAB")))
+    End Sub
+
+    <Theory>
+    <InlineData(FileTypes.BackUp1_0)> <InlineData(FileTypes.BackUp1_2)> <InlineData(FileTypes.BackUp2_0)>
+    Public Sub UnpackBackup_WritesItsListAndUsersFile(ByVal Kind As FileTypes)
+        Start()
+        Samples.Write(Kind, Path("b.FFAB"))
+        Samples.Write(Kind - 8, Path("List.FFA"))
+        Samples.Write(Kind - 4, Path("Users.FFA"))
+        Info(Path("b.FFAB"))
+        Assert.Equal(2, Answer(Sub() Click("cmdunpackbackup"), Path("l.FFA"), Path("u.FFA")))
+        Assert.Equal(IO.File.ReadAllBytes(Path("List.FFA")), IO.File.ReadAllBytes(Path("l.FFA")))
+        Assert.Equal(IO.File.ReadAllBytes(Path("Users.FFA")), IO.File.ReadAllBytes(Path("u.FFA")))
+    End Sub
+
+    <Theory>
+    <InlineData(FileTypes.List2_0, "mnulist1_0", FileTypes.List1_0)>
+    <InlineData(FileTypes.List1_0, "mnulist1_1", FileTypes.List1_1)>
+    <InlineData(FileTypes.List2_0, "mnulist1_2", FileTypes.List1_2)>
+    <InlineData(FileTypes.List1_2, "mnulist2_0", FileTypes.List2_0)>
+    <InlineData(FileTypes.UsersList1_2, "mnuusers1_0", FileTypes.UsersList1_0)>
+    <InlineData(FileTypes.UsersList2_0, "mnuusers1_0", FileTypes.UsersList1_0)>
+    <InlineData(FileTypes.UsersList2_0, "mnuusers1_1", FileTypes.UsersList1_1)>
+    <InlineData(FileTypes.UsersList1_0, "mnuusers1_2", FileTypes.UsersList1_2)>
+    <InlineData(FileTypes.UsersList1_1, "mnuusers2_0", FileTypes.UsersList2_0)>
+    <InlineData(FileTypes.Library1_1, "mnulib1_0", FileTypes.Library1_0)>
+    <InlineData(FileTypes.Library1_0, "mnulib1_1", FileTypes.Library1_1)>
+    Public Sub Convert_WritesTheVersionOfTheMenuItem(ByVal Kind As FileTypes, ByVal Item As String, ByVal Target As FileTypes)
+        Start()
+        Samples.Write(Kind, Path("in"))
+        Form.txtpath.Text = Path("in")
+        Click("cmdupdate")
+        Dim MenuItem = CType(GetType(frmmain).GetProperty(Item, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Form), ToolStripMenuItem)
+        Assert.True(MenuItem.Enabled)
+        Form.cmdlineUpdate = True
+        Form.OutputPath = Path("out")
+        MenuItem.PerformClick()
+        Assert.Equal(Target, Info(Path("out")))
+        Assert.Equal(Samples.Describe(Path("in"), Kind), Samples.Describe(Path("out"), Target))
+    End Sub
+
+    ''' <summary>The installer's update converts Users.FFA and List.FFA in place, with no dialog.</summary>
+    <Fact>
+    Public Sub Update_ConvertsUsersAndListTo2_0InPlaceFromOutside()
+        Samples.Write(FileTypes.UsersList1_1, Path("Users.FFA"))
+        Samples.Write(FileTypes.List1_1, Path("List.FFA"))
+        Using Tool As New frmmain
+            Tool.cmdlineUpdate = True
+            For Each Pair In {(FileTypes.UsersList1_1, "Users.FFA"), (FileTypes.List1_1, "List.FFA")}
+                Tool.DataType = Pair.Item1
+                Tool.txtpath.Text = Path(Pair.Item2)
+                Tool.OutputPath = Path(Pair.Item2)
+                If Pair.Item1 = FileTypes.List1_1 Then Tool.mnulist2_0_Click(Nothing, EventArgs.Empty) Else Tool.mnuusers2_0_Click(Nothing, EventArgs.Empty)
+            Next
+        End Using
+        Dim Users As UsersList2_0 = Samples.Get(Path("Users.FFA"), New UsersList2_0)
+        Assert.Equal({"2.0", "Admin", "bob"}, {Users.FileVersion, Crypt(Users.Users(0).PWD, 2, False), Users.LastUser.Name})
+        Assert.Equal({0D, 1D}, {Users.Users(0).Level, Users.Users(1).Level})
+        Assert.Equal("pw", Crypt(Users.LastUser.PWD, 3, False))
+        Assert.Equal("f0 " & Dir & "\f0 bob pw;d0 " & Dir & " bob pw;", Samples.Describe(Path("List.FFA"), FileTypes.List2_0))
+    End Sub
+
+    <Fact>
+    Public Sub NoteAndClear_AddToAndEmptyTheLog()
+        Start()
+        Click("cmdnote")
+        Assert.EndsWith("This program searches errors in FilesAndFoldres Access data files and try to repaire them", Log())
+        Click("cmdclear")
+        Assert.Equal("", Log())
+    End Sub
+
+    <Theory>
+    <InlineData(0, "FileTools", "Information", "Completed")>
+    <InlineData(1, "Strumenti per file", "Informazioni", "Completato")>
+    Public Sub Start_ShowsTheLanguageOfTheRegistry(ByVal Language As Integer, ByVal Title As String, ByVal Info As String, ByVal Done As String)
+        Start(Language)
+        Assert.Equal({Title, Info}, {Form.Text, Control("cmdinfo").Text})
+        Assert.EndsWith(Done, Log())
+    End Sub
+
+End Class
