@@ -510,7 +510,8 @@ Partial Public Class frmmain
     ''' encrypted as Files &amp; Folders Access expects, and only Admin keeps level 0.
     ''' </summary>
     Sub mnuusers2_0_Click(sender As Object, e As System.EventArgs) Handles mnuusers2_0.Click
-        Dim FData As UsersList1_1 = ReadUsers1_1()
+        Dim FData As UsersList1_1
+        If DataType <> FileTypes.UsersList2_0 Then FData = ReadUsers1_1()
         If Not IsNothing(FData.Users) Then
             Dim NewData As New UsersList2_0
             Dim C As New Crypt

@@ -240,25 +240,31 @@ Public Class FileToolsTests
         Assert.Equal(Samples.Describe(Path("in"), Kind), Samples.Describe(Path("out"), Target))
     End Sub
 
-    ''' <summary>The installer's update converts Users.FFA and List.FFA in place, with no dialog.</summary>
+    ''' <summary>
+    ''' The installer's update converts Users.FFA and List.FFA in place, with no dialog, and leaves
+    ''' files that are 2.0 already as they are.
+    ''' </summary>
     <Fact>
     Public Sub Update_ConvertsUsersAndListTo2_0InPlaceFromOutside()
-        Samples.Write(FileTypes.UsersList1_1, Path("Users.FFA"))
-        Samples.Write(FileTypes.List1_1, Path("List.FFA"))
         Using Tool As New frmmain
             Tool.cmdlineUpdate = True
-            For Each Pair In {(FileTypes.UsersList1_1, "Users.FFA"), (FileTypes.List1_1, "List.FFA")}
-                Tool.DataType = Pair.Item1
-                Tool.txtpath.Text = Path(Pair.Item2)
-                Tool.OutputPath = Path(Pair.Item2)
-                If Pair.Item1 = FileTypes.List1_1 Then Tool.mnulist2_0_Click(Nothing, EventArgs.Empty) Else Tool.mnuusers2_0_Click(Nothing, EventArgs.Empty)
+            For Each Kind In {FileTypes.UsersList1_1, FileTypes.List1_1, FileTypes.UsersList2_0, FileTypes.List2_0}
+                Samples.Write(Kind, Path(CInt(Kind) & ".FFA"))
+                Tool.DataType = Kind
+                Tool.txtpath.Text = Path(CInt(Kind) & ".FFA")
+                Tool.OutputPath = Tool.txtpath.Text
+                If Kind <= FileTypes.List2_0 Then Tool.mnulist2_0_Click(Nothing, EventArgs.Empty) Else Tool.mnuusers2_0_Click(Nothing, EventArgs.Empty)
             Next
         End Using
-        Dim Users As UsersList2_0 = Samples.Get(Path("Users.FFA"), New UsersList2_0)
+        For Each Kind In {FileTypes.UsersList2_0, FileTypes.List2_0}
+            Samples.Write(Kind, Path(CInt(Kind) & ".new"))
+            Assert.Equal(IO.File.ReadAllBytes(Path(CInt(Kind) & ".new")), IO.File.ReadAllBytes(Path(CInt(Kind) & ".FFA")))
+        Next
+        Dim Users As UsersList2_0 = Samples.Get(Path("6.FFA"), New UsersList2_0)
         Assert.Equal({"2.0", "Admin", "bob"}, {Users.FileVersion, Crypt(Users.Users(0).PWD, 2, False), Users.LastUser.Name})
         Assert.Equal({0D, 1D}, {Users.Users(0).Level, Users.Users(1).Level})
         Assert.Equal("pw", Crypt(Users.LastUser.PWD, 3, False))
-        Assert.Equal("f0 " & Dir & "\f0 bob pw;d0 " & Dir & " bob pw;", Samples.Describe(Path("List.FFA"), FileTypes.List2_0))
+        Assert.Equal("f0 " & Dir & "\f0 bob pw;d0 " & Dir & " bob pw;", Samples.Describe(Path("2.FFA"), FileTypes.List2_0))
     End Sub
 
     <Fact>

@@ -36,7 +36,7 @@ Public Module Samples
     End Function
 
     Private Function User(ByVal L As String, ByVal Name As String, ByVal Password As String, ByVal Index As Integer) As Object
-        Return Rec(Nested("User" & L), "Name", Name, "PWD", Pwd(Password, Index, L), "LoadList", Name = "Admin", "Level", CDec(If(Name = "Admin", 0, 1)))
+        Return Rec(Nested("User" & L), "Name", Name, "PWD", Pwd(Password, Index, L), "LoadList", Name = "Admin", "SidManager", Name = "Admin", "Level", CDec(If(Name = "Admin", 0, 1)))
     End Function
 
     ''' <summary>Admin/Admin and bob/pw, bob last.</summary>
