@@ -405,6 +405,66 @@ ErrorHandler:
                 End
         End Select
     End Sub
+    Private Sub ACLList_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles ACLList.PrintPage
+        ' Prints the rules that frmACLEditor lists (lstrules) as Document_PrintPage prints the list:
+        ' the same heading rows, with the item's name and path beside them, and one rule per row
+        ' in four columns (event, access type, event ID, user), continued through Page and LineN.
+        On Error GoTo ErrorHandler
+        Dim i
+        Dim MaxLine, LinesPerPage, TotalPages As Integer
+        AddLog(MsgLog.Main.TryPrintpage(LangID) & Page)
+        Dim Margin As Integer = 8
+        Dim W As Double = e.MarginBounds.Width / 6
+        LinesPerPage = CInt(Int((e.MarginBounds.Height - (Margin * 4 + 20)) / 12.12))
+        TotalPages = CInt(Math.Ceiling(frmACLEditor.lstrules.Items.Count / LinesPerPage))
+        e.Graphics.DrawString(Main.Print.Heading.PCName(LangID) & My.Computer.Name, Font, Brushes.Black, 0, 0)
+        e.Graphics.DrawString(Main.Print.Heading.DateS(LangID) & PringtingStartProcess.Day & "/" & PringtingStartProcess.Month & "/" & PringtingStartProcess.Year & ", " & PringtingStartProcess.Hour & ":" & PringtingStartProcess.Minute & ":" & PringtingStartProcess.Second, Font, Brushes.Black, 0, (Margin * 1 + 4))
+        e.Graphics.DrawString(Main.Print.Heading.Page(LangID) & Page & "/" & TotalPages, Font, Brushes.Black, 0, (Margin * 2 + 8))
+        e.Graphics.DrawString(TextToPrint(Main.Print.Heading.Name(LangID) & ": " & frmACLEditor.txtname.Text, CInt(W * 4)), Font, Brushes.Black, W * 2, 0)
+        e.Graphics.DrawString(TextToPrint(Main.Print.Heading.Path(LangID) & ": " & frmACLEditor.txtpath.Text, CInt(W * 4)), Font, Brushes.Black, W * 2, (Margin * 1 + 4))
+        ' Event and user take two sixths each, access type and event ID one sixth each.
+        e.Graphics.DrawString(Main.Print.Heading.EventN(LangID), Font, Brushes.Black, 0, (Margin * 3 + 16))
+        e.Graphics.DrawString(Main.Print.Heading.Type(LangID), Font, Brushes.Black, W * 2, (Margin * 3 + 16))
+        e.Graphics.DrawString(Main.Print.Heading.EventID(LangID), Font, Brushes.Black, W * 3, (Margin * 3 + 16))
+        e.Graphics.DrawString(Main.Print.Heading.User(LangID), Font, Brushes.Black, W * 4, (Margin * 3 + 16))
+        e.Graphics.DrawLine(Pens.Black, 0, (Margin * 3 + 16), e.MarginBounds.Width, (Margin * 3 + 16))
+        e.Graphics.DrawLine(Pens.Black, 0, (Margin * 4 + 20), e.MarginBounds.Width, (Margin * 4 + 20))
+        e.Graphics.DrawLine(Pens.Black, 0, e.MarginBounds.Height + 2, e.MarginBounds.Width, e.MarginBounds.Height + 2)
+        e.Graphics.DrawLine(Pens.Black, 0, (Margin * 3 + 16), 0, e.MarginBounds.Height + 2)
+        e.Graphics.DrawLine(Pens.Black, e.MarginBounds.Width, (Margin * 3 + 16), e.MarginBounds.Width, e.MarginBounds.Height + 2)
+        If frmACLEditor.lstrules.Items.Count - ((Page - 1) * LinesPerPage) - 1 > LinesPerPage - 1 Then
+            MaxLine = LinesPerPage - 1
+        Else
+            MaxLine = frmACLEditor.lstrules.Items.Count - ((Page - 1) * LinesPerPage) - 1
+        End If
+        For i = 0 To MaxLine
+            With frmACLEditor.lstrules.Items(LineN)
+                e.Graphics.DrawString(TextToPrint(.Text, CInt(W * 2)), Font, Brushes.Black, 0, (Margin * (4 + i)) + (4 * (5 + i)))
+                e.Graphics.DrawString(TextToPrint(.SubItems(1).Text, CInt(W)), Font, Brushes.Black, W * 2, (Margin * (4 + i)) + (4 * (5 + i)))
+                e.Graphics.DrawString(TextToPrint(.SubItems(2).Text, CInt(W)), Font, Brushes.Black, W * 3, (Margin * (4 + i)) + (4 * (5 + i)))
+                e.Graphics.DrawString(TextToPrint(.SubItems(3).Text, CInt(W * 2)), Font, Brushes.Black, W * 4, (Margin * (4 + i)) + (4 * (5 + i)))
+            End With
+            LineN = LineN + 1
+        Next
+        e.HasMorePages = True
+        If Page >= TotalPages Then
+            e.HasMorePages = False
+        End If
+        Page = Page + 1
+        AddLog(MsgLog.Main.PagePrinted(LangID) & (Page - 1))
+        Exit Sub
+ErrorHandler:
+        AddLog(MsgLog.General.ErrorOcc(LangID))
+        Select Case MsgError.MsgError.MsgError(Me, Err())
+            Case 0
+                Resume Next
+            Case 1
+                e.HasMorePages = False
+            Case 2
+                DoSaveLog()
+                End
+        End Select
+    End Sub
     Private Function TextToPrint(ByVal Text As String, ByVal Width As Integer) As String
         ' The hidden label lblstring has the form's Font, which the page is printed with, so it
         ' measures the text; characters are cut from the end until it fits in Width.

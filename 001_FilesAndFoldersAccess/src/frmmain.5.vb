@@ -255,6 +255,11 @@ Err:    AddLog(MsgLog.General.ErrorOcc(LangID))
                 RemoveToolStripMenuItem_Click(sender, e)
         End Select
     End Sub
+    Private Sub lstlist_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstlist.DoubleClick
+        ' A double-click on a row does what Enter does: Change access on the selected row.
+        If lstlist.SelectedItems.Count = 0 Then Exit Sub
+        ChangeAccessToolStripMenuItem_Click(sender, e)
+    End Sub
 #End Region
 #Region "TempList"
     Private Sub AddATempListToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddATempListToolStripMenuItem.Click

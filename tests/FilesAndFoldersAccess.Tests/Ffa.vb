@@ -89,7 +89,7 @@ Public Module Ffa
     ''' Closes the program's windows left by an earlier test, so that each test starts anew.
     ''' </summary>
     Public Sub Reset()
-        For Each Name As String In New String() {"frmmain", "frmlogwin", "frmlog", "frmUserInfo", "frmwinusers", "frmsidmanager", "frmPCdata", "frmUserdata", "frmLibdata", "frmusersmanager", "frmtemplist"}
+        For Each Name As String In New String() {"frmmain", "frmlogwin", "frmlog", "frmUserInfo", "frmwinusers", "frmsidmanager", "frmPCdata", "frmUserdata", "frmLibdata", "frmusersmanager", "frmtemplist", "frmACLEditor"}
             Forms().GetType().GetProperty(Name).SetValue(Forms(), Nothing)
         Next
     End Sub
@@ -100,6 +100,8 @@ Public Module Ffa
     ''' </summary>
     Public Function Start(ByVal LangID As Integer, Optional ByVal Answer As Action(Of Form) = Nothing, Optional ByVal Files As Integer = 0) As frmmain
         Reset()
+        ' Mono's file windows open in the Desktop folder and refuse a typed path while it is missing.
+        If Not IO.Directory.Exists(Environment.GetFolderPath(Environment.SpecialFolder.Desktop)) Then Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", IO.Path.GetTempPath())
         Dim Main As frmmain = CType(Window("frmmain"), frmmain)
         Main.AddLog("Started")
         Main.ProgPath = WriteData(Files)

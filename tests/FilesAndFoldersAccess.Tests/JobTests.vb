@@ -117,6 +117,55 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub DoubleClick_OpensTheAccessEditorForTheRow()
+        Dim Main As frmmain = Ffa.Start(0)
+        Try
+            ' A row of an existing file as Add file shows it where its access list can be read.
+            Dim Rows As ListView = CType(Ffa.Part(Main, "lstlist"), ListView)
+            Dim Path As String = IO.Path.Combine(Main.ProgPath, "BIG.FFA")
+            Rows.Items.Add(New ListViewItem({"BIG.FFA", Path, "File", "3", "Admin"})).Selected = True
+            Dim Shown As String = ""
+            ' Mono cannot read the access list: its error windows are answered with Continue.
+            Dialogs.WithAnswers(Sub() GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Rows, {EventArgs.Empty}),
+                                Sub(f)
+                                    If TypeName(f) = "MsgError" Then Dialogs.Click(f, "Continue") : Return
+                                    Ffa.AfterLoad(f, Sub()
+                                                         Shown = Text(f, "txtpath")
+                                                         Dialogs.Click(f, "Cancel")
+                                                     End Sub)
+                                End Sub)
+            Assert.Equal(Path, Shown)
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PrintACL_PrintsEveryRuleOfTheEditorOnAsManyPagesAsNeeded()
+        Dim Main As frmmain = Ffa.Start(0)
+        Try
+            ' The editor as its Load fills it where the access list can be read, then ACLList
+            ' printed as the Load prints it, to the preview of the installed (PDF) printer.
+            Dim Editor As Form = Ffa.Window("frmACLEditor")
+            CType(Ffa.Part(Editor, "txtname"), Control).Text = "BIG.FFA"
+            For i As Integer = 1 To 120
+                CType(Ffa.Part(Editor, "lstrules"), ListView).Items.Add(New ListViewItem({"Modify", "Allow", "197055", "User" & i}))
+            Next
+            Dim ACLList As Drawing.Printing.PrintDocument = CType(Ffa.Part(Main, "ACLList"), Drawing.Printing.PrintDocument)
+            Dim Preview As New Drawing.Printing.PreviewPrintController
+            ACLList.PrintController = Preview
+            Main.Page = 1
+            Main.LineN = 0
+            Dim Seen = Dialogs.WithAnswers(Sub() ACLList.Print(), Sub(f) Dialogs.Click(f, "Cancel"))
+            Assert.Empty(Seen)
+            Assert.Equal(3, Preview.GetPreviewPageInfo().Length)
+            Assert.Equal(120, Main.LineN)
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Manage_OpensTheUsersManagerWithTheUsers()
         Dim Main As frmmain = Ffa.Start(0)
         Try
