@@ -370,6 +370,93 @@ CloseFiles:
         frmtemplist.ShowDialog()
     End Sub
 #End Region
+#Region "BackUp"
+    Private Sub ExportListToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportListToolStripMenuItem.Click
+        On Error GoTo Err
+        Dim Bak As New BackUp
+        AddLog(MsgLog.Main.TryExportList(LangID))
+        If Logged = False Then LogIn()
+        If LoggedUser.SaveList = False Then MsgBox(Main.Messages.List.CantSave(LangID), MsgBoxStyle.Critical) : Exit Sub
+        If LoggedUser.LoadUser = False Then MsgBox(Main.Messages.Log.CantSeeUsers(LangID), MsgBoxStyle.Critical) : Exit Sub
+        Save.Title = Main.Messages.DialogBoxes.Export(LangID)
+        Save.Filter = "FilesAndFolders Access backup|*.FFAB"
+        Save.FilterIndex = 0
+        If Save.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
+        ' The backup holds List.FFA and Users.FFA as they are saved, the passwords encrypted.
+        FileOpen(1, ProgPath & "\List.FFA", OpenMode.Binary)
+        FileGet(1, Bak.List)
+        FileClose(1)
+        FileOpen(1, ProgPath & "\Users.FFA", OpenMode.Binary)
+        FileGet(1, Bak.Users)
+        FileClose(1)
+        Bak.BakDate = Now
+        FileOpen(1, Save.FileName, OpenMode.Binary)
+        FilePut(1, Bak)
+        FileClose(1)
+        AddLog(MsgLog.Main.ListExported(LangID))
+        MsgBox(Main.Messages.DialogBoxes.Exported(LangID), MsgBoxStyle.Information)
+        Exit Sub
+Err:    AddLog(MsgLog.General.ErrorOcc(LangID))
+        Select Case MsgError.MsgError.MsgError(Me, Err())
+            Case 0
+                Resume Next
+            Case 1
+                FileClose(1)
+            Case 2
+                DoSaveLog()
+                End
+        End Select
+    End Sub
+
+    Private Sub ImportListToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportListToolStripMenuItem.Click
+        On Error GoTo Err
+        Dim Bak As New BackUp
+        Dim i As Integer
+        AddLog(MsgLog.Main.TryImportList(LangID))
+        If Logged = False Then LogIn()
+        If LoggedUser.SaveList = False Then MsgBox(Main.Messages.List.CantSave(LangID), MsgBoxStyle.Critical) : Exit Sub
+        If LoggedUser.SaveUser = False Then MsgBox(UsersManager.Messages.Rights.CantSave(LangID), MsgBoxStyle.Critical) : Exit Sub
+        Open.Title = Main.Messages.DialogBoxes.Import(LangID)
+        Open.Filter = "FilesAndFolders Access backup|*.FFAB"
+        Open.FilterIndex = 0
+        If Open.ShowDialog = DialogResult.Cancel Then Exit Sub
+        FileOpen(1, Open.FileName, OpenMode.Binary)
+        FileGet(1, Bak)
+        FileClose(1)
+        If Bak.List.FileVersion <> ListFileVer Or Bak.Users.FileVersion <> UsersFileVer Then
+            MsgBox(Main.Messages.DialogBoxes.FileNotValid(LangID), MsgBoxStyle.Critical)
+            Exit Sub
+        End If
+        If MsgBox(Main.Messages.DialogBoxes.strDate(LangID) & Bak.BakDate & vbCrLf & Main.Messages.DialogBoxes.strContinue(LangID), MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
+        FileOpen(1, ProgPath & "\List.FFA", OpenMode.Binary)
+        FilePut(1, Bak.List)
+        FileClose(1)
+        FileOpen(1, ProgPath & "\Users.FFA", OpenMode.Binary)
+        FilePut(1, Bak.Users)
+        FileClose(1)
+        ' The users are kept with their passwords decrypted, as frmmain_Load reads them.
+        UsersFile = Bak.Users
+        Dim Decode As New Crypt With {.MValue = 5, .QValue = 4, .AValue = 1, .BValue = 86, .CValue = 15}
+        For i = 0 To UsersFile.Users.GetUpperBound(0)
+            Decode.DValue = i + 2
+            UsersFile.Users(i).PWD = Decode.Decrypt(UsersFile.Users(i).PWD)
+        Next
+        LoadList()
+        AddLog(MsgLog.Main.ListImported(LangID))
+        MsgBox(Main.Messages.DialogBoxes.Imported(LangID), MsgBoxStyle.Information)
+        Exit Sub
+Err:    AddLog(MsgLog.General.ErrorOcc(LangID))
+        Select Case MsgError.MsgError.MsgError(Me, Err())
+            Case 0
+                Resume Next
+            Case 1
+                FileClose(1)
+            Case 2
+                DoSaveLog()
+                End
+        End Select
+    End Sub
+#End Region
 #Region "Visit Home Page"
     Private Sub VisitTheHomePageToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VisitTheHomePageToolStripMenuItem.Click
         On Error GoTo Err

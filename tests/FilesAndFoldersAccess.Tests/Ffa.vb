@@ -101,7 +101,9 @@ Public Module Ffa
     Public Function Start(ByVal LangID As Integer, Optional ByVal Answer As Action(Of Form) = Nothing, Optional ByVal Files As Integer = 0) As frmmain
         Reset()
         ' Mono's file windows open in the Desktop folder and refuse a typed path while it is missing.
-        If Not IO.Directory.Exists(Environment.GetFolderPath(Environment.SpecialFolder.Desktop)) Then Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", IO.Path.GetTempPath())
+        If Not IO.Directory.Exists(Environment.GetFolderPath(Environment.SpecialFolder.Desktop)) Then
+            Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "ffa-desktop")).FullName)
+        End If
         Dim Main As frmmain = CType(Window("frmmain"), frmmain)
         Main.AddLog("Started")
         Main.ProgPath = WriteData(Files)

@@ -42,6 +42,32 @@ Public Class ListTests
     End Sub
 
     <Fact>
+    Public Sub ExportThenImport_RestoresTheExportedListAndUsers()
+        Dim Main As frmmain = Ffa.Start(0, Nothing, 2)
+        Try
+            Dim Backup As String = IO.Path.Combine(Main.ProgPath, "Backup.FFAB")
+            Dim Users As Byte() = IO.File.ReadAllBytes(IO.Path.Combine(Main.ProgPath, "Users.FFA"))
+            ' The file windows get the backup; the messages (date and "Continue ?", done) Yes or OK.
+            Dim Answer As Action(Of Form) = Sub(f)
+                                                If TypeName(f) <> "MessageBoxForm" Then Ffa.ChooseFile(f, Backup) : Return
+                                                Dialogs.Click(f, If(f.Controls.OfType(Of Button)().Any(Function(b) b.Text.Replace("&", "") = "Yes"), "Yes", "OK"))
+                                            End Sub
+            Dialogs.WithAnswers(Sub() Ffa.Click(Main, "ExportListToolStripMenuItem"), Answer)
+            Rows(Main).Items(1).Selected = True
+            Ffa.Click(Main, "RemoveToolStripMenuItem")
+            Assert.Equal({"file0.txt"}, SavedFiles(Main))
+
+            Dialogs.WithAnswers(Sub() Ffa.Click(Main, "ImportListToolStripMenuItem"), Answer)
+            Assert.Equal({"file0.txt", "file1.txt"}, SavedFiles(Main))
+            Assert.Equal(2, Rows(Main).Items.Count)
+            Assert.Equal(Users, IO.File.ReadAllBytes(IO.Path.Combine(Main.ProgPath, "Users.FFA")))
+            Assert.Equal("Admin", Main.UsersFile.Users(0).PWD)
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AddATempList_ShowsTheListWithTheItemsOfTheChosenList()
         Dim Main As frmmain = Ffa.Start(0, Nothing, 2)
         Try

@@ -46,6 +46,20 @@ Public Module Main
             Case Else : Return "Item opened." '0
         End Select
     End Function
+    Public Function ListExported(ByVal LangID As Integer) As String
+        Select Case LangID
+            Case 0 : Return "List exported."
+            Case 1 : Return "Lista esportata."
+            Case Else : Return "List exported." '0
+        End Select
+    End Function
+    Public Function ListImported(ByVal LangID As Integer) As String
+        Select Case LangID
+            Case 0 : Return "List imported."
+            Case 1 : Return "Lista importata."
+            Case Else : Return "List imported." '0
+        End Select
+    End Function
     Public Function ListPrinted(ByVal LangID As Integer) As String
         Select Case LangID
             Case 0 : Return "List printed."
@@ -158,6 +172,13 @@ Public Module Main
             Case Else : Return "Changing the item path ..." '0
         End Select
     End Function
+    Public Function TryExportList(ByVal LangID As Integer) As String
+        Select Case LangID
+            Case 0 : Return "Exporting the list ..."
+            Case 1 : Return "Esportazione della lista ..."
+            Case Else : Return "Exporting the list ..." '0
+        End Select
+    End Function
     Public Function TryFileAdded(ByVal LangID As Integer) As String
         Select Case LangID
             Case 0 : Return "Adding a file ..."
@@ -170,6 +191,13 @@ Public Module Main
             Case 0 : Return "Adding a folder ..."
             Case 1 : Return "Aggiunta di una cartella ..."
             Case Else : Return "Adding a folder ..." '0
+        End Select
+    End Function
+    Public Function TryImportList(ByVal LangID As Integer) As String
+        Select Case LangID
+            Case 0 : Return "Importing the list ..."
+            Case 1 : Return "Importazione della lista ..."
+            Case Else : Return "Importing the list ..." '0
         End Select
     End Function
     Public Function TryLoadUserManager(ByVal LangID As Integer) As String
