@@ -224,6 +224,8 @@ Public Class InstallerTests
         Click(S, "cmdnext")
         Dim U As Form = Page("frmupdate")
         Assert.Equal(Win("FFA"), Ctl(U, "txtpath").Text)
+        ' The language list and the path have labels of their own.
+        Assert.Equal({"Select a language for the program:", "Program's Path:"}, {Ctl(U, "Label1").Text, Ctl(U, "Label3").Text})
         CType(Ctl(U, "cmblang"), ComboBox).SelectedIndex = 1
         ' Only the message that the update is complete: neither file failed to convert.
         Assert.Equal(1, Answering("OK", Sub() Click(U, "cmdnext")))

@@ -15,7 +15,7 @@ Public Module frmUpdate
                 ' the title bar needs no escaping.
                 Form.Controls.Find("Label2", False)(0).Text = "Files && Folders Access - Update"
                 Form.Controls.Find("Label1", False)(0).Text = "Select a language for the program:"
-                Form.Controls.Find("Label1", False)(0).Text = "Program's Path:"
+                Form.Controls.Find("Label3", False)(0).Text = "Program's Path:"
                 Form.Controls.Find("cmdnext", False)(0).Text = "Start"
                 Form.Controls.Find("cmdback", False)(0).Text = "<- Back"
                 Form.Controls.Find("cmdclose", False)(0).Text = "Close"
@@ -26,7 +26,7 @@ Public Module frmUpdate
                 Form.Text = "Files & Folders Access - Aggiorna"
                 Form.Controls.Find("Label2", False)(0).Text = "Files && Folders Access - Aggiorna"
                 Form.Controls.Find("Label1", False)(0).Text = "Seleziona lingua del programma:"
-                Form.Controls.Find("Label1", False)(0).Text = "Percorso::"
+                Form.Controls.Find("Label3", False)(0).Text = "Percorso::"
                 Form.Controls.Find("cmdnext", False)(0).Text = "Avvia"
                 Form.Controls.Find("cmdback", False)(0).Text = "<- Indietro"
                 Form.Controls.Find("cmdclose", False)(0).Text = "Esci"
