@@ -465,6 +465,35 @@ ErrorHandler:
                 End
         End Select
     End Sub
+    Private Sub SettingsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SettingsToolStripMenuItem.Click
+        On Error GoTo ErrorHandler
+        AddLog(MsgLog.Main.TrySettings(LangID))
+        If Logged = False Then
+            LogIn()
+        End If
+        If LoggedUser.ChangeSettings = False Then
+            MsgBox(Main.Messages.Log.CantChangeSettings(LangID), MsgBoxStyle.Critical)
+        ElseIf RAS Then
+            ' Run as system, the program reads its settings from Sett.tmp, not from the user's
+            ' registry key that the settings window writes.
+            MsgBox(Settings.Messages.DialogBoxes.RAS(LangID), MsgBoxStyle.Information)
+        Else
+            frmsettings.ShowDialog()
+            AddLog(MsgLog.Main.SettingsClosed(LangID))
+        End If
+        Exit Sub
+ErrorHandler:
+        AddLog(MsgLog.General.ErrorOcc(LangID))
+        Select Case MsgError.MsgError.MsgError(Me, Err())
+            Case 0
+                Resume Next
+            Case 1
+                Exit Sub
+            Case 2
+                DoSaveLog()
+                End
+        End Select
+    End Sub
     Private Function TextToPrint(ByVal Text As String, ByVal Width As Integer) As String
         ' The hidden label lblstring has the form's Font, which the page is printed with, so it
         ' measures the text; characters are cut from the end until it fits in Width.

@@ -89,7 +89,7 @@ Public Module Ffa
     ''' Closes the program's windows left by an earlier test, so that each test starts anew.
     ''' </summary>
     Public Sub Reset()
-        For Each Name As String In New String() {"frmmain", "frmlogwin", "frmlog", "frmUserInfo", "frmwinusers", "frmsidmanager", "frmPCdata", "frmUserdata", "frmLibdata", "frmusersmanager", "frmtemplist", "frmACLEditor"}
+        For Each Name As String In New String() {"frmmain", "frmlogwin", "frmlog", "frmUserInfo", "frmwinusers", "frmsidmanager", "frmPCdata", "frmUserdata", "frmLibdata", "frmusersmanager", "frmtemplist", "frmACLEditor", "frmsettings"}
             Forms().GetType().GetProperty(Name).SetValue(Forms(), Nothing)
         Next
     End Sub

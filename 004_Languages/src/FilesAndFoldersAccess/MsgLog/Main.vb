@@ -130,6 +130,13 @@ Public Module Main
             Case Else : Return "Item removed: " '0
         End Select
     End Function
+    Public Function SettingsClosed(ByVal LangID As Integer) As String
+        Select Case LangID
+            Case 0 : Return "Settings closed."
+            Case 1 : Return "Impostazioni chiuse."
+            Case Else : Return "Settings closed." '0
+        End Select
+    End Function
     Public Function StatrPrintACL(ByVal LangID As Integer) As String
         Select Case LangID
             Case 0 : Return "Printing the ACL ..."
@@ -268,6 +275,13 @@ Public Module Main
             Case 0 : Return "Saving the list ..."
             Case 1 : Return "Salvataggio della lista ..."
             Case Else : Return "Saving the list ..." '0
+        End Select
+    End Function
+    Public Function TrySettings(ByVal LangID As Integer) As String
+        Select Case LangID
+            Case 0 : Return "Opening the settings ..."
+            Case 1 : Return "Apertura delle impostazioni ..."
+            Case Else : Return "Opening the settings ..." '0
         End Select
     End Function
     Public Function TryToRemove(ByVal LangID As Integer) As String
