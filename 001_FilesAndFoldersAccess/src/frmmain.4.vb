@@ -494,6 +494,45 @@ ErrorHandler:
                 End
         End Select
     End Sub
+    Private Sub AuthenticateAsSystemToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AuthenticateAsSystemToolStripMenuItem.Click
+        On Error GoTo ErrorHandler
+        AddLog(MsgLog.Main.TryRAS(LangID))
+        If Logged = False Then
+            LogIn()
+        End If
+        If LoggedUser.RAS = False Then
+            MsgBox(Main.Messages.Log.CantLogAsSys(LangID), MsgBoxStyle.Critical)
+            Exit Sub
+        ElseIf RAS Then
+            MsgBox(Main.RunAsSystem.DialogBoxes.AlredySys(LangID), MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        ' The program restarted with /ras reads these settings from Sett.tmp beside the exe
+        ' (My/MyApplication.vb), in this order.
+        My.Computer.FileSystem.WriteAllText(My.Application.Info.DirectoryPath & "\Sett.tmp", ProgPath & "|" & LangID & "|" & frmlogwin.LogInView & "|" & DoChangeUser & "|" & SaveLog & "|" & LogPath, False)
+        If My.Computer.FileSystem.FileExists(ProgPath & "\Psexec.exe") = False Then
+            MsgBox(Main.RunAsSystem.DialogBoxes.FFARASDisabled(LangID), MsgBoxStyle.Critical)
+            Exit Sub
+        End If
+        If MsgBox(Main.RunAsSystem.DialogBoxes.WhichOne(LangID), MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
+        MsgBox(Main.RunAsSystem.DialogBoxes.Note(LangID), MsgBoxStyle.Information)
+        ' PsExec -i -s starts the program as LocalSystem on the user's desktop.
+        Process.Start(ProgPath & "\Psexec.exe", "-i -s """ & Application.ExecutablePath & """ /ras")
+        AddLog(MsgLog.Main.Terminated(LangID))
+        DoSaveLog()
+        End
+ErrorHandler:
+        AddLog(MsgLog.General.ErrorOcc(LangID))
+        Select Case MsgError.MsgError.MsgError(Me, Err())
+            Case 0
+                Resume Next
+            Case 1
+                Exit Sub
+            Case 2
+                DoSaveLog()
+                End
+        End Select
+    End Sub
     Private Function TextToPrint(ByVal Text As String, ByVal Width As Integer) As String
         ' The hidden label lblstring has the form's Font, which the page is printed with, so it
         ' measures the text; characters are cut from the end until it fits in Width.

@@ -64,4 +64,43 @@ Public Class SettingsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub AuthenticateAsSystem_WritesSettTmpThatThePsexecRestartReadsInRasMode()
+        Dim Main As frmmain = Ffa.Start(0)
+        Dim Exe As String = GetType(frmmain).Assembly.Location
+        Dim Sett As String = IO.Path.Combine(IO.Path.GetDirectoryName(Exe), "Sett.tmp")
+        Dim Psexec, Program As Process
+        Try
+            Main.RAS = False
+            Main.LoggedUser.RAS = True
+            ' The installer copies Psexec.exe into the program's folder when asked.
+            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(Exe), "Psexec.exe"), IO.Path.Combine(Main.ProgPath, "Psexec.exe"))
+            ' Yes would restart the program and End this process, which here runs the tests: No.
+            Dim Asked As Boolean = False
+            Dialogs.WithAnswers(Sub() Ffa.Click(Main, "AuthenticateAsSystemToolStripMenuItem"),
+                                Sub(f)
+                                    Asked = f.Controls.OfType(Of Button)().Any(Function(b) b.Text.Replace("&", "") = "No")
+                                    Dialogs.Click(f, If(Asked, "No", "OK"))
+                                End Sub)
+            Assert.True(Asked)
+            Assert.Equal(Main.ProgPath & "|0|1|False|False|", IO.File.ReadAllText(Sett))
+        Finally
+            Main.Close()
+        End Try
+        ' The restart that Yes starts: the /ras start reads Sett.tmp, deletes it and stays open.
+        Psexec = Process.Start(New ProcessStartInfo(IO.Path.Combine(Main.ProgPath, "Psexec.exe"), "-i -s """ & Exe & """ /ras") With {.UseShellExecute = False})
+        Try
+            For i As Integer = 1 To 300
+                If Not IO.File.Exists(Sett) Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+            Assert.False(IO.File.Exists(Sett))
+            Assert.False(Psexec.HasExited)
+        Finally
+            ' The program started by Psexec.exe is its child process.
+            Program = Process.GetProcesses().FirstOrDefault(Function(p) IO.File.Exists("/proc/" & p.Id & "/stat") AndAlso IO.File.ReadAllText("/proc/" & p.Id & "/stat").Split(")"c).Last().Split(" "c)(2) = CStr(Psexec.Id))
+            If Program IsNot Nothing Then Program.Kill()
+            Psexec.WaitForExit(10000)
+        End Try
+    End Sub
 End Class

@@ -270,6 +270,13 @@ Public Module Main
             Case Else : Return "Printing page " '0
         End Select
     End Function
+    Public Function TryRAS(ByVal LangID As Integer) As String
+        Select Case LangID
+            Case 0 : Return "Authenticating as system ..."
+            Case 1 : Return "Autenticazione come system ..."
+            Case Else : Return "Authenticating as system ..." '0
+        End Select
+    End Function
     Public Function TrySavelist(ByVal LangID As Integer) As String
         Select Case LangID
             Case 0 : Return "Saving the list ..."
