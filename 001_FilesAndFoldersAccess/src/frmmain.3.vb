@@ -54,7 +54,7 @@ Partial Public Class frmmain
         Dim Files As Integer = -1
         Dim Folders As Integer = -1
         For i = 0 To lstlist.Items.Count - 1
-            If CType(lstlist.Items(i).SubItems.Item(2).Text, String) = "File" Then Files += 1 Else If CType(lstlist.Items(i).SubItems.Item(2).Text, String) = "Folder" Then Folders += 1
+            If CType(lstlist.Items(i).SubItems.Item(2).Text, String) = "File" Then Files += 1 Else If CType(lstlist.Items(i).SubItems.Item(2).Text, String) = Messages.List.Folder(LangID) Then Folders += 1
         Next
 
         ReDim SaveFile.Files(Files)
@@ -70,7 +70,7 @@ Partial Public Class frmmain
 
                 Files += 1
             Else
-                If CType(lstlist.Items(y).SubItems.Item(2).Text, String) = "Folder" Then
+                If CType(lstlist.Items(y).SubItems.Item(2).Text, String) = Messages.List.Folder(LangID) Then
                     SaveFile.Folders(Folders).Name = CType(lstlist.Items.Item(y).Text, String)
                     SaveFile.Folders(Folders).Path = CType(lstlist.Items.Item(y).SubItems.Item(1).Text, String)
                     SaveFile.Folders(Folders).Adder = UserBYName(CType(lstlist.Items.Item(y).SubItems.Item(4).Text, String))
@@ -330,7 +330,7 @@ err:
 
         lstlist.Items.Add(My.Computer.FileSystem.GetDirectoryInfo(dlgfolder.SelectedPath).Name)
         lstlist.Items(lstlist.Items.Count - 1).SubItems.Add(dlgfolder.SelectedPath)
-        lstlist.Items(lstlist.Items.Count - 1).SubItems.Add("Folder")
+        lstlist.Items(lstlist.Items.Count - 1).SubItems.Add(Messages.List.Folder(LangID))
 
         FolderAcc = My.Computer.FileSystem.GetDirectoryInfo(dlgfolder.SelectedPath).GetAccessControl
         Rules = FolderAcc.GetAccessRules(True, True, UserID.GetType)

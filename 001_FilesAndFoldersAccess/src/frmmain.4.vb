@@ -147,7 +147,7 @@ ErrorHandler:
         If dlgfolder.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
         lstlist.Items.Add(My.Computer.FileSystem.GetDirectoryInfo(dlgfolder.SelectedPath).Name)
         lstlist.Items(lstlist.Items.Count - 1).SubItems.Add(dlgfolder.SelectedPath)
-        lstlist.Items(lstlist.Items.Count - 1).SubItems.Add("Folder")
+        lstlist.Items(lstlist.Items.Count - 1).SubItems.Add(Main.Messages.List.Folder(LangID))
         FolderAcc = My.Computer.FileSystem.GetDirectoryInfo(dlgfolder.SelectedPath).GetAccessControl()
         Rules = FolderAcc.GetAccessRules(True, True, UserID.GetType)
         lstlist.Items(lstlist.Items.Count - 1).SubItems.Add(CType(Rules.Count, String))

@@ -42,6 +42,26 @@ Public Class ListTests
     End Sub
 
     <Fact>
+    Public Sub Remove_InItalianKeepsTheFoldersOfTheList()
+        Dim Main As frmmain = Ffa.Start(1, Nothing, 2)
+        Try
+            Dim List As New frmmain.List
+            Dim Path As String = IO.Path.Combine(Main.ProgPath, "List.FFA")
+            FileOpen(1, Path, OpenMode.Binary) : FileGet(1, List) : FileClose(1)
+            List.Folders = {New frmmain.Folder With {.Name = "folder", .Path = List.Files(0).Path & ".dir", .Adder = List.Files(0).Adder}}
+            FileOpen(1, Path, OpenMode.Binary) : FilePut(1, List) : FileClose(1)
+            Ffa.Click(Main, "ReloadListToolStripMenuItem")
+            Rows(Main).Items(0).Selected = True
+            Ffa.Click(Main, "RemoveToolStripMenuItem")
+            FileOpen(1, Path, OpenMode.Binary) : FileGet(1, List) : FileClose(1)
+            Assert.Equal({"file1.txt"}, List.Files.Select(Function(f) f.Name).ToArray())
+            Assert.Equal({"folder"}, List.Folders.Select(Function(f) f.Name).ToArray())
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ExportThenImport_RestoresTheExportedListAndUsers()
         Dim Main As frmmain = Ffa.Start(0, Nothing, 2)
         Try
