@@ -239,7 +239,7 @@ err_Renamed:
             ' Only copied when chosen, which is why uninstall checks that Psexec.exe exists before
             ' deleting it.
             If Psexec = True Then
-                My.Computer.FileSystem.CopyFile(My.Application.Info.DirectoryPath + "\psexec.exe", PPath + "\Psexec.exe")
+                My.Computer.FileSystem.CopyFile(My.Application.Info.DirectoryPath + "\Psexec.exe", PPath + "\Psexec.exe")
                 lstoperations.Items.Add("File copied: Psexec.exe")
             End If
 

@@ -87,6 +87,7 @@ Public Class InstallerTests
         Dim S As Form = Settings()
         Ctl(S, "txtpath").Text = Win("FFA")
         Ctl(S, "txtallprogpath").Text = Win("Start\TelriVio")
+        Check(S, "chkpsexec").Checked = True
         Click(S, "cmdnext")
         Return Page("frminstall")
     End Function
@@ -196,7 +197,7 @@ Public Class InstallerTests
         Assert.True(Ctl(I, "cmdnext").Enabled)
         Assert.Contains("File created: Users.FFA", Items(I))
         Assert.Contains("Link created: Desktop", Items(I))
-        For Each Name As String In {"FilesAndFolders Access.exe", "FileTools.exe", "Languages.dll", "MsgError.dll", "Help/index.htm", "Users.FFA", "List.FFA", "BIG.FFA"}
+        For Each Name As String In {"FilesAndFolders Access.exe", "FileTools.exe", "Languages.dll", "MsgError.dll", "Psexec.exe", "Help/index.htm", "Users.FFA", "List.FFA", "BIG.FFA"}
             Assert.True(IO.File.Exists(Dir & "/FFA/" & Name), Name)
         Next
         ' Users.FFA holds Admin with the password Admin, encrypted as Files & Folders Access reads it.
