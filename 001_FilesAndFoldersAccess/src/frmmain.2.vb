@@ -88,7 +88,7 @@ Err:
 
         If UsersFile.LastUser.AutoLogIn Then
             frmlogwin.cmbname.Text = UsersFile.LastUser.Name
-            frmlogwin.txtpwd.Text = UsersFile.LastUser.PWD
+            frmlogwin.txtpwd.Text = UserBYName(UsersFile.LastUser.Name).PWD
             frmlogwin.ShowDialog()
         Else
             frmlogwin.cmbname.Text = ""

@@ -261,7 +261,7 @@ ErrorHandler:
 
         End If
 
-        lstusers.SelectedItem = txtname.Text
+        lstusers.Items(lstusers.SelectedIndex) = txtname.Text
 
         lstdetails.Items(lstusers.SelectedIndex).Text = txtname.Text
         lstdetails.Items(lstusers.SelectedIndex).SubItems(1).Text = txtpwd.Text
@@ -399,6 +399,11 @@ ErrorHandler:
         FilePut(1, frmmain.UsersFile)
 
         FileClose(1)
+
+        For a = 0 To frmmain.UsersFile.Users.GetUpperBound(0)
+            EncrPWD.DValue = a + 2
+            frmmain.UsersFile.Users(a).PWD = EncrPWD.Decrypt(frmmain.UsersFile.Users(a).PWD)
+        Next
 
         frmmain.AddLog(Languages.FilesAndFoldersAccess.MsgLog.General.Completed(frmmain.LangID))
         Exit Sub
