@@ -236,6 +236,7 @@ err_:   frmMain.AddLog(MsgLog.General.ErrorOcc(frmMain.LangID))
         lstrules.Items.Add([Enum].GetName(Rule.FileSystemRights.GetType, Rule.FileSystemRights)) 'tipo di evento registrato trasformando il codice intero in nome dell' enumerazione associata,
         lstrules.Items(lstrules.Items.Count - 1).SubItems.Add([Enum].GetName(Rule.AccessControlType.GetType, Rule.AccessControlType)) 'tipo di tipo di accesso trasformando il codice intero in nome dell' enumerazione associata,
         lstrules.Items(lstrules.Items.Count - 1).SubItems.Add(Rule.FileSystemRights) 'codice evento registrato
+        lstrules.Items(lstrules.Items.Count - 1).SubItems.Add(SIDName(Rule.IdentityReference)) 'utente
         If frmMain.lstlist.SelectedItems(0).SubItems(2).Text = Main.Messages.List.File(frmMain.LangID) Then
             'file
             frmMain.FileAcc.RemoveAccessRule(OldRule) 'rimuovi

@@ -126,18 +126,11 @@ Err:    AddLog(MsgLog.General.ErrorOcc(LangID))
                 dlgfile.AddExtension = True
                 If dlgfile.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
                 lstlist.SelectedItems.Item(0).SubItems(1).Text = dlgfile.FileName
-                ' Files fill the first rows of the list view, so the list index is also the index
-                ' into SaveFile.Files.
-                SaveFile.Files(lstlist.SelectedItems.Item(0).Index).Path = dlgfile.FileName
             Else
                 dlgfolder.Description = Main.Messages.DialogBoxes.SelectFolder(LangID)
                 dlgfolder.ShowNewFolderButton = True
                 If dlgfolder.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
                 lstlist.SelectedItems.Item(0).SubItems(1).Text = dlgfolder.SelectedPath
-                ' The list view shows all files first and then all folders, so a folder's index in
-                ' SaveFile.Folders is its list index minus the file count. For example, with 3
-                ' files (upper bound 2), list index 4 maps to folder 1.
-                SaveFile.Folders(lstlist.SelectedItems.Item(0).Index - (SaveFile.Files.GetUpperBound(0) + 1)).Path = dlgfolder.SelectedPath
             End If
         Else
             ' Items that still exist ask for confirmation before their path is replaced. Missing
@@ -151,19 +144,15 @@ Err:    AddLog(MsgLog.General.ErrorOcc(LangID))
                 dlgfile.AddExtension = True
                 If dlgfile.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
                 lstlist.SelectedItems.Item(0).SubItems(1).Text = dlgfile.FileName
-                SaveFile.Files(lstlist.SelectedItems.Item(0).Index).Path = dlgfile.FileName
             Else
                 dlgfolder.Description = Main.Messages.DialogBoxes.SelectFolder(LangID)
                 dlgfolder.ShowNewFolderButton = True
                 If dlgfolder.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
                 lstlist.SelectedItems.Item(0).SubItems(1).Text = dlgfolder.SelectedPath
-                ' Same rule as above: subtract the file count to turn the list index into a folder
-                ' index.
-                SaveFile.Folders(lstlist.SelectedItems.Item(0).Index - (SaveFile.Files.GetUpperBound(0) + 1)).Path = dlgfolder.SelectedPath
             End If
         End If
-        ' The list is saved and then reloaded, so the rule count and the NotFound state are
-        ' recomputed for the new path.
+        ' The list is saved from the rows and then reloaded, so the rule count and the NotFound
+        ' state are recomputed for the new path.
         SaveList()
         ReloadListToolStripMenuItem_Click(sender, e)
         AddLog(MsgLog.Main.PathChanged(LangID))
@@ -203,12 +192,12 @@ Err:    AddLog(MsgLog.General.ErrorOcc(LangID))
                 SaveLog = False
                 LogPath = ""
             Case False
-                SaveLog = True
                 Save.Title = Main.Messages.DialogBoxes.SetLogPath(LangID)
                 Save.Filter = "Log files(*.log)|*.log"
                 Save.FilterIndex = 0
-                If Save.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
+                If Save.ShowDialog() = Windows.Forms.DialogResult.Cancel Then SaveLogToolStripMenuItem.Checked = False : Exit Sub
                 LogPath = Save.FileName
+                SaveLog = True
         End Select
     End Sub
 #End Region
@@ -246,12 +235,12 @@ Err:    AddLog(MsgLog.General.ErrorOcc(LangID))
 #Region "Click"
     Private Sub lstlist_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles lstlist.KeyUp
         If lstlist.SelectedItems.Count = 0 Then Exit Sub
-        ' Enter opens the access editor for the selection, and Keys.Cancel removes it. Neither
+        ' Enter opens the access editor for the selection, and Delete removes it. Neither
         ' does anything when nothing is selected.
         Select Case e.KeyValue
             Case Keys.Enter
                 ChangeAccessToolStripMenuItem_Click(sender, e)
-            Case Keys.Cancel
+            Case Keys.Delete
                 RemoveToolStripMenuItem_Click(sender, e)
         End Select
     End Sub

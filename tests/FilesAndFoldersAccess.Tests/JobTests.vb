@@ -68,6 +68,21 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub SaveLog_CancelledLeavesSavingOffAndTheNextSaveLogAsksAgain()
+        Dim Main As frmmain = Ffa.Start(0)
+        Dim Path As String = IO.Path.Combine(Main.ProgPath, "session.log")
+        Try
+            Dialogs.WithAnswers(Sub() Ffa.Click(Main, "SaveLogToolStripMenuItem"), Sub(f) Dialogs.Click(f, "Cancel"))
+            Assert.False(Main.SaveLog)
+            Dim Seen = Dialogs.WithAnswers(Sub() Ffa.Click(Main, "SaveLogToolStripMenuItem"), Sub(f) Ffa.ChooseFile(f, Path))
+            Assert.Single(Seen)
+        Finally
+            Main.Close()
+        End Try
+        Assert.Equal(Main.Log, IO.File.ReadAllLines(Path))
+    End Sub
+
+    <Fact>
     Public Sub LogInInformation_ShowsTheLoggedUserAndItsRights()
         Dim Main As frmmain = Ffa.Start(0)
         Try
@@ -135,6 +150,40 @@ Public Class JobTests
                                                      End Sub)
                                 End Sub)
             Assert.Equal(Path, Shown)
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EditRule_ShowsTheUserOfTheEditedRule()
+        Dim Main As frmmain = Ffa.Start(0)
+        Try
+            CType(Ffa.Part(Main, "lstlist"), ListView).Items.Add(New ListViewItem({"BIG.FFA", IO.Path.Combine(Main.ProgPath, "BIG.FFA"), "File", "3", "Admin"})).Selected = True
+            Dim Row As ListViewItem = Nothing
+            ' Mono cannot read or change the access list: its error windows are answered with Continue.
+            Dim Answer As Action(Of Form) = Nothing
+            Answer = Sub(f)
+                         If TypeName(f) = "MsgError" Then
+                             Dialogs.Click(f, "Continue")
+                         ElseIf TypeName(f) = "MessageBoxForm" Then
+                             Dialogs.Click(f, "Yes")
+                         ElseIf TypeOf f Is frmnewrule Then
+                             CType(Ffa.Part(f, "cmbevent"), ComboBox).SelectedItem = "Modify"
+                             CType(Ffa.Part(f, "cmbtype"), ComboBox).SelectedItem = "Allow"
+                             CType(Ffa.Part(f, "cmdsave"), Button).PerformClick()
+                         ElseIf TypeOf f Is frmACLEditor Then
+                             Ffa.AfterLoad(f, Sub()
+                                                  Dim Rules As ListView = CType(Ffa.Part(f, "lstrules"), ListView)
+                                                  Rules.Items.Add(New ListViewItem({"Read", "Allow", "131209", "Everyone"})).Selected = True
+                                                  Dialogs.WithAnswers(Sub() CType(Ffa.Part(f, "cmdedit"), Button).PerformClick(), Answer)
+                                                  Row = Rules.Items(Rules.Items.Count - 1)
+                                                  Dialogs.Click(f, "Cancel")
+                                              End Sub)
+                         End If
+                     End Sub
+            Dialogs.WithAnswers(Sub() Ffa.Click(Main, "ChangeAccessToolStripMenuItem"), Answer)
+            Assert.Equal({"Modify", "Allow", "197055", CType(Ffa.Window("frmACLEditor"), frmACLEditor).SIDName(Main.UserID)}, Row.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(c) c.Text))
         Finally
             Main.Close()
         End Try

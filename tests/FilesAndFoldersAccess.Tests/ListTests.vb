@@ -42,6 +42,54 @@ Public Class ListTests
     End Sub
 
     <Fact>
+    Public Sub DeleteKey_RemovesTheSelectedItemAsEditRemoveDoes()
+        Dim Main As frmmain = Ffa.Start(0, Nothing, 3)
+        Try
+            Rows(Main).Items(1).Selected = True
+            GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Rows(Main), {New KeyEventArgs(Keys.Delete)})
+            Assert.Equal({"file0.txt", "file2.txt"}, SavedFiles(Main))
+            Assert.Contains(Main.Log, Function(l) l.EndsWith(" - Removing an item ..."))
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ChangePath_OnARowAddedAfterTheFoldersSavesTheNewPath()
+        Dim Main As frmmain = Ffa.Start(0, Nothing, 1)
+        Try
+            Dim List As New frmmain.List
+            Dim Path As String = IO.Path.Combine(Main.ProgPath, "List.FFA")
+            FileOpen(1, Path, OpenMode.Binary) : FileGet(1, List) : FileClose(1)
+            List.Folders = {New frmmain.Folder With {.Name = "folder", .Path = List.Files(0).Path & ".dir", .Adder = List.Files(0).Adder}}
+            FileOpen(1, Path, OpenMode.Binary) : FilePut(1, List) : FileClose(1)
+            Ffa.Click(Main, "ReloadListToolStripMenuItem")
+            ' A file added in the session, as Add file shows it where its access list can be read.
+            Rows(Main).Items.Add(New ListViewItem({"BIG.FFA", IO.Path.Combine(Main.ProgPath, "BIG.FFA"), "File", "3", "Admin"})).Selected = True
+            Dim NewPath As String = IO.Path.Combine(Main.ProgPath, "Users.FFA")
+            ' Yes to change it, the new file, and Continue where Mono cannot read an access list.
+            Dim Errors As New List(Of String)
+            Dialogs.WithAnswers(Sub() Ffa.Click(Main, "ChangePathToolStripMenuItem"),
+                                Sub(f)
+                                    If TypeName(f) = "MsgError" Then
+                                        Errors.Add(f.Controls.OfType(Of Label)().First().Text)
+                                        Dialogs.Click(f, "Continue")
+                                    ElseIf TypeName(f) = "MessageBoxForm" Then
+                                        Dialogs.Click(f, "Yes")
+                                    Else
+                                        Ffa.ChooseFile(f, NewPath)
+                                    End If
+                                End Sub)
+            Assert.DoesNotContain(Errors, Function(e) e.StartsWith("Error 9:"))
+            FileOpen(1, Path, OpenMode.Binary) : FileGet(1, List) : FileClose(1)
+            Assert.Equal(NewPath, List.Files(1).Path)
+            Assert.Equal({"folder"}, List.Folders.Select(Function(f) f.Name).ToArray())
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Remove_InItalianKeepsTheFoldersOfTheList()
         Dim Main As frmmain = Ffa.Start(1, Nothing, 2)
         Try
