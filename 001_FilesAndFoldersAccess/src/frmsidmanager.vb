@@ -149,7 +149,7 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
 
     Private Sub frmsidmanager_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         On Error GoTo L
-        ClearLib()
+        ResetLib()
 
         SidManager.frmSidManager.InterfaceTexts(Me, frmmain.LangID)
         Exit Sub
@@ -580,7 +580,7 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
         If lstusers.SelectedItems.Count = 0 Then Exit Sub
         ' Appends even when the same user is already in AddedUsers. No duplicate check is made.
         ReDim Preserve frmmain.AddedUsers(frmmain.AddedUsers.GetUpperBound(0) + 1)
-        frmmain.AddedUsers(frmmain.AddedUsers.GetUpperBound(0)).Name = lstusers.SelectedItems(0).Text
+        frmmain.AddedUsers(frmmain.AddedUsers.GetUpperBound(0)).Name = TreeLibrary.SelectedNode.Text & "\" & lstusers.SelectedItems(0).Text
         frmmain.AddedUsers(frmmain.AddedUsers.GetUpperBound(0)).Description = lstusers.SelectedItems(0).SubItems(1).Text
         frmmain.AddedUsers(frmmain.AddedUsers.GetUpperBound(0)).Group = lstusers.SelectedItems(0).SubItems(2).Text
         frmmain.AddedUsers(frmmain.AddedUsers.GetUpperBound(0)).Sid = lstusers.SelectedItems(0).Tag

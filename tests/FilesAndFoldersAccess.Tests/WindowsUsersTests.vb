@@ -34,7 +34,40 @@ Public Class WindowsUsersTests
     End Sub
 
     <Fact>
-    Public Sub SidManager_BuildsALibraryWithAPCAndAUserFromASidFile()
+    Public Sub SidManager_AddsTheFirstPCToTheLibraryItOpensOn()
+        Dim Main As frmmain = Ffa.Start(0)
+        Try
+            Dim Errors As Integer = 0, PCs As New List(Of String)
+            Dim Answer As Action(Of Form) = Nothing
+            Answer = Sub(f)
+                         If TypeName(f) = "MsgError" Then Errors += 1
+                         If IsMsgError(f) Then Return
+                         Select Case f.Name
+                             Case "frmwinusers"
+                                 Ffa.AfterLoad(f, Sub()
+                                                      Errors = 0
+                                                      Dialogs.Click(f, "Sid Manager")
+                                                      Dialogs.Click(f, "Close")
+                                                  End Sub)
+                             Case "frmsidmanager"
+                                 Dialogs.WithAnswers(Sub() Ffa.Click(f, "AddToolStripMenuItem"), Answer)
+                                 PCs.AddRange(CType(Ffa.Part(f, "TreeLibrary"), TreeView).Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+                                 Ffa.Click(f, "CloseToolStripMenuItem")
+                             Case "frmPCdata"
+                                 CType(Ffa.Part(f, "txtname"), Control).Text = "PC1"
+                                 Dialogs.Click(f, "Ok")
+                         End Select
+                     End Sub
+            Dialogs.WithAnswers(Sub() Ffa.Click(Main, "SeeWindowsUserToolStripMenuItem"), Answer)
+            Assert.Equal(0, Errors)
+            Assert.Equal({"PC1"}, PCs)
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SidManager_BuildsALibraryWithAPCAndAUserFromASidFile_AndTheUserAddedToTheListExportsItsSid()
         Dim Main As frmmain = Ffa.Start(0)
         Try
             Dim SidFile As String = IO.Path.Combine(Main.ProgPath, "Bob.sid")
@@ -45,6 +78,7 @@ Public Class WindowsUsersTests
             FileOpen(1, SidFile, OpenMode.Binary) : FilePut(1, Bob) : FileClose(1)
 
             Dim Tip As String = "", PCs As String = "", Users As String = ""
+            Dim Exported As String = IO.Path.Combine(Main.ProgPath, "Exported.sid")
             Dim Answer As Action(Of Form) = Nothing
             Answer = Sub(f)
                          If IsMsgError(f) Then Return
@@ -54,6 +88,10 @@ Public Class WindowsUsersTests
                                  ' by the same (outer) answer.
                                  Ffa.AfterLoad(f, Sub()
                                                       Dialogs.Click(f, "Sid Manager")
+                                                      Dialogs.WithAnswers(Sub() Dialogs.Click(f, "Update"), Sub(o) IsMsgError(o))
+                                                      Dim Rows As ListView = CType(Ffa.Part(f, "lstusers"), ListView)
+                                                      Rows.Items(Rows.Items.Count - 1).Selected = True
+                                                      Dialogs.WithAnswers(Sub() Dialogs.Click(f, "Export Sid"), Sub(o) If Not IsMsgError(o) Then Ffa.ChooseFile(o, Exported))
                                                       Dialogs.Click(f, "Close")
                                                   End Sub)
                              Case "frmsidmanager"
@@ -66,6 +104,9 @@ Public Class WindowsUsersTests
                                  Tip = Tree.Nodes(0).ToolTipText
                                  PCs = CType(Ffa.Part(f, "lblpcs"), ToolStripItem).Text
                                  Users = CType(Ffa.Part(f, "lblusers"), ToolStripItem).Text
+                                 Tree.SelectedNode = Tree.Nodes(0).Nodes(0)
+                                 CType(Ffa.Part(f, "lstusers"), ListView).Items(0).Selected = True
+                                 Ffa.Click(f, "AddToTheListToolStripMenuItem")
                                  Ffa.Click(f, "CloseToolStripMenuItem")
                              Case "frmLibdata", "frmPCdata"
                                  CType(Ffa.Part(f, "txtname"), Control).Text = If(f.Name = "frmPCdata", "PC1", "Office")
@@ -85,6 +126,10 @@ Public Class WindowsUsersTests
             Assert.Equal("Bob", Manager.UserName)
             Assert.Equal("Staff", Manager.UserGroup)
             Assert.Equal(Bob.a, Manager.UserSid)
+            Dim Sid As New frmmain.Sid
+            FileOpen(1, Exported, OpenMode.Binary) : FileGet(1, Sid) : FileClose(1)
+            Assert.Equal({"PC1", "Bob"}, {Sid.PCName, Sid.UserName})
+            Assert.Equal(Bob.a, Sid.a)
         Finally
             Main.Close()
         End Try
