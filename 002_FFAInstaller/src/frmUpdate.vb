@@ -104,6 +104,7 @@ End Select
     End Sub
 
     Private Sub cmdnext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdnext.Click
+        On Error GoTo Errore
         Dim sVersione As String = ""
 
         Progress.Value = 0
@@ -185,6 +186,7 @@ End Select
         Progress.Value = 0
         MsgBox(Languages.Installer.Update.Messages.Msgs.Completed(Lang), MsgBoxStyle.Information)
 Exit Sub
+Errore:
 Select Case MsgError.MsgError.MsgError(Me, Err)
     Case 0 'Riprova
         Resume Next

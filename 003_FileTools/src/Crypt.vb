@@ -133,7 +133,7 @@ Public Class Crypt
             MsgBox(Languages.FilesAndFoldersAccess.Crypt.Messages.NotCryptable(FileTools.frmmain.LangID))
             Return Text
         End If
-        For i As Integer = 0 To Text.Length - 1
+        For i As Integer = 0 To Len(Text) - 1
             Encrypted += Root(Parabola(StrightLine(AscW(Text(i))))) & "|"
         Next
         Return Encrypted

@@ -98,6 +98,15 @@ Partial Public Class frmmain
         Dim PWD As String
         Dim LoadList, SaveList, AddItems, RemoveItems, SeeACL, EditACL, AutoLogIn, LoadUser, SaveUser, ChangeOther, RAS, SeeWinUsers, ChangeWinUser, SidManager, PrintList, PrintACL, ChangeSettings As Boolean
         Dim Level As Decimal
+        ''' <summary>The user in an older record: the fields that it holds.</summary>
+        Public Shared Narrowing Operator CType(ByVal User As User2_0) As User1_0
+            Return New User1_0 With {.Name = User.Name, .PWD = User.PWD, .LoadList = User.LoadList, .SaveList = User.SaveList, .AddItems = User.AddItems, .RemoveItems = User.RemoveItems,
+                                     .SeeACL = User.SeeACL, .EditACL = User.EditACL, .AutoLogIn = User.AutoLogIn, .LoadUser = User.LoadUser, .SaveUser = User.SaveUser, .ChangeOther = User.ChangeOther}
+        End Operator
+        Public Shared Narrowing Operator CType(ByVal User As User2_0) As User1_1
+            Return New User1_1 With {.Name = User.Name, .PWD = User.PWD, .LoadList = User.LoadList, .SaveList = User.SaveList, .AddItems = User.AddItems, .RemoveItems = User.RemoveItems,
+                                     .SeeACL = User.SeeACL, .EditACL = User.EditACL, .AutoLogIn = User.AutoLogIn, .LoadUser = User.LoadUser, .SaveUser = User.SaveUser, .ChangeOther = User.ChangeOther}
+        End Operator
     End Structure
     ''' <summary>A file or folder of a list.</summary>
     Public Structure Item1_0

@@ -69,7 +69,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
-                                TempAdder = f.Users(0)
+                                TempAdder = CType(f.Users(0), User1_0)
                                 For z = 0 To f.Users.GetUpperBound(0)
                                     If file.Files(i).Adder.Name = f.Users(z).Name Then
                                         problems = False
@@ -89,7 +89,7 @@ Partial Public Class frmmain
                                     FileClose(1)
                                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.Correct(LangID), Messages.MessageTypes.Info)
                                 Case MsgBoxResult.Cancel
-                                    Exit Sub
+                                    GoTo Finished
                             End Select
                         End If
                         Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
@@ -146,7 +146,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
-                                TempAdder = f.Users(0)
+                                TempAdder = CType(f.Users(0), User1_0)
                                 For z = 0 To f.Users.GetUpperBound(0)
                                     If file.Folders(i).Adder.Name = f.Users(z).Name Then
                                         problems = False
@@ -166,7 +166,7 @@ Partial Public Class frmmain
                                     FileClose(1)
                                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.Correct(LangID), Messages.MessageTypes.Info)
                                 Case MsgBoxResult.Cancel
-                                    Exit Sub
+                                    GoTo Finished
                             End Select
                         End If
                         Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
@@ -229,7 +229,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
-                                TempAdder = f.Users(0)
+                                TempAdder = CType(f.Users(0), User1_1)
                                 For z = 0 To f.Users.GetUpperBound(0)
                                     If file.Files(i).Adder.Name = f.Users(z).Name Then
                                         problems = False
@@ -249,7 +249,7 @@ Partial Public Class frmmain
                                     FileClose(1)
                                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.Correct(LangID), Messages.MessageTypes.Info)
                                 Case MsgBoxResult.Cancel
-                                    Exit Sub
+                                    GoTo Finished
                             End Select
                         End If
                         Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
@@ -306,7 +306,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
-                                TempAdder = f.Users(0)
+                                TempAdder = CType(f.Users(0), User1_1)
                                 For z = 0 To f.Users.GetUpperBound(0)
                                     If file.Folders(i).Adder.Name = f.Users(z).Name Then
                                         problems = False
@@ -326,7 +326,7 @@ Partial Public Class frmmain
                                     FileClose(1)
                                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.Correct(LangID), Messages.MessageTypes.Info)
                                 Case MsgBoxResult.Cancel
-                                    Exit Sub
+                                    GoTo Finished
                             End Select
                         End If
                         Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
@@ -389,7 +389,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
-                                TempAdder = f.Users(0)
+                                TempAdder = CType(f.Users(0), User1_1)
                                 For z = 0 To f.Users.GetUpperBound(0)
                                     If file.Files(i).Adder.Name = f.Users(z).Name Then
                                         problems = False
@@ -409,7 +409,7 @@ Partial Public Class frmmain
                                     FileClose(1)
                                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.Correct(LangID), Messages.MessageTypes.Info)
                                 Case MsgBoxResult.Cancel
-                                    Exit Sub
+                                    GoTo Finished
                             End Select
                         End If
                         Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
@@ -466,7 +466,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
-                                TempAdder = f.Users(0)
+                                TempAdder = CType(f.Users(0), User1_1)
                                 For z = 0 To f.Users.GetUpperBound(0)
                                     If file.Folders(i).Adder.Name = f.Users(z).Name Then
                                         problems = False
@@ -486,7 +486,7 @@ Partial Public Class frmmain
                                     FileClose(1)
                                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.Correct(LangID), Messages.MessageTypes.Info)
                                 Case MsgBoxResult.Cancel
-                                    Exit Sub
+                                    GoTo Finished
                             End Select
                         End If
                         Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
@@ -569,7 +569,7 @@ Partial Public Class frmmain
                                     FileClose(1)
                                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.Correct(LangID), Messages.MessageTypes.Info)
                                 Case MsgBoxResult.Cancel
-                                    Exit Sub
+                                    GoTo Finished
                             End Select
                         End If
                         Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
@@ -646,7 +646,7 @@ Partial Public Class frmmain
                                     FileClose(1)
                                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.Correct(LangID), Messages.MessageTypes.Info)
                                 Case MsgBoxResult.Cancel
-                                    Exit Sub
+                                    GoTo Finished
                             End Select
                         End If
                         Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
@@ -864,7 +864,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
-                                TempAdder = f.Users(0)
+                                TempAdder = CType(f.Users(0), User1_0)
                                 For z = 0 To f.Users.GetUpperBound(0)
                                     If file.List.Files(i).Adder.Name = f.Users(z).Name Then
                                         problems = False
@@ -884,7 +884,7 @@ Partial Public Class frmmain
                                     FileClose(1)
                                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.Correct(LangID), Messages.MessageTypes.Info)
                                 Case MsgBoxResult.Cancel
-                                    Exit Sub
+                                    GoTo Finished
                             End Select
                         End If
                         Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
@@ -941,7 +941,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
-                                TempAdder = f.Users(0)
+                                TempAdder = CType(f.Users(0), User1_0)
                                 For z = 0 To f.Users.GetUpperBound(0)
                                     If file.List.Folders(i).Adder.Name = f.Users(z).Name Then
                                         problems = False
@@ -961,7 +961,7 @@ Partial Public Class frmmain
                                     FileClose(1)
                                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.Correct(LangID), Messages.MessageTypes.Info)
                                 Case MsgBoxResult.Cancel
-                                    Exit Sub
+                                    GoTo Finished
                             End Select
                         End If
                         Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
@@ -1025,7 +1025,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
-                                TempAdder = f.Users(0)
+                                TempAdder = CType(f.Users(0), User1_1)
                                 For z = 0 To f.Users.GetUpperBound(0)
                                     If file.List.Files(i).Adder.Name = f.Users(z).Name Then
                                         problems = False
@@ -1045,7 +1045,7 @@ Partial Public Class frmmain
                                     FileClose(1)
                                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.Correct(LangID), Messages.MessageTypes.Info)
                                 Case MsgBoxResult.Cancel
-                                    Exit Sub
+                                    GoTo Finished
                             End Select
                         End If
                         Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
@@ -1102,7 +1102,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
-                                TempAdder = f.Users(0)
+                                TempAdder = CType(f.Users(0), User1_1)
                                 For z = 0 To f.Users.GetUpperBound(0)
                                     If file.List.Folders(i).Adder.Name = f.Users(z).Name Then
                                         problems = False
@@ -1122,7 +1122,7 @@ Partial Public Class frmmain
                                     FileClose(1)
                                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.Correct(LangID), Messages.MessageTypes.Info)
                                 Case MsgBoxResult.Cancel
-                                    Exit Sub
+                                    GoTo Finished
                             End Select
                         End If
                         Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
@@ -1186,7 +1186,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
-                                TempAdder = f.Users(0)
+                                TempAdder = CType(f.Users(0), User1_1)
                                 For z = 0 To f.Users.GetUpperBound(0)
                                     If file.List.Files(i).Adder.Name = f.Users(z).Name Then
                                         problems = False
@@ -1206,7 +1206,7 @@ Partial Public Class frmmain
                                     FileClose(1)
                                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.Correct(LangID), Messages.MessageTypes.Info)
                                 Case MsgBoxResult.Cancel
-                                    Exit Sub
+                                    GoTo Finished
                             End Select
                         End If
                         Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
@@ -1263,7 +1263,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
-                                TempAdder = f.Users(0)
+                                TempAdder = CType(f.Users(0), User1_1)
                                 For z = 0 To f.Users.GetUpperBound(0)
                                     If file.List.Folders(i).Adder.Name = f.Users(z).Name Then
                                         problems = False
@@ -1283,7 +1283,7 @@ Partial Public Class frmmain
                                     FileClose(1)
                                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.Correct(LangID), Messages.MessageTypes.Info)
                                 Case MsgBoxResult.Cancel
-                                    Exit Sub
+                                    GoTo Finished
                             End Select
                         End If
                         Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
@@ -1369,7 +1369,7 @@ Partial Public Class frmmain
                                     FileClose(1)
                                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.Correct(LangID), Messages.MessageTypes.Info)
                                 Case MsgBoxResult.Cancel
-                                    Exit Sub
+                                    GoTo Finished
                             End Select
                         End If
                         Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
@@ -1446,7 +1446,7 @@ Partial Public Class frmmain
                                     FileClose(1)
                                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.Correct(LangID), Messages.MessageTypes.Info)
                                 Case MsgBoxResult.Cancel
-                                    Exit Sub
+                                    GoTo Finished
                             End Select
                         End If
                         Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
@@ -1533,6 +1533,7 @@ Partial Public Class frmmain
                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Errors.NotFFAFile(LangID), Messages.MessageTypes.Error)
             End Select
         End If
+Finished:
         txtpath.Enabled = True
         cmdbrowse.Enabled = True
         Msg.AddMesage(Languages.FileTools.Main.MsgLog.Messges.Completed(LangID), Messages.MessageTypes.Info)

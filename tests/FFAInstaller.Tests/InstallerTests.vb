@@ -216,6 +216,12 @@ Public Class InstallerTests
     <Fact>
     Public Sub Update_CopiesFilesAgain_RewritesRegistry_AndConvertsOlderDataFiles()
         Install().Close()
+        ' An item whose adder has no password, as Files & Folders Access saves an adder missing from Users.FFA.
+        Dim List As New frminstall.List With {.FileVersion = "2.0", .Folders = {},
+            .Files = {New frminstall.File With {.Name = "a.txt", .Path = Win("a.txt"), .Adder = New frminstall.User With {.Name = "eve"}}}}
+        FileOpen(1, Dir & "/FFA/List.FFA", OpenMode.Binary)
+        FilePut(1, List)
+        FileClose(1)
         MakeOld("Users.FFA", "mnuusers1_0_Click")
         MakeOld("List.FFA", "mnulist1_1_Click")
         IO.File.WriteAllText(Dir & "/FFA/FileTools.exe", "old")
@@ -235,11 +241,22 @@ Public Class InstallerTests
         Assert.Equal({"1", "1"}, {CStr(Key.GetValue("Language")), CStr(Key.GetValue("LogInView"))})
         Key.Close()
         Assert.Equal({"2.0", "Admin", "Admin"}, FirstUser())
-        Dim List As New frminstall.List
+        List = New frminstall.List
         FileOpen(1, Dir & "/FFA/List.FFA", OpenMode.Binary)
         FileGet(1, List)
         FileClose(1)
-        Assert.Equal("2.0", List.FileVersion)
+        Assert.Equal({"2.0", "a.txt", "eve"}, {List.FileVersion, List.Files(0).Name, List.Files(0).Adder.Name})
+    End Sub
+
+    <Fact>
+    Public Sub Update_ShowsTheErrorWindowWhenAStepFails()
+        Install().Close()
+        Dim S As Form = Settings()
+        Check(S, "chkupdate").Checked = True
+        Click(S, "cmdnext")
+        Dim U As Form = Page("frmupdate")
+        Ctl(U, "txtpath").Text = Win("missing")
+        Assert.Equal(1, Answering("Cancel", Sub() Click(U, "cmdnext")))
     End Sub
 
     <Fact>

@@ -164,19 +164,38 @@ Public Class FileToolsTests
         Assert.Contains("The password of the user has not been encrypted", Log())
     End Sub
 
-    <Fact>
-    Public Sub Check_GivesAListItemWhoseAdderIsNotInTheInstalledUsersFileToItsFirstUser()
+    ''' <summary>The installed users file (2.0, as the installer writes it) with Admin alone.</summary>
+    Private Sub WriteAdminAlone()
+        Samples.Put(Path("Users.FFA"), New UsersList2_0 With {.FileVersion = "2.0", .Users = {New User2_0 With {.Name = "Admin"}}})
+    End Sub
+
+    <Theory>
+    <InlineData(FileTypes.List1_0)> <InlineData(FileTypes.List1_1)> <InlineData(FileTypes.List2_0)>
+    Public Sub Check_GivesListItemsWhoseAdderIsNotInTheInstalledUsersFileToItsFirstUser(ByVal Kind As FileTypes)
         Start()
-        Samples.Write(FileTypes.UsersList2_0, Path("Users.FFA"))
-        Dim List As New List2_0 With {.FileVersion = "2.0", .Folders = {},
-            .Files = {New Item2_0 With {.Name = "gone", .Path = Path("gone"), .Adder = New User2_0 With {.Name = "eve"}}}}
-        Samples.Put(Path("List.FFA"), List)
+        WriteAdminAlone()
+        Samples.Write(Kind, Path("List.FFA"))
         Form.txtpath.Text = Path("List.FFA")
         Dim Seen = Dialogs.WithAnswers(Sub() Click("cmdcheck"), Sub(f) Dialogs.Click(f, "Yes"))
-        Assert.Single(Seen)
-        Assert.Equal("Admin", CType(Samples.Get(Path("List.FFA"), List), List2_0).Files(0).Adder.Name)
+        Assert.Equal(2, Seen.Count)
         Assert.Contains("Unable to find the path", Log())
         Assert.Contains("Unable to find the user", Log())
+        Assert.Contains("            Corrected", Log())
+        Info(Path("List.FFA"))
+        Click("cmddetails")
+        Assert.Contains("f0    " & Dir & "\f0    Admin", Log())
+        Assert.Contains("d0    " & Dir & "    Admin", Log())
+    End Sub
+
+    <Fact>
+    Public Sub Check_CancelledLeavesThePathAndBrowseUsable()
+        Start()
+        WriteAdminAlone()
+        Samples.Write(FileTypes.List1_1, Path("List.FFA"))
+        Form.txtpath.Text = Path("List.FFA")
+        Dialogs.WithAnswers(Sub() Click("cmdcheck"), Sub(f) Dialogs.Click(f, "Cancel"))
+        Assert.True(Form.txtpath.Enabled)
+        Assert.True(Control("cmdbrowse").Enabled)
     End Sub
 
     <Fact>
@@ -218,6 +237,8 @@ Public Class FileToolsTests
     <InlineData(FileTypes.List2_0, "mnulist1_0", FileTypes.List1_0)>
     <InlineData(FileTypes.List1_0, "mnulist1_1", FileTypes.List1_1)>
     <InlineData(FileTypes.List2_0, "mnulist1_2", FileTypes.List1_2)>
+    <InlineData(FileTypes.List1_0, "mnulist2_0", FileTypes.List2_0)>
+    <InlineData(FileTypes.List1_1, "mnulist2_0", FileTypes.List2_0)>
     <InlineData(FileTypes.List1_2, "mnulist2_0", FileTypes.List2_0)>
     <InlineData(FileTypes.UsersList1_2, "mnuusers1_0", FileTypes.UsersList1_0)>
     <InlineData(FileTypes.UsersList2_0, "mnuusers1_0", FileTypes.UsersList1_0)>
@@ -264,7 +285,7 @@ Public Class FileToolsTests
         Assert.Equal({"2.0", "Admin", "bob"}, {Users.FileVersion, Crypt(Users.Users(0).PWD, 2, False), Users.LastUser.Name})
         Assert.Equal({0D, 1D}, {Users.Users(0).Level, Users.Users(1).Level})
         Assert.Equal("pw", Crypt(Users.LastUser.PWD, 3, False))
-        Assert.Equal("f0 " & Dir & "\f0 bob pw;d0 " & Dir & " bob pw;", Samples.Describe(Path("2.FFA"), FileTypes.List2_0))
+        Assert.Equal("f0 " & Dir & "\f0 bob pw;d0 " & Dir & " bob ;", Samples.Describe(Path("2.FFA"), FileTypes.List2_0))
     End Sub
 
     <Fact>

@@ -47,12 +47,15 @@ Public Module Samples
         Return Rec(Nested("UsersList" & L), "FileVersion", Version, "Users", A, "LastUser", A.GetValue(1))
     End Function
 
-    ''' <summary>Count files and folders, added by bob, the files standing in Folder.</summary>
+    ''' <summary>
+    ''' Count files and folders, added by bob, the files standing in Folder; the folders' adder has no
+    ''' password, as Files &amp; Folders Access saves an adder that is not in its users file.
+    ''' </summary>
     Private Function List(ByVal L As String, ByVal Version As String, ByVal Count As Integer, ByVal Folder As String) As Object
         Dim Files As Array = Array.CreateInstance(Nested("Item" & L), Count), Folders As Array = Array.CreateInstance(Nested("Item" & L), Count)
         For i As Integer = 0 To Count - 1
             Files.SetValue(Rec(Nested("Item" & L), "Name", "f" & i, "Path", Folder & "\f" & i, "Adder", User(L, "bob", "pw", i)), i)
-            Folders.SetValue(Rec(Nested("Item" & L), "Name", "d" & i, "Path", Folder, "Adder", User(L, "bob", "pw", i)), i)
+            Folders.SetValue(Rec(Nested("Item" & L), "Name", "d" & i, "Path", Folder, "Adder", User(L, "bob", Nothing, i)), i)
         Next
         Return Rec(Nested("List" & L), "FileVersion", Version, "Files", Files, "Folders", Folders)
     End Function
