@@ -5,11 +5,23 @@ Imports FilesAndFolders_Access
 ''' </summary>
 Public Class ListTests
 
-    Private Shared Function SavedFiles(ByVal Main As frmmain) As String()
+    Private Shared Function Saved(ByVal Main As frmmain) As frmmain.List
         Dim List As New frmmain.List
         FileOpen(1, IO.Path.Combine(Main.ProgPath, "List.FFA"), OpenMode.Binary) : FileGet(1, List) : FileClose(1)
-        Return List.Files.Select(Function(f) f.Name).ToArray()
+        Return List
     End Function
+
+    Private Shared Function SavedFiles(ByVal Main As frmmain) As String()
+        Return Saved(Main).Files.Select(Function(f) f.Name).ToArray()
+    End Function
+
+    ''' <summary>Adds a folder to List.FFA, added by the first file's adder, and reloads the list.</summary>
+    Private Shared Sub AddSavedFolder(ByVal Main As frmmain)
+        Dim List As frmmain.List = Saved(Main)
+        List.Folders = {New frmmain.Folder With {.Name = "folder", .Path = List.Files(0).Path & ".dir", .Adder = List.Files(0).Adder}}
+        FileOpen(1, IO.Path.Combine(Main.ProgPath, "List.FFA"), OpenMode.Binary) : FilePut(1, List) : FileClose(1)
+        Ffa.Click(Main, "ReloadListToolStripMenuItem")
+    End Sub
 
     Private Shared Function Rows(ByVal Main As frmmain) As ListView
         Return CType(Ffa.Part(Main, "lstlist"), ListView)
@@ -58,12 +70,7 @@ Public Class ListTests
     Public Sub ChangePath_OnARowAddedAfterTheFoldersSavesTheNewPath()
         Dim Main As frmmain = Ffa.Start(0, Nothing, 1)
         Try
-            Dim List As New frmmain.List
-            Dim Path As String = IO.Path.Combine(Main.ProgPath, "List.FFA")
-            FileOpen(1, Path, OpenMode.Binary) : FileGet(1, List) : FileClose(1)
-            List.Folders = {New frmmain.Folder With {.Name = "folder", .Path = List.Files(0).Path & ".dir", .Adder = List.Files(0).Adder}}
-            FileOpen(1, Path, OpenMode.Binary) : FilePut(1, List) : FileClose(1)
-            Ffa.Click(Main, "ReloadListToolStripMenuItem")
+            AddSavedFolder(Main)
             ' A file added in the session, as Add file shows it where its access list can be read.
             Rows(Main).Items.Add(New ListViewItem({"BIG.FFA", IO.Path.Combine(Main.ProgPath, "BIG.FFA"), "File", "3", "Admin"})).Selected = True
             Dim NewPath As String = IO.Path.Combine(Main.ProgPath, "Users.FFA")
@@ -81,7 +88,7 @@ Public Class ListTests
                                     End If
                                 End Sub)
             Assert.DoesNotContain(Errors, Function(e) e.StartsWith("Error 9:"))
-            FileOpen(1, Path, OpenMode.Binary) : FileGet(1, List) : FileClose(1)
+            Dim List As frmmain.List = Saved(Main)
             Assert.Equal(NewPath, List.Files(1).Path)
             Assert.Equal({"folder"}, List.Folders.Select(Function(f) f.Name).ToArray())
         Finally
@@ -93,15 +100,10 @@ Public Class ListTests
     Public Sub Remove_InItalianKeepsTheFoldersOfTheList()
         Dim Main As frmmain = Ffa.Start(1, Nothing, 2)
         Try
-            Dim List As New frmmain.List
-            Dim Path As String = IO.Path.Combine(Main.ProgPath, "List.FFA")
-            FileOpen(1, Path, OpenMode.Binary) : FileGet(1, List) : FileClose(1)
-            List.Folders = {New frmmain.Folder With {.Name = "folder", .Path = List.Files(0).Path & ".dir", .Adder = List.Files(0).Adder}}
-            FileOpen(1, Path, OpenMode.Binary) : FilePut(1, List) : FileClose(1)
-            Ffa.Click(Main, "ReloadListToolStripMenuItem")
+            AddSavedFolder(Main)
             Rows(Main).Items(0).Selected = True
             Ffa.Click(Main, "RemoveToolStripMenuItem")
-            FileOpen(1, Path, OpenMode.Binary) : FileGet(1, List) : FileClose(1)
+            Dim List As frmmain.List = Saved(Main)
             Assert.Equal({"file1.txt"}, List.Files.Select(Function(f) f.Name).ToArray())
             Assert.Equal({"folder"}, List.Folders.Select(Function(f) f.Name).ToArray())
         Finally
