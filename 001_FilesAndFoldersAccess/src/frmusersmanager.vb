@@ -75,7 +75,7 @@ ErrorHandler:
         On Error GoTo ErrorHandler
 
         txtname.Text = lstdetails.Items(lstusers.SelectedIndex).Text
-        txtpwd.Text = lstdetails.Items(lstusers.SelectedIndex).SubItems(1).Text
+        If lstdetails.Items(lstusers.SelectedIndex).Text = frmmain.LoggedUser.Name Then txtpwd.Text = lstdetails.Items(lstusers.SelectedIndex).SubItems(1).Text Else txtpwd.Text = ""
         chkloadlist.Checked = lstdetails.Items(lstusers.SelectedIndex).SubItems(2).Text
         chksavelist.Checked = lstdetails.Items(lstusers.SelectedIndex).SubItems(3).Text
         chkadditems.Checked = lstdetails.Items(lstusers.SelectedIndex).SubItems(4).Text
@@ -221,6 +221,13 @@ ErrorHandler:
 
 
         If frmmain.LoggedUser.Level > lstdetails.Items(lstusers.SelectedIndex).SubItems(19).Text Then
+            MsgBox(Languages.FilesAndFoldersAccess.UsersManager.Messages.Rights.WrongLevel(frmmain.LangID))
+
+            Exit Sub
+
+        End If
+
+        If txtlevel.Value < frmmain.LoggedUser.Level Then
             MsgBox(Languages.FilesAndFoldersAccess.UsersManager.Messages.Rights.WrongLevel(frmmain.LangID))
 
             Exit Sub
@@ -476,6 +483,7 @@ ErrorHandler:
 
 ErrorHandler:
         frmmain.AddLog(Languages.FilesAndFoldersAccess.MsgLog.General.ErrorOcc(frmmain.LangID))
+        FileClose(1)
 
         Select Case MsgError.MsgError.MsgError(Me, Err)
             Case MsgError.FFAMsgError.Resume

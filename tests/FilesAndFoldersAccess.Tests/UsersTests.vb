@@ -11,7 +11,7 @@ Public Class UsersTests
 
     ''' <summary>
     ''' Opens Users › Manage, runs Action on the manager (its password windows are answered with
-    ''' Password) and closes it.
+    ''' Password, its messages with OK) and closes it.
     ''' </summary>
     Private Shared Sub Manage(ByVal Main As frmmain, ByVal Password As String, ByVal Action As Action(Of Form))
         Dim Answer As Action(Of Form) = Nothing
@@ -27,6 +27,8 @@ Public Class UsersTests
                      ElseIf TypeOf f Is frmusersmanager Then
                          Dialogs.WithAnswers(Sub() Action(f), Answer)
                          Press(f, "cmdclose")
+                     ElseIf TypeName(f) = "MessageBoxForm" Then
+                         Dialogs.Click(f, "OK")
                      End If
                  End Sub
         Dialogs.WithAnswers(Sub() Ffa.Click(Main, "ManageToolStripMenuItem"), Answer)
@@ -105,6 +107,53 @@ Public Class UsersTests
                                    Users.AddRange(CType(Ffa.Part(f, "lstusers"), ListBox).Items.Cast(Of String)())
                                End Sub)
             Assert.Equal({"Admin", "robert"}, Users)
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Edit_RefusesALevelAboveTheUsersOwnAsNewDoes()
+        Dim Main As frmmain = Ffa.Start(0)
+        Try
+            Manage(Main, "pw", Sub(f)
+                                   CType(Ffa.Part(f, "chkLoadUsers"), CheckBox).Checked = True
+                                   CType(Ffa.Part(f, "txtlevel"), NumericUpDown).Value = 2
+                                   AddUser(f, "boss")
+                                   CType(Ffa.Part(f, "txtlevel"), NumericUpDown).Value = 3
+                                   AddUser(f, "bob")
+                               End Sub)
+            LogInAs(Main, "boss", "pw")
+            Dim Level As String = Nothing
+            Manage(Main, "pw", Sub(f)
+                                   CType(Ffa.Part(f, "lstusers"), ListBox).SelectedIndex = 2
+                                   CType(Ffa.Part(f, "txtname"), Control).Text = "bob"
+                                   CType(Ffa.Part(f, "txtpwd"), Control).Text = "pw"
+                                   CType(Ffa.Part(f, "txtlevel"), NumericUpDown).Value = 1
+                                   Press(f, "cmdedit")
+                                   Level = CType(Ffa.Part(f, "lstdetails"), ListView).Items(2).SubItems(19).Text
+                               End Sub)
+            Assert.Equal("3", Level)
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DoubleClick_ShowsThePasswordOfTheUsersOwnAccountOnly()
+        Dim Main As frmmain = Ffa.Start(0)
+        Try
+            Dim Passwords As New List(Of String)
+            Manage(Main, "pw", Sub(f)
+                                   AddUser(f, "bob")
+                                   Dim Users As ListBox = CType(Ffa.Part(f, "lstusers"), ListBox)
+                                   For Each i As Integer In {1, 0}
+                                       Users.SelectedIndex = i
+                                       GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Users, {EventArgs.Empty})
+                                       Passwords.Add(CType(Ffa.Part(f, "txtpwd"), Control).Text)
+                                   Next
+                               End Sub)
+            Assert.Equal({"", "Admin"}, Passwords)
         Finally
             Main.Close()
         End Try
