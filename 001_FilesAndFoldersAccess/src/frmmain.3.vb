@@ -89,6 +89,7 @@ Partial Public Class frmmain
         Exit Sub
 err:
         AddLog(MsgLog.General.ErrorOcc(LangID))
+        FileClose(1)
         Select Case MsgError.MsgError.MsgError(Me, Err)
             Case 0 'Ignora
                 Resume Next
@@ -119,8 +120,11 @@ Start:
 
         RegKey = RegKey.OpenSubKey("shell\open\command")
 
+        If IsNothing(RegKey) = True Then Return ""
 
-        Return Split(RegKey.GetValue(""), """")(1)
+        Dim OpenCommand As String = CStr(RegKey.GetValue("", ""))
+        If OpenCommand.StartsWith("""") Then Return Split(OpenCommand, """")(1)
+        Return Split(OpenCommand, " ")(0)
         Exit Function
 
 err:
@@ -129,7 +133,7 @@ err:
             Case 0 'Ignora
                 Resume Next
             Case 1 'Riprova
-                GoTo Start
+                Resume Start
             Case 2 'Esce
                 DoSaveLog()
                 End
@@ -239,6 +243,7 @@ err:
 
 err:
         AddLog(MsgLog.General.ErrorOcc(LangID))
+        FileClose(1)
         Select Case MsgError.MsgError.MsgError(Me, Err)
             Case 0 'Ignora
                 Resume Next

@@ -150,4 +150,28 @@ Public Class ListTests
             Main.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub OpenItem_FindsTheProgramOfAnUnquotedOpenCommandAndNoneForAClassWithoutOne()
+        Dim Main As frmmain = Ffa.Start(0)
+        Dim Root As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot
+        Try
+            Root.CreateSubKey(".ffatest").SetValue("", "ffatest.file")
+            Root.CreateSubKey("ffatest.file\shell\open\command").SetValue("", "/usr/bin/editor %1")
+            Root.CreateSubKey(".ffanone").SetValue("", "ffanone.file")
+            Root.CreateSubKey("ffanone.file")
+            Dim Programs As New List(Of String)
+            Dim Errors = Dialogs.WithAnswers(Sub()
+                                                 Programs.Add(Main.FindAssociatedProgram(".ffatest"))
+                                                 Programs.Add(Main.FindAssociatedProgram(".ffanone"))
+                                             End Sub, Sub(f) Dialogs.Click(f, "Continue"))
+            Assert.Empty(Errors)
+            Assert.Equal({"/usr/bin/editor", ""}, Programs)
+        Finally
+            For Each Name As String In {".ffatest", "ffatest.file", ".ffanone", "ffanone.file"}
+                Root.DeleteSubKeyTree(Name, False)
+            Next
+            Main.Close()
+        End Try
+    End Sub
 End Class
