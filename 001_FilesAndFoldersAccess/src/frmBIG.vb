@@ -15,8 +15,11 @@ Public Class frmBIG
         ' This must read the same BuiltInGroups layout that cmdsave_Click writes, because a binary
         ' record carries no field names.
         FileOpen(1, frmmain.ProgPath & "\BIG.FFA", OpenMode.Binary)
-        FileGet(1, z)
-        FileClose(1)
+        Try
+            FileGet(1, z)
+        Finally
+            FileClose(1)
+        End Try
 
         ' See if is in a supported version
         If z.FileVersion <> "1.0" Then

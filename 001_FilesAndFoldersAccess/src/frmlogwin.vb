@@ -103,6 +103,7 @@ ErrHandler:    'User defined error handler
             Case MsgError.Response.Ignore
                 Resume Next
             Case MsgError.Response.Retry
+                Resume
             Case MsgError.Response.Quit
                 End
         End Select

@@ -183,6 +183,7 @@ Err:
         Exit Sub
 Err:
         AddLog(Languages.FilesAndFoldersAccess.MsgLog.General.ErrorOcc(LangID))
+        FileClose(1)
         Select Case MsgError.MsgError.MsgError(Me, Err())
             Case MsgError.Resume.Nxt
                 Resume Next

@@ -81,6 +81,7 @@ Public Class frmtemplist
 
 Description:
         frmmain.AddLog(MsgLog.General.ErrorOcc(frmmain.LangID))
+        FileClose(1)
         Select Case MsgError.MsgError.MsgError(Me, Err)
             Case MsgError.MsgError.GetAResult.Resume
                 ' Resume Next carries on with the statement after the one that raised the error.
