@@ -541,7 +541,7 @@ err_Renamed:
             Case MsgErrorResult.Exit_Renamed
                 End
             Case MsgErrorResult.Retry
-
+                Resume
             Case MsgErrorResult.Continue_Renamed
                 Resume Next
         End Select

@@ -214,6 +214,24 @@ Public Class InstallerTests
     End Sub
 
     <Fact>
+    Public Sub Install_RetriesAFailedStep()
+        ' A Languages.dll left in the folder stops its copy; once it is taken away, Retry (the error
+        ' window's second answer) copies it and the install goes on.
+        IO.Directory.CreateDirectory(Dir & "/FFA")
+        IO.File.WriteAllText(Dir & "/FFA/Languages.dll", "old")
+        Dim Errors As Integer
+        Dialogs.WithAnswers(Sub() Install(), Sub(d)
+                                                 If Not d.Modal Then Return
+                                                 Errors += 1
+                                                 IO.File.Delete(Dir & "/FFA/Languages.dll")
+                                                 Dialogs.Click(d, "Cancel")
+                                             End Sub)
+        Assert.Equal(1, Errors)
+        Assert.True(Ctl(Page("frminstall"), "cmdnext").Enabled)
+        Assert.Equal(IO.File.ReadAllBytes(Src & "/Languages.dll"), IO.File.ReadAllBytes(Dir & "/FFA/Languages.dll"))
+    End Sub
+
+    <Fact>
     Public Sub Update_CopiesFilesAgain_RewritesRegistry_AndConvertsOlderDataFiles()
         Install().Close()
         ' An item whose adder has no password, as Files & Folders Access saves an adder missing from Users.FFA.
