@@ -8,6 +8,7 @@ Partial Public Class frmupdate
         Languages.Installer.Update.frmUpdate.InterfaceTexts(Me, Lang)
         If frminstall.AppInstalled = False Then
             MsgBox(Languages.Installer.Update.Messages.Msgs.AppNotInstalled(Lang), MsgBoxStyle.Critical)
+            cmdnext.Enabled = False
             Exit Sub
         End If
         ' A missing settings key makes OpenSubKey return Nothing, so this read fails into the
@@ -110,11 +111,13 @@ End Select
         Progress.Value = 0
         ' The steps below add one each, ten in all, and the bar is reset to 0 once the data files
         ' are converted.
-        Progress.Maximum = 12
+        Progress.Maximum = 10
 
         ' Help is emptied first so files dropped from the new Help don't remain; Help, the data files
         ' and the program files go under txtpath, the installed folder.
-        My.Computer.FileSystem.DeleteDirectory(txtpath.Text & "\Help", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+        If My.Computer.FileSystem.DirectoryExists(txtpath.Text & "\Help") Then
+            My.Computer.FileSystem.DeleteDirectory(txtpath.Text & "\Help", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+        End If
 
         Progress.Value += 1
         My.Computer.FileSystem.CopyDirectory(My.Application.Info.DirectoryPath & "\Help", txtpath.Text & "\Help", True)

@@ -273,7 +273,9 @@ Public Class InstallerTests
         Check(S, "chkupdate").Checked = True
         Click(S, "cmdnext")
         Dim U As Form = Page("frmupdate")
-        Ctl(U, "txtpath").Text = Win("missing")
+        ' A file where the program's folder should be: Help cannot be copied into it.
+        IO.File.WriteAllText(Dir & "/file", "")
+        Ctl(U, "txtpath").Text = Win("file")
         Assert.Equal(1, Answering("Cancel", Sub() Click(U, "cmdnext")))
     End Sub
 
