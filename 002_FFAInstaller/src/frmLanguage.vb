@@ -16,8 +16,10 @@ Public Class frmLanguage
 
             Dim col As Color = Color.FromArgb(255 - i, 255 - i, 255)
 
-            x.DrawLine(New Pen(col), i, 48, 500 - i, 48)
-            x.DrawLine(New Pen(col), i, 47, 500 - i, 47)
+            Using P As New Pen(col)
+                x.DrawLine(P, i, 48, 500 - i, 48)
+                x.DrawLine(P, i, 47, 500 - i, 47)
+            End Using
 
         Next
 
@@ -25,11 +27,13 @@ Public Class frmLanguage
 
             Dim col As Color = Color.FromArgb(255 - i, 255 - i, 255)
 
-            x.DrawLine(New Pen(col), i, 343, 500 - i, 343)
-            x.DrawLine(New Pen(col), i, 342, 500 - i, 342)
-
+            Using P As New Pen(col)
+                x.DrawLine(P, i, 343, 500 - i, 343)
+                x.DrawLine(P, i, 342, 500 - i, 342)
+            End Using
 
         Next
+        x.Dispose()
     End Sub
 
     Private Sub cmdclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdclose.Click

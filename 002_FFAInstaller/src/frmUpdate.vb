@@ -47,15 +47,20 @@ End Select
         For i = 0 To 255
             Dim colore As Color = Color.FromArgb(255 - i, 255 - i, 255)
             'Riga orizzontale
-            objGraphic.DrawLine(New Pen(colore), i, 48, 500 - i, 48) 'Disegna prima riga
-            objGraphic.DrawLine(New Pen(colore), i, 47, 500 - i, 47) 'Disegna seconda riga
+            Using P As New Pen(colore)
+                objGraphic.DrawLine(P, i, 48, 500 - i, 48) 'Disegna prima riga
+                objGraphic.DrawLine(P, i, 47, 500 - i, 47) 'Disegna seconda riga
+            End Using
         Next
 
         For i = 0 To 255
             Dim colore As Color = Color.FromArgb(255 - i, 255 - i, 255)
-            objGraphic.DrawLine(New Pen(colore), i, 343, 500 - i, 343) 'Disegna prima riga
-            objGraphic.DrawLine(New Pen(colore), i, 342, 500 - i, 342) 'Disegna seconda riga
+            Using P As New Pen(colore)
+                objGraphic.DrawLine(P, i, 343, 500 - i, 343) 'Disegna prima riga
+                objGraphic.DrawLine(P, i, 342, 500 - i, 342) 'Disegna seconda riga
+            End Using
         Next
+        objGraphic.Dispose()
         Exit Sub
 err:
         Select Case MsgError.MsgError.MsgError(Me, Err)

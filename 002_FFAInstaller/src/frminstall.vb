@@ -25,6 +25,7 @@ Public Class frminstall
             AppInstalled = False
         Else
             AppInstalled = True
+            regkey.Close()
         End If
 
     End Function
@@ -41,8 +42,10 @@ Public Class frminstall
         ' is (0,0,255) from x 255 to x 245.
         While i < 256
             Dim c As Color = Color.FromArgb(255 - i, 255 - i, 255)
-            g.DrawLine(New Pen(c), i, 48, 500 - i, 48)
-            g.DrawLine(New Pen(c), i, 47, 500 - i, 47)
+            Using P As New Pen(c)
+                g.DrawLine(P, i, 48, 500 - i, 48)
+                g.DrawLine(P, i, 47, 500 - i, 47)
+            End Using
             i = i + 1
         End While
 
@@ -52,11 +55,13 @@ Public Class frminstall
         ' Same band again at rows 342–343.
         While i < 256
             Dim c As Color = Color.FromArgb(255 - i, 255 - i, 255)
-            g.DrawLine(New Pen(c), i, 343, 500 - i, 343)
-            g.DrawLine(New Pen(c), i, 342, 500 - i, 342)
+            Using P As New Pen(c)
+                g.DrawLine(P, i, 343, 500 - i, 343)
+                g.DrawLine(P, i, 342, 500 - i, 342)
+            End Using
             i = i + 1
         End While
-
+        g.Dispose()
 
         Exit Sub
 err_Renamed:

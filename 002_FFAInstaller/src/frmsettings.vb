@@ -44,17 +44,22 @@ Err_:
             Col = Color.FromArgb(255 - i, 255 - i, 255)
 
             ' Two adjacent rows make a band 2 px thick.
-            graphicsObj.DrawLine(New Pen(Col), i, 48, 500 - i, 48)
-            graphicsObj.DrawLine(New Pen(Col), i, 47, 500 - i, 47)
+            Using P As New Pen(Col)
+                graphicsObj.DrawLine(P, i, 48, 500 - i, 48)
+                graphicsObj.DrawLine(P, i, 47, 500 - i, 47)
+            End Using
         Next
 
         For i = 0 To 255
             Col = Color.FromArgb(255 - i, 255 - i, 255)
 
             ' The bottom band sits just above the buttons at y=346.
-            graphicsObj.DrawLine(New Pen(Col), i, 343, 500 - i, 343)
-            graphicsObj.DrawLine(New Pen(Col), i, 342, 500 - i, 342)
+            Using P As New Pen(Col)
+                graphicsObj.DrawLine(P, i, 343, 500 - i, 343)
+                graphicsObj.DrawLine(P, i, 342, 500 - i, 342)
+            End Using
         Next
+        graphicsObj.Dispose()
 
         Exit Sub
 Err_:
