@@ -104,7 +104,7 @@ Public Class Crypt
             Decrypt = Text
         Else
             For i = 0 To Arr.GetUpperBound(0) - 1
-                Decrypted = Decrypted & Chr(StrightLine2(Parabola2(Power(CDbl(Arr(i))))))
+                Decrypted = Decrypted & ChrW(StrightLine2(Parabola2(Power(CDbl(Arr(i))))))
             Next
             Decrypt = Decrypted
         End If
