@@ -167,6 +167,7 @@ Public Module frmMain
                 ' ShowDialog(Owner) is modal, so the call returns only after the about window
                 ' closes.
                 frmabout.ShowDialog(Owner)
+                frmabout.Dispose()
             Case 1
                 Dim frmabout As New Global.Languages.FilesAndFoldersAccess.AboutIta.frmAboutIta
                 With frmabout
@@ -177,6 +178,7 @@ Public Module frmMain
                     .txtdescription.Text = "Usa questo programma per cambiare la Lista Controllo Accessi (ACL) di file e cartelle."
                 End With
                 frmabout.ShowDialog(Owner)
+                frmabout.Dispose()
             Case Else
                 Dim frmabout As New Global.Languages.FilesAndFoldersAccess.AboutEng.frmAboutEng
                 With frmabout
@@ -185,6 +187,7 @@ Public Module frmMain
                     .txtdescription.Text = Infos.Description
                 End With
                 frmabout.ShowDialog(Owner)
+                frmabout.Dispose()
         End Select
     End Sub
     ''' <summary>

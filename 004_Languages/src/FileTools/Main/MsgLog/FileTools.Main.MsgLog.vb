@@ -15,7 +15,7 @@ Public Module Messges
             Case 1
                 Return "Un file è stato selezionato"
             Case Else
-                Return "Terminated"
+                Return "A file has been selected"
         End Select
     End Function
 
@@ -135,7 +135,7 @@ Public Module Messges
             Case 1
                 Return "    Il file contine informazioni di utenti: "
             Case Else
-                Return "    The last user is: "
+                Return "    The file contains the data of users: "
         End Select
     End Function
 

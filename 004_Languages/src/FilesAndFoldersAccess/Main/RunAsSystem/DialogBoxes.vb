@@ -19,7 +19,7 @@ Public Module DialogBoxes
             Case 1 : Return "Nota:" & vbCrLf & "Questo processo richiede il riavvio dell'applicazione." & vbCrLf & "Questo comando riavvia automaticamente l'applicazione ma gli serve tempo (max 60 secondi)." & "Asspetta che il programma parta! Quando il programma sarà partito vedrai apparire una finestra nera e poi la finestra principale."
             ' Case Else builds its own text and does not reuse Case 0, so an edit to the English
             ' note must be repeated here.
-            Case Else : Return "Note:" & vbCrLf & "This process requires the reboot of the application." & vbCrLf & "This command will automatically reboot the application but it needs time (max 60 seconds)." & "Wait for the program to start! When the program strarts you will see a black window appears" & "and then the main window." '0
+            Case Else : Return "Note:" & vbCrLf & "This process requires the reboot of the application." & vbCrLf & "This command will automatically reboot the application but it needs time (max 60 seconds)." & "Wait for the program to start! When the program strarts you will see a black window appears " & "and then the main window." '0
         End Select
     End Function
 #End Region
