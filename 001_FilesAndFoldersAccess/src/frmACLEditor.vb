@@ -9,7 +9,7 @@ Public Class frmACLEditor
 
     ''' <summary>
     ''' Filled only on load and import. Add, edit and delete change the list view and the security
-    ''' object but not this array, which export and the USERSID lookup read.
+    ''' object but not this array, so export and the USERSID lookup read the list view's rows.
     ''' </summary>
     Public RulesList() As System.Security.AccessControl.FileSystemAccessRule
     Public Rule As System.Security.AccessControl.FileSystemAccessRule
@@ -221,7 +221,7 @@ err_:   frmMain.AddLog(MsgLog.General.ErrorOcc(frmMain.LangID))
         'nessuna regola selezionata?
         If lstrules.SelectedItems.Count = 0 Then MsgBox(Main.Messages.DialogBoxes.NoItemSelected(frmMain.LangID)) : Exit Sub
         'vecchia regola
-        Dim OldRule As New System.Security.AccessControl.FileSystemAccessRule(frmMain.UserID, CInt(lstrules.SelectedItems(0).SubItems(2).Text), [Enum].Parse(TR.AccessControlType.GetType, lstrules.SelectedItems(0).SubItems(1).Text)) 'preleva la regola selezionata e la trasforma in regola (mentre la vecchia è ancora presente)
+        Dim OldRule As New System.Security.AccessControl.FileSystemAccessRule(New Security.Principal.SecurityIdentifier(SDDLName(lstrules.SelectedItems(0).SubItems(3).Text)), CInt(lstrules.SelectedItems(0).SubItems(2).Text), [Enum].Parse(TR.AccessControlType.GetType, lstrules.SelectedItems(0).SubItems(1).Text)) 'preleva la regola selezionata e la trasforma in regola (mentre la vecchia è ancora presente)
         'finestra modifica regola
         frmnewrule.ShowDialog()
         'modifica annullata?
@@ -306,12 +306,9 @@ err_:   frmMain.AddLog(MsgLog.General.ErrorOcc(frmMain.LangID))
         ' the buffer is cleared one second after the last key.
         CommandText = CommandText & e.KeyCode.ToString
         If CommandText = "USERSID" Then
-            ' The row index is used to look up RulesList, so this shows the right SID only while
-            ' the rows are still in load or import order. Edit moves its row to the end, and add
-            ' appends rows that are not in the array.
-            frmMain.AddLog(MsgLog.ACLEditor.UserSID(frmMain.LangID) & " [" & RulesList(lstrules.SelectedItems(0).Index).IdentityReference.Value & "]")
-            MsgBox(ACLEditor.Messages.Rules.UserSid(frmMain.LangID) & vbNewLine & RulesList(lstrules.SelectedItems(0).Index).IdentityReference.Value)
-            My.Computer.Clipboard.SetText(RulesList(lstrules.SelectedItems(0).Index).IdentityReference.Value)
+            frmMain.AddLog(MsgLog.ACLEditor.UserSID(frmMain.LangID) & " [" & SDDLName(lstrules.SelectedItems(0).SubItems(3).Text) & "]")
+            MsgBox(ACLEditor.Messages.Rules.UserSid(frmMain.LangID) & vbNewLine & SDDLName(lstrules.SelectedItems(0).SubItems(3).Text))
+            My.Computer.Clipboard.SetText(SDDLName(lstrules.SelectedItems(0).SubItems(3).Text))
         End If
         'timer
         tmrerase.Enabled = False
@@ -363,7 +360,7 @@ err_:   frmMain.AddLog(MsgLog.General.ErrorOcc(frmMain.LangID))
         ReDim RulesList(acl.RulesList.GetUpperBound(0))
         For i = 0 To acl.RulesList.GetUpperBound(0)
             ' User must be SID text, because it feeds the SecurityIdentifier constructor. Export
-            ' writes IdentityReference.Value for this.
+            ' writes each row's user through SDDLName for this.
             Dim r As New Security.AccessControl.FileSystemAccessRule(New Security.Principal.SecurityIdentifier(acl.RulesList(i).User), acl.RulesList(i).EventId, acl.RulesList(i).Type)
             RulesList(i) = r
             If frmMain.lstlist.SelectedItems(0).SubItems(2).Text = Main.Messages.List.File(frmMain.LangID) Then
@@ -397,6 +394,7 @@ err_:   frmMain.AddLog(MsgLog.General.ErrorOcc(frmMain.LangID))
             Case 0 'ok
                 Resume Next
             Case 1
+                FileClose(1)
             Case 2 'esci
                 frmMain.DoSaveLog()
                 End
@@ -411,11 +409,11 @@ err_:   frmMain.AddLog(MsgLog.General.ErrorOcc(frmMain.LangID))
         Dim acl As New ElementACL
         acl.FileVersion = ACLFileVer
         'scrivi acl
-        ReDim acl.RulesList(RulesList.GetUpperBound(0))
-            For i = 0 To RulesList.GetUpperBound(0)
-                acl.RulesList(i).EventId = RulesList(i).FileSystemRights 'imposta id evento
-                acl.RulesList(i).Type = RulesList(i).AccessControlType 'imposta tipo di tipo di accesso
-                acl.RulesList(i).User = RulesList(i).IdentityReference.Value 'imposta utente
+        ReDim acl.RulesList(lstrules.Items.Count - 1)
+            For i = 0 To lstrules.Items.Count - 1
+                acl.RulesList(i).EventId = CInt(lstrules.Items(i).SubItems(2).Text) 'imposta id evento
+                acl.RulesList(i).Type = [Enum].Parse(TR.AccessControlType.GetType, lstrules.Items(i).SubItems(1).Text) 'imposta tipo di tipo di accesso
+                acl.RulesList(i).User = SDDLName(lstrules.Items(i).SubItems(3).Text) 'imposta utente
             Next
         'titolo
         Save.Title = ACLEditor.Messages.DialogBoxes.SaveTitle(frmMain.LangID)

@@ -23,6 +23,8 @@ Public Class frmnewrule
         Languages.FilesAndFoldersAccess.NewRule.frmnewrule.InterfaceTexts(Me, frmmain.LangID)
         Dim tr As New FileSystemAccessRule(frmmain.UserID, FileSystemRights.Write, AccessControlType.Allow)  'Used to the list of all possible events
         chkeveryone.Checked = False
+        ' Only Save makes a rule: a window closed otherwise leaves it cancelled.
+        frmACLEditor.Canceled = True
         cmbevent.Items.Clear()
         ' The list comes from the FileSystemRights enum names, so each entry parses back with
         ' Enum.Parse.
@@ -52,14 +54,14 @@ Err:    Select Case MsgError.MsgError.MsgError(Me, Err)
             End If
         End If
         ' The rule takes frmmain.UserID when it is built, so the shared user is swapped in and
-        ' restored afterwards.
+        ' restored afterwards, or by the error handler when it leaves the routine.
         If chkeveryone.Checked = True Then
             OldUser = frmmain.UserID
             frmmain.UserID = frmmain.Everyone
         End If
         Dim R As New FileSystemAccessRule(frmmain.UserID, System.Enum.Parse(TempR.FileSystemRights.GetType, cmbevent.SelectedItem.ToString), System.Enum.Parse(TempR.AccessControlType.GetType, cmbtype.Text))
         frmACLEditor.Rule = R
-        frmACLEditor.Canceled = False
+        frmACLEditor.Canceled = IsNothing(R)
         frmsidmanager.MainRule = R
         If chkeveryone.Checked = True Then
             frmmain.UserID = OldUser
@@ -70,6 +72,7 @@ Err:    Select Case MsgError.MsgError.MsgError(Me, Err)
             Case Is = 0
                 Resume Next
             Case Is = 1
+                If frmmain.UserID Is frmmain.Everyone Then frmmain.UserID = OldUser
                 Exit Sub
             Case Is = 2
                 End

@@ -189,6 +189,99 @@ Public Class JobTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Opens the access editor on a file row as Change access does and runs Action on it once loaded;
+    ''' Mono's errors on reading the access list are answered with Continue (later ones by Action).
+    ''' </summary>
+    Private Shared Sub InEditor(ByVal Main As frmmain, ByVal Action As Action(Of Form))
+        CType(Ffa.Part(Main, "lstlist"), ListView).Items.Add(New ListViewItem({"BIG.FFA", IO.Path.Combine(Main.ProgPath, "BIG.FFA"), "File", "3", "Admin"})).Selected = True
+        Dim Loaded As Boolean = False
+        Dialogs.WithAnswers(Sub() Ffa.Click(Main, "ChangeAccessToolStripMenuItem"),
+                            Sub(f)
+                                If TypeName(f) = "MsgError" AndAlso Not Loaded Then Dialogs.Click(f, "Continue")
+                                If TypeOf f Is frmACLEditor Then Ffa.AfterLoad(f, Sub()
+                                                                                      Loaded = True
+                                                                                      Action(f)
+                                                                                      Dialogs.Click(f, "Cancel")
+                                                                                  End Sub)
+                            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Clicks Add rule of the editor: the new-rule window goes to Answer, Mono's errors to Continue.
+    ''' </summary>
+    Private Shared Sub AddRule(ByVal Editor As Form, ByVal Answer As Action(Of Form))
+        Dialogs.WithAnswers(Sub() CType(Ffa.Part(Editor, "cmdadd"), Button).PerformClick(),
+                            Sub(f) If TypeName(f) = "MsgError" Then Dialogs.Click(f, "Continue") Else Answer(f))
+    End Sub
+
+    Private Shared Sub SaveRule(ByVal Form As Form, ByVal [Event] As String, ByVal Type As String)
+        CType(Ffa.Part(Form, "cmbevent"), ComboBox).SelectedItem = [Event]
+        CType(Ffa.Part(Form, "cmbtype"), ComboBox).SelectedItem = Type
+        CType(Ffa.Part(Form, "cmdsave"), Button).PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub Export_WritesTheRulesTheEditorShows()
+        Dim Main As frmmain = Ffa.Start(0)
+        Try
+            ' The access list as the editor reads it on Windows: a rule for Everyone.
+            Main.FileAcc = New Security.AccessControl.FileSecurity
+            Main.FileAcc.AddAccessRule(New Security.AccessControl.FileSystemAccessRule(Main.Everyone, Security.AccessControl.FileSystemRights.Read, Security.AccessControl.AccessControlType.Allow))
+            Dim Path As String = IO.Path.Combine(Main.ProgPath, "BIG.acl")
+            Dim Rows As New List(Of String)
+            InEditor(Main, Sub(f)
+                               AddRule(f, Sub(r) SaveRule(r, "Modify", "Allow"))
+                               Dialogs.WithAnswers(Sub() CType(Ffa.Part(f, "cmdexport"), Button).PerformClick(), Sub(o) Ffa.ChooseFile(o, Path))
+                               Dialogs.WithAnswers(Sub() CType(Ffa.Part(f, "cmdimport"), Button).PerformClick(), Sub(o) Ffa.ChooseFile(o, Path))
+                               Rows.AddRange(CType(Ffa.Part(f, "lstrules"), ListView).Items.Cast(Of ListViewItem)().Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(c) c.Text))))
+                           End Sub)
+            Assert.Equal({"Read|Allow|131209|Everyone", "Modify|Allow|197055|NT AUTHORITY\SYSTEM"}, Rows)
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NewRule_ForEveryoneThatFailsLeavesTheUserAsItWas()
+        Dim Main As frmmain = Ffa.Start(0)
+        Try
+            InEditor(Main, Sub(f) AddRule(f, Sub(r)
+                                                  CType(Ffa.Part(r, "chkeveryone"), CheckBox).Checked = True
+                                                  CType(Ffa.Part(r, "cmbevent"), ComboBox).SelectedItem = "Modify"
+                                                  ' With no type chosen, its error is passed over once (and the
+                                                  ' warning answered), then cancelled.
+                                                  Dim Errors As Integer = 0
+                                                  Dialogs.WithAnswers(Sub() CType(Ffa.Part(r, "cmdsave"), Button).PerformClick(),
+                                                                      Sub(o)
+                                                                          If TypeName(o) <> "MsgError" Then Dialogs.Click(o, "Yes") : Return
+                                                                          Errors += 1
+                                                                          Dialogs.Click(o, If(Errors = 1, "Continue", "Cancel"))
+                                                                      End Sub)
+                                                  Dialogs.Click(r, "Close")
+                                              End Sub))
+            Assert.Equal("S-1-5-18", Main.UserID.Value)
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NewRule_ClosedByItsWindowAddsNoRule()
+        Dim Main As frmmain = Ffa.Start(0)
+        Try
+            Dim Rows As Integer = 0
+            InEditor(Main, Sub(f)
+                               AddRule(f, Sub(r) SaveRule(r, "Modify", "Allow"))
+                               AddRule(f, Sub(r) r.Close())
+                               Rows = CType(Ffa.Part(f, "lstrules"), ListView).Items.Count
+                           End Sub)
+            Assert.Equal(1, Rows)
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub PrintACL_PrintsEveryRuleOfTheEditorOnAsManyPagesAsNeeded()
         Dim Main As frmmain = Ffa.Start(0)
