@@ -223,7 +223,7 @@ Err:
         Dim NewID As New Security.Principal.SecurityIdentifier(bytes, 0)
         frmmain.UserID = NewID
 
-        frmmain.AddLog(MsgLog.WinUsers.UserChanged(frmmain.LangID) & New Security.Principal.NTAccount(NewID.Value).Value)
+        frmmain.AddLog(MsgLog.WinUsers.UserChanged(frmmain.LangID) & frmACLEditor.SIDName(NewID))
 
         ' The dialog closes only after UserID has been replaced.
         Me.Close()
@@ -267,6 +267,7 @@ Err:
             Case MsgError.Ignore
                 Resume Next
             Case MsgError.IgnoreAll
+                FileClose(1)
                 Exit Sub
             Case MsgError.Quit
                 frmMain.DoSaveLog()

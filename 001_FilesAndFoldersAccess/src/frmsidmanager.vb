@@ -188,6 +188,7 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
             Case 0 'Continuar
                 Resume Next
             Case 1 'Reintentar
+                FileClose(1)
             Case 2
                 End
         End Select
@@ -265,12 +266,13 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
 
     Private Sub EditToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditToolStripMenuItem.Click
         On Error GoTo L
-        If IsNothing(TreeLibrary.SelectedNode) Then Exit Sub
+        If IsNothing(TreeLibrary.SelectedNode) OrElse (TreeLibrary.SelectedNode.Level = 0) Then Exit Sub
 
         Dim PCTemp As PC
-        ' The selected node's Index is taken as the PC index. This holds for nodes directly under
-        ' the root.
-        PCTemp = LibFile.PCs(TreeLibrary.SelectedNode.Index)
+        ' The PC index is the index of the PC node under the root: the selected node's own, or its
+        ' parent's when a user node is selected.
+        Dim PCIndex As Integer = If(TreeLibrary.SelectedNode.Level = 2, TreeLibrary.SelectedNode.Parent.Index, TreeLibrary.SelectedNode.Index)
+        PCTemp = LibFile.PCs(PCIndex)
 
         frmPCdata.txtname.Text = PCTemp.Name
         frmPCdata.txtdesc.Text = PCTemp.Description
@@ -279,7 +281,7 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
 
         PCTemp.Name = PCName
         PCTemp.Description = PCDesc
-        LibFile.PCs(TreeLibrary.SelectedNode.Index) = PCTemp
+        LibFile.PCs(PCIndex) = PCTemp
         UpdateLib()
         Exit Sub
 L:      Select Case MsgError.MsgError.MsgError(Me, Err)
@@ -333,8 +335,10 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
         UserTemp.Description = UserDesc
         UserTemp.Group = UserGroup
         UserTemp.Sid = UserSid
-        ReDim Preserve LibFile.PCs(TreeLibrary.SelectedNode.Index).Users(LibFile.PCs(TreeLibrary.SelectedNode.Index).Users.GetUpperBound(0) + 1)
-        LibFile.PCs(TreeLibrary.SelectedNode.Index).Users(LibFile.PCs(TreeLibrary.SelectedNode.Index).Users.GetUpperBound(0)) = UserTemp
+        ' The user goes to the PC of the PC node, or of the selected user node's parent.
+        Dim PCIndex As Integer = If(TreeLibrary.SelectedNode.Level = 2, TreeLibrary.SelectedNode.Parent.Index, TreeLibrary.SelectedNode.Index)
+        ReDim Preserve LibFile.PCs(PCIndex).Users(LibFile.PCs(PCIndex).Users.GetUpperBound(0) + 1)
+        LibFile.PCs(PCIndex).Users(LibFile.PCs(PCIndex).Users.GetUpperBound(0)) = UserTemp
 
         UpdateLib()
         Exit Sub
@@ -506,6 +510,7 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
                 DS.AddAccessRule(Rule)
                 My.Computer.FileSystem.GetDirectoryInfo(frmmain.lstlist.Items.Item(SelectedItem).SubItems(1).Text).SetAccessControl(DS)
             End If
+            Progress.Value += 1
         Next
         Progress.Visible = False
         Exit Sub
@@ -563,6 +568,7 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
                 DS.RemoveAccessRule(Rule)
                 My.Computer.FileSystem.GetDirectoryInfo(frmmain.lstlist.Items.Item(SelectedItem).SubItems(1).Text).SetAccessControl(DS)
             End If
+            Progress.Value += 1
         Next
         Progress.Visible = False
         Exit Sub

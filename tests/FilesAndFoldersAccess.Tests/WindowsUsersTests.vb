@@ -134,4 +134,80 @@ Public Class WindowsUsersTests
             Main.Close()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Writes a library (Save library's file) of PC1 with no user and PC2 with Bob into Dir.
+    ''' </summary>
+    Private Shared Function WriteLibrary(ByVal Dir As String) As String
+        Dim Library As New frmsidmanager.Library With {.FileVersion = frmsidmanager.SIDLibFileVer, .Name = "Office", .Description = ""}
+        ReDim Library.PCs(1)
+        Library.PCs(0) = New frmsidmanager.PC With {.Name = "PC1", .Description = "", .Users = New frmsidmanager.User() {}}
+        Library.PCs(1) = New frmsidmanager.PC With {.Name = "PC2", .Description = "", .Users = {New frmsidmanager.User With {.Name = "Bob", .Description = "", .Group = "Staff", .Sid = {1, 1, 0, 0, 0, 0, 0, 1, 0, 0, 0, 0}}}}
+        Dim Path As String = IO.Path.Combine(Dir, "Office.slib")
+        FileOpen(1, Path, OpenMode.Binary) : FilePut(1, Library) : FileClose(1)
+        Return Path
+    End Function
+
+    ''' <summary>
+    ''' Opens the Sid Manager from Users › See Windows Users and runs Action on it.
+    ''' </summary>
+    Private Shared Sub InSidManager(ByVal Main As frmmain, ByVal Action As Action(Of Form))
+        Dialogs.WithAnswers(Sub() Ffa.Click(Main, "SeeWindowsUserToolStripMenuItem"),
+                            Sub(f)
+                                If IsMsgError(f) Then Return
+                                If f.Name = "frmsidmanager" Then Action(f) : Ffa.Click(f, "CloseToolStripMenuItem")
+                                If f.Name = "frmwinusers" Then Ffa.AfterLoad(f, Sub()
+                                                                                    Dialogs.Click(f, "Sid Manager")
+                                                                                    Dialogs.Click(f, "Close")
+                                                                                End Sub)
+                            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SidManager_LoadsALibraryAfterAFileThatIsNotOne()
+        Dim Main As frmmain = Ffa.Start(0)
+        Try
+            Dim Library As String = WriteLibrary(Main.ProgPath), Text As String = IO.Path.Combine(Main.ProgPath, "notes.txt")
+            IO.File.WriteAllText(Text, "notes")
+            Dim PCs As String = ""
+            InSidManager(Main, Sub(f)
+                                   Dialogs.WithAnswers(Sub() Ffa.Click(f, "LoadLibraryToolStripMenuItem"), Sub(o) If TypeName(o) = "MsgError" Then Dialogs.Click(o, "Cancel") Else Ffa.ChooseFile(o, Text))
+                                   Dialogs.WithAnswers(Sub() Ffa.Click(f, "LoadLibraryToolStripMenuItem"), Sub(o) If Not IsMsgError(o) Then Ffa.ChooseFile(o, Library))
+                                   PCs = CType(Ffa.Part(f, "lblpcs"), ToolStripItem).Text
+                               End Sub)
+            Assert.Equal("2", PCs)
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SidManager_EditsThePCAndAddsToThePCOfTheSelectedUser()
+        Dim Main As frmmain = Ffa.Start(0)
+        Try
+            Dim Library As String = WriteLibrary(Main.ProgPath)
+            Dim PCs As New List(Of String)
+            InSidManager(Main, Sub(f)
+                                   Dialogs.WithAnswers(Sub() Ffa.Click(f, "LoadLibraryToolStripMenuItem"), Sub(o) Ffa.ChooseFile(o, Library))
+                                   Dim Tree As TreeView = CType(Ffa.Part(f, "TreeLibrary"), TreeView)
+                                   Tree.SelectedNode = Tree.Nodes(0).Nodes(1).Nodes(0)
+                                   Dialogs.WithAnswers(Sub() Ffa.Click(f, "EditToolStripMenuItem"),
+                                                       Sub(o)
+                                                           CType(Ffa.Part(o, "txtname"), Control).Text = "PC2 office"
+                                                           Dialogs.Click(o, "Ok")
+                                                       End Sub)
+                                   Tree.SelectedNode = Tree.Nodes(0).Nodes(1).Nodes(0)
+                                   Dialogs.WithAnswers(Sub() Ffa.Click(f, "AddToolStripMenuItem1"),
+                                                       Sub(o)
+                                                           CType(Ffa.Part(o, "txtname"), Control).Text = "Carol"
+                                                           CType(o, frmUserdata).Sid = {1, 1, 0, 0, 0, 0, 0, 1, 0, 0, 0, 0}
+                                                           Dialogs.Click(o, "Ok")
+                                                       End Sub)
+                                   PCs.AddRange(Tree.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text & ":" & String.Join(",", n.Nodes.Cast(Of TreeNode)().Select(Function(u) u.Text))))
+                               End Sub)
+            Assert.Equal({"PC1:", "PC2 office:Bob,Carol"}, PCs)
+        Finally
+            Main.Close()
+        End Try
+    End Sub
 End Class
