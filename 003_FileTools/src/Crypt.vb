@@ -175,7 +175,7 @@ Public Class Crypt
             Return Text
         End If
         For i As Integer = 0 To [Char].GetUpperBound(0) - 1
-            Decrypted += Chr(StrightLine2(Parabola2(Power([Char](i)))))
+            Decrypted += ChrW(StrightLine2(Parabola2(Power([Char](i)))))
         Next
         Return Decrypted
     End Function

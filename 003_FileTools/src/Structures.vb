@@ -92,6 +92,11 @@ Partial Public Class frmmain
         Dim Name As String
         Dim PWD As String
         Dim LoadList, SaveList, AddItems, RemoveItems, SeeACL, EditACL, AutoLogIn, LoadUser, SaveUser, ChangeOther As Boolean
+        ''' <summary>The user in a 1.0 record, which holds the same fields.</summary>
+        Public Shared Narrowing Operator CType(ByVal User As User1_1) As User1_0
+            Return New User1_0 With {.Name = User.Name, .PWD = User.PWD, .LoadList = User.LoadList, .SaveList = User.SaveList, .AddItems = User.AddItems, .RemoveItems = User.RemoveItems,
+                                     .SeeACL = User.SeeACL, .EditACL = User.EditACL, .AutoLogIn = User.AutoLogIn, .LoadUser = User.LoadUser, .SaveUser = User.SaveUser, .ChangeOther = User.ChangeOther}
+        End Operator
     End Structure
     Public Structure User2_0
         Dim Name As String

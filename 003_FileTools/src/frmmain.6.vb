@@ -45,7 +45,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
-                                TempAdder = tempfile1_1.Users(0)
+                                TempAdder = CType(tempfile1_1.Users(0), User1_0)
                                 For z = 0 To tempfile1_1.Users.GetUpperBound(0)
                                     If file.Files(i).Adder.Name = tempfile1_1.Users(z).Name Then
                                         problems = False
@@ -57,7 +57,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
-                                TempAdder = tempfile1_1.Users(0)
+                                TempAdder = CType(tempfile1_1.Users(0), User1_0)
                                 For z = 0 To tempfile1_1.Users.GetUpperBound(0)
                                     If file.Files(i).Adder.Name = tempfile1_1.Users(z).Name Then
                                         problems = False
@@ -122,7 +122,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
-                                TempAdder = tempfile1_1.Users(0)
+                                TempAdder = CType(tempfile1_1.Users(0), User1_0)
                                 For z = 0 To tempfile1_1.Users.GetUpperBound(0)
                                     If file.Folders(i).Adder.Name = tempfile1_1.Users(z).Name Then
                                         problems = False
@@ -134,7 +134,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
-                                TempAdder = tempfile1_1.Users(0)
+                                TempAdder = CType(tempfile1_1.Users(0), User1_0)
                                 For z = 0 To tempfile1_1.Users.GetUpperBound(0)
                                     If file.Folders(i).Adder.Name = tempfile1_1.Users(z).Name Then
                                         problems = False
@@ -840,7 +840,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
-                                TempAdder = tempfile1_1.Users(0)
+                                TempAdder = CType(tempfile1_1.Users(0), User1_0)
                                 For z = 0 To tempfile1_1.Users.GetUpperBound(0)
                                     If file.List.Files(i).Adder.Name = tempfile1_1.Users(z).Name Then
                                         problems = False
@@ -852,7 +852,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
-                                TempAdder = tempfile1_1.Users(0)
+                                TempAdder = CType(tempfile1_1.Users(0), User1_0)
                                 For z = 0 To tempfile1_1.Users.GetUpperBound(0)
                                     If file.List.Files(i).Adder.Name = tempfile1_1.Users(z).Name Then
                                         problems = False
@@ -917,7 +917,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
-                                TempAdder = tempfile1_1.Users(0)
+                                TempAdder = CType(tempfile1_1.Users(0), User1_0)
                                 For z = 0 To tempfile1_1.Users.GetUpperBound(0)
                                     If file.List.Folders(i).Adder.Name = tempfile1_1.Users(z).Name Then
                                         problems = False
@@ -929,7 +929,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
-                                TempAdder = tempfile1_1.Users(0)
+                                TempAdder = CType(tempfile1_1.Users(0), User1_0)
                                 For z = 0 To tempfile1_1.Users.GetUpperBound(0)
                                     If file.List.Folders(i).Adder.Name = tempfile1_1.Users(z).Name Then
                                         problems = False

@@ -164,16 +164,36 @@ Public Class FileToolsTests
         Assert.Contains("The password of the user has not been encrypted", Log())
     End Sub
 
-    ''' <summary>The installed users file (2.0, as the installer writes it) with Admin alone.</summary>
-    Private Sub WriteAdminAlone()
-        Samples.Put(Path("Users.FFA"), New UsersList2_0 With {.FileVersion = "2.0", .Users = {New User2_0 With {.Name = "Admin"}}})
+    <Fact>
+    Public Sub Check_ReadsAPasswordBeyondAscii()
+        Start()
+        Samples.Write(FileTypes.UsersList2_0, Path("Users.FFA"))
+        Dim Data As UsersList2_0 = Samples.Get(Path("Users.FFA"), New UsersList2_0)
+        Data.Users(0).PWD = Crypt("5€", 2, True)
+        IO.File.Delete(Path("Users.FFA"))
+        Samples.Put(Path("Users.FFA"), Data)
+        Form.txtpath.Text = Path("Users.FFA")
+        Click("cmdcheck")
+        Assert.DoesNotContain("corrupted", Log())
+        Assert.Contains("The password of the user is correct", Log())
+        Assert.Equal("5€", Crypt(Crypt("5€", 2, True), 2, False))
+    End Sub
+
+    ''' <summary>The installed users file (2.0, as the installer writes it, or 1.1) with Admin alone.</summary>
+    Private Sub WriteAdminAlone(Optional ByVal Users As FileTypes = FileTypes.UsersList2_0)
+        If Users = FileTypes.UsersList1_1 Then
+            Samples.Put(Path("Users.FFA"), New UsersList1_1 With {.FileVersion = "1.1", .Users = {New User1_1 With {.Name = "Admin"}}})
+        Else
+            Samples.Put(Path("Users.FFA"), New UsersList2_0 With {.FileVersion = "2.0", .Users = {New User2_0 With {.Name = "Admin"}}})
+        End If
     End Sub
 
     <Theory>
-    <InlineData(FileTypes.List1_0)> <InlineData(FileTypes.List1_1)> <InlineData(FileTypes.List2_0)>
-    Public Sub Check_GivesListItemsWhoseAdderIsNotInTheInstalledUsersFileToItsFirstUser(ByVal Kind As FileTypes)
+    <InlineData(FileTypes.List1_0, FileTypes.UsersList2_0)> <InlineData(FileTypes.List1_1, FileTypes.UsersList2_0)>
+    <InlineData(FileTypes.List2_0, FileTypes.UsersList2_0)> <InlineData(FileTypes.List1_0, FileTypes.UsersList1_1)>
+    Public Sub Check_GivesListItemsWhoseAdderIsNotInTheInstalledUsersFileToItsFirstUser(ByVal Kind As FileTypes, ByVal Users As FileTypes)
         Start()
-        WriteAdminAlone()
+        WriteAdminAlone(Users)
         Samples.Write(Kind, Path("List.FFA"))
         Form.txtpath.Text = Path("List.FFA")
         Dim Seen = Dialogs.WithAnswers(Sub() Click("cmdcheck"), Sub(f) Dialogs.Click(f, "Yes"))
