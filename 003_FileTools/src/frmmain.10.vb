@@ -333,12 +333,12 @@ Partial Public Class frmmain
                     FData1_0.Users(i).SaveUser = FData1_1.Users(i).SaveUser
                     FData1_0.Users(i).SeeACL = FData1_1.Users(i).SeeACL
                 Next
+                ' The first user is the Admin, with the Admin's rights and its own password.
                 FData1_0.Users(0).AddItems = True
                 FData1_0.Users(0).AutoLogIn = False
                 FData1_0.Users(0).EditACL = True
                 FData1_0.Users(0).LoadList = True
                 FData1_0.Users(0).Name = "Admin"
-                FData1_0.Users(0).PWD = "Admin"
                 FData1_0.Users(0).RemoveItems = True
                 FData1_0.Users(0).SaveList = True
                 FData1_0.Users(0).SeeACL = True
@@ -393,7 +393,6 @@ Partial Public Class frmmain
                 FData1_0.Users(0).EditACL = True
                 FData1_0.Users(0).LoadList = True
                 FData1_0.Users(0).Name = "Admin"
-                FData1_0.Users(0).PWD = "Admin"
                 FData1_0.Users(0).RemoveItems = True
                 FData1_0.Users(0).SaveList = True
                 FData1_0.Users(0).SeeACL = True
@@ -455,7 +454,6 @@ Partial Public Class frmmain
                 FData1_0.Users(0).EditACL = True
                 FData1_0.Users(0).LoadList = True
                 FData1_0.Users(0).Name = "Admin"
-                FData1_0.Users(0).PWD = "Admin"
                 FData1_0.Users(0).RemoveItems = True
                 FData1_0.Users(0).SaveList = True
                 FData1_0.Users(0).SeeACL = True

@@ -281,6 +281,21 @@ Public Class FileToolsTests
         Assert.Equal(Samples.Describe(Path("in"), Kind), Samples.Describe(Path("out"), Target))
     End Sub
 
+    <Fact>
+    Public Sub Convert_ToUsers1_0KeepsThePasswordOfTheFirstUser()
+        Start()
+        Samples.Write(FileTypes.UsersList2_0, Path("in"))
+        Dim Data As UsersList2_0 = Samples.Get(Path("in"), New UsersList2_0)
+        Data.Users(0).PWD = Crypt("s3cret", 2, True)
+        Samples.Put(Path("in"), Data)
+        Form.txtpath.Text = Path("in")
+        Click("cmdupdate")
+        Form.cmdlineUpdate = True
+        Form.OutputPath = Path("out")
+        CType(GetType(frmmain).GetProperty("mnuusers1_0", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Form), ToolStripMenuItem).PerformClick()
+        Assert.Equal("s3cret", CType(Samples.Get(Path("out"), New UsersList1_0), UsersList1_0).Users(0).PWD)
+    End Sub
+
     ''' <summary>
     ''' The installer's update converts Users.FFA and List.FFA in place, with no dialog, and leaves
     ''' files that are 2.0 already as they are.
