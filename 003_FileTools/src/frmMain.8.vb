@@ -20,6 +20,7 @@ Partial Public Class frmmain
         RaiseEvent UpdateCompleted()
     End Sub
     Private Sub mnulist1_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnulist1_0.Click
+        On Error GoTo ErrorHandler
         Select Case DataType
             Case FileTypes.List1_1
                 'List 1.1 -> 1.0
@@ -199,9 +200,16 @@ Partial Public Class frmmain
                 FileClose(1)
         End Select
         RaiseEvent UpdateCompleted()
+        Exit Sub
+ErrorHandler:
+        ' A file that fails to read or write is logged as an error, and file number 1 is closed for
+        ' the next conversion.
+        FileClose(1)
+        Msg.AddMesage(Err.Description, Messages.MessageTypes.Error)
     End Sub
 
     Private Sub mnulist1_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnulist1_1.Click
+        On Error GoTo ErrorHandler
         Select Case DataType
             Case FileTypes.List1_0
                 'List 1.0 -> 1.1
@@ -384,5 +392,9 @@ Partial Public Class frmmain
                 FileClose(1)
         End Select
         RaiseEvent UpdateCompleted()
+        Exit Sub
+ErrorHandler:
+        FileClose(1)
+        Msg.AddMesage(Err.Description, Messages.MessageTypes.Error)
     End Sub
 End Class

@@ -4,6 +4,7 @@ Partial Public Class frmmain
 #Region "Update History"
 
     Sub mnulist2_0_Click(sender As Object, e As System.EventArgs) Handles mnulist2_0.Click
+        On Error GoTo ErrorHandler
         Select Case DataType
             Case FileTypes.List10
                 Dim FData As New List1_0
@@ -302,6 +303,12 @@ Partial Public Class frmmain
         End Select
 
         RaiseEvent UpdateCompleted()
+        Exit Sub
+ErrorHandler:
+        ' A file that fails to read or write is logged as an error, and file number 1 is closed for
+        ' the next conversion.
+        FileClose(1)
+        Msg.AddMesage(Err.Description, Messages.MessageTypes.Error)
     End Sub
 
 #End Region
@@ -309,6 +316,7 @@ Partial Public Class frmmain
 #Region "Users List"
 
     Private Sub mnuusers1_0_Click(sender As System.Object, e As System.EventArgs) Handles mnuusers1_0.Click
+        On Error GoTo ErrorHandler
         Select Case DataType
             Case FileTypes.UsersList1_1
                 Dim FData1_1 As New UsersList1_1
@@ -483,24 +491,38 @@ Partial Public Class frmmain
         End Select
 
         RaiseEvent UpdateCompleted()
+        Exit Sub
+ErrorHandler:
+        FileClose(1)
+        Msg.AddMesage(Err.Description, Messages.MessageTypes.Error)
     End Sub
 
     Private Sub mnuusers1_1_Click(sender As System.Object, e As System.EventArgs) Handles mnuusers1_1.Click
+        On Error GoTo ErrorHandler
         Dim NewData As UsersList1_1 = ReadUsers1_1()
         If Not IsNothing(NewData.Users) Then
             NewData.FileVersion = SIDLibFileVer
             SaveUpdate(NewData, "FilesAndFolders Access list|*.FFA")
         End If
         RaiseEvent UpdateCompleted()
+        Exit Sub
+ErrorHandler:
+        FileClose(1)
+        Msg.AddMesage(Err.Description, Messages.MessageTypes.Error)
     End Sub
 
     Private Sub mnuusers1_2_Click(sender As System.Object, e As System.EventArgs) Handles mnuusers1_2.Click
+        On Error GoTo ErrorHandler
         Dim NewData As UsersList1_1 = ReadUsers1_1()
         If Not IsNothing(NewData.Users) Then
             NewData.FileVersion = "1.2"
             SaveUpdate(NewData, "FilesAndFolders Access list|*.FFA")
         End If
         RaiseEvent UpdateCompleted()
+        Exit Sub
+ErrorHandler:
+        FileClose(1)
+        Msg.AddMesage(Err.Description, Messages.MessageTypes.Error)
     End Sub
 
     ''' <summary>
@@ -508,6 +530,7 @@ Partial Public Class frmmain
     ''' encrypted as Files &amp; Folders Access expects, and only Admin keeps level 0.
     ''' </summary>
     Sub mnuusers2_0_Click(sender As Object, e As System.EventArgs) Handles mnuusers2_0.Click
+        On Error GoTo ErrorHandler
         Dim FData As UsersList1_1
         If DataType <> FileTypes.UsersList2_0 Then FData = ReadUsers1_1()
         If Not IsNothing(FData.Users) Then
@@ -547,6 +570,10 @@ Partial Public Class frmmain
             SaveUpdate(NewData, "FilesAndFolders Access list|*.FFA")
         End If
         RaiseEvent UpdateCompleted()
+        Exit Sub
+ErrorHandler:
+        FileClose(1)
+        Msg.AddMesage(Err.Description, Messages.MessageTypes.Error)
     End Sub
 
     ''' <summary>
@@ -644,6 +671,7 @@ Partial Public Class frmmain
 #Region "Library"
 
     Private Sub mnulib1_0_Click(sender As System.Object, e As System.EventArgs) Handles mnulib1_0.Click
+        On Error GoTo ErrorHandler
         Select Case DataType
             Case FileTypes.Library1_1
                 Dim FData As New Library1_1
@@ -658,9 +686,14 @@ Partial Public Class frmmain
                 SaveUpdate(NewData, "FilesAndFolders Access library|*.SLib")
         End Select
         RaiseEvent UpdateCompleted()
+        Exit Sub
+ErrorHandler:
+        FileClose(1)
+        Msg.AddMesage(Err.Description, Messages.MessageTypes.Error)
     End Sub
 
     Private Sub mnulib1_1_Click(sender As System.Object, e As System.EventArgs) Handles mnulib1_1.Click
+        On Error GoTo ErrorHandler
         Select Case DataType
             Case FileTypes.Library1_0
                 Dim FData As New Library1_0
@@ -676,6 +709,10 @@ Partial Public Class frmmain
                 SaveUpdate(NewData, "FilesAndFolders Access library|*.SLib")
         End Select
         RaiseEvent UpdateCompleted()
+        Exit Sub
+ErrorHandler:
+        FileClose(1)
+        Msg.AddMesage(Err.Description, Messages.MessageTypes.Error)
     End Sub
 
 #End Region

@@ -19,6 +19,7 @@ Partial Public Class frmmain
     ''' SID files.
     ''' </summary>
     Private Sub cmdinfo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdinfo.Click
+        On Error GoTo ErrorHandler
         Msg.AddMesage(Languages.FileTools.Main.MsgLog.Messges.Info(LangID) & txtpath.Text, Messages.MessageTypes.Info)
 
         ' Path, browse and info stay disabled while the file is detected and read, and are enabled
@@ -36,8 +37,9 @@ Partial Public Class frmmain
             Dim FileType As FileTypes = DetectFile(txtpath.Text)
             DataType = FileType
             ' Details is enabled for any existing file, and the ACL, SID and unrecognised cases
-            ' below turn it off again.
+            ' below turn it off again. Unpacking is off but for the backup cases.
             cmddetails.Enabled = True
+            cmdunpackbackup.Enabled = False
             Select Case FileType
                 Case FileTypes.List1_0
                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Messges.FileType(LangID) & Languages.FileTools.Main.MsgLog.FilesNames.List(LangID) & ACLFileVer, Messages.MessageTypes.Notice)
@@ -186,7 +188,7 @@ Partial Public Class frmmain
                     ' The SID is stored in binary form. SecurityIdentifier reads it from offset 0,
                     ' and Value gives the string form such as S-1-5-21-..., which is what is
                     ' logged under the SDDL label. Bytes that do not form a valid SID make the
-                    ' constructor throw.
+                    ' constructor throw, which the error handler below logs.
                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Messges.SDDL(LangID) & New Security.Principal.SecurityIdentifier(Data.Sid, 0).Value, Messages.MessageTypes.Notice)
                     cmddetails.Enabled = False
                 ' The file exists but matched none of the known formats.
@@ -196,11 +198,19 @@ Partial Public Class frmmain
             End Select
         End If
 
+Finished:
         ' Logged on every path, errors included, so each run ends with this line.
         Msg.AddMesage(Languages.FileTools.Main.MsgLog.Messges.Completed(LangID), Messages.MessageTypes.Info)
         cmdinfo.Enabled = True
         txtpath.Enabled = True
         cmdbrowse.Enabled = True
+        Exit Sub
+ErrorHandler:
+        ' A file that fails to read, or bytes that form no SID, are logged as an error. File number
+        ' 1 is closed for the next click, and the run ends as above.
+        FileClose(1)
+        Msg.AddMesage(Err.Description, Messages.MessageTypes.Error)
+        Resume Finished
     End Sub
 
 End Class

@@ -9,6 +9,7 @@ Partial Public Class frmmain
     ''' and the file closed before any content is logged.
     ''' </summary>
     Private Sub cmddetails_Click(sender As System.Object, e As System.EventArgs) Handles cmddetails.Click
+        On Error GoTo ErrorHandler
         txtpath.Enabled = False
         cmdbrowse.Enabled = False
         ' The path is logged before anything is opened, so the log names the file even when
@@ -338,8 +339,7 @@ Partial Public Class frmmain
                         Msg.AddMesage("        " & Languages.FileTools.Main.MsgLog.Messges.Description(LangID) & x.PCs(a).Users(s).Description, Messages.MessageTypes.Notice)
                         ' The stored bytes are parsed as a binary SID starting at offset 0, and
                         ' Value gives its "S-1-..." string form. If the bytes are not a valid SID,
-                        ' the constructor throws, and the method stops before txtpath and
-                        ' cmdbrowse are enabled again.
+                        ' the constructor throws, and the error handler below logs it.
                         Msg.AddMesage("        " & Languages.FileTools.Main.MsgLog.Messges.SDDL(LangID) & New SecurityIdentifier(x.PCs(a).Users(s).Sid, 0).Value, Messages.MessageTypes.Notice)
                         Msg.AddMesage(Languages.FileTools.Main.MsgLog.Details.Group(LangID) & x.PCs(a).Users(s).Group, Messages.MessageTypes.Notice)
                         ' The 12-space "---" line closes one account. The 8-space line after the
@@ -374,13 +374,21 @@ Partial Public Class frmmain
             Case FileTypes.Unknown
                 Msg.AddMesage(Languages.FileTools.Main.MsgLog.Errors.NotFFAFile(LangID), Messages.MessageTypes.Error)
         End Select
+Finished:
         ' This is reached after every case, including NoInfo, LibraryNoInfo, Unknown and any
-        ' DataType value no Case matches. It is not reached if an exception leaves the Select.
+        ' DataType value no Case matches, and after the error handler below.
         txtpath.Enabled = True
         cmdbrowse.Enabled = True
         ' Completed is logged as Info even after a case has logged an Error, such as NoInfo or
         ' Unknown. It therefore marks the end of the run, not success.
         Msg.AddMesage(Languages.FileTools.Main.MsgLog.Messges.Completed(LangID), Messages.MessageTypes.Info)
+        Exit Sub
+ErrorHandler:
+        ' A file that no longer reads with the layout of DataType, or bytes that form no SID, are
+        ' logged as an error, and file number 1 is closed for the next click.
+        FileClose(1)
+        Msg.AddMesage(Err.Description, Messages.MessageTypes.Error)
+        Resume Finished
     End Sub
 
 End Class

@@ -4,6 +4,7 @@ Partial Public Class frmmain
     Inherits System.Windows.Forms.Form
 
     Private Sub cmdcheck_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdcheck.Click
+        On Error GoTo ErrorHandler
         txtpath.Enabled = False
         cmdbrowse.Enabled = False
         Msg.AddMesage(Languages.FileTools.Main.MsgLog.Messges.Info(LangID) + txtpath.Text, Messages.MessageTypes.Info)
@@ -1537,5 +1538,12 @@ Finished:
         txtpath.Enabled = True
         cmdbrowse.Enabled = True
         Msg.AddMesage(Languages.FileTools.Main.MsgLog.Messges.Completed(LangID), Messages.MessageTypes.Info)
+        Exit Sub
+ErrorHandler:
+        ' A file that fails to read or write is logged as an error, and file number 1 is closed for
+        ' the next click.
+        FileClose(1)
+        Msg.AddMesage(Err.Description, Messages.MessageTypes.Error)
+        Resume Finished
     End Sub
 End Class

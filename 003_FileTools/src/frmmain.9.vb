@@ -5,6 +5,7 @@ Partial Public Class frmmain
     Inherits System.Windows.Forms.Form
 #Region "Change Extension List"
     Private Sub mnulist1_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnulist1_2.Click
+        On Error GoTo ErrorHandler
         Select Case DataType
             Case FileTypes.List_1_0
                 Dim L1_0 As New List1_0, L1_1 As New List1_1
@@ -173,6 +174,12 @@ Partial Public Class frmmain
         End Select
         RaiseEvent UpdateCompleted()
 done:
+        Exit Sub
+ErrorHandler:
+        ' A file that fails to read or write is logged as an error, and file number 1 is closed for
+        ' the next conversion.
+        FileClose(1)
+        Msg.AddMesage(Err.Description, Messages.MessageTypes.Error)
     End Sub
 #End Region
 End Class

@@ -130,6 +130,26 @@ Public Class FileToolsTests
     End Sub
 
     <Fact>
+    Public Sub Info_LogsASidFileWhoseBytesAreNoSidAndFreesThePath()
+        Start()
+        Samples.Put(Path("file"), New Sid1_0 With {.PCName = "PC1", .UserName = "Everyone", .Sid = {1, 2, 3}})
+        Assert.Equal(FileTypes.Sid1_0, Info(Path("file")))
+        Assert.True(Form.txtpath.Enabled And Control("cmdbrowse").Enabled And Control("cmdinfo").Enabled)
+        Assert.EndsWith("Completed", Log())
+    End Sub
+
+    <Fact>
+    Public Sub Info_TurnsUnpackOffForAFileThatIsNoBackup()
+        Start()
+        Samples.Write(FileTypes.BackUp2_0, Path("file"))
+        Info(Path("file"))
+        IO.File.Delete(Path("file"))
+        Samples.Write(FileTypes.List2_0, Path("file"))
+        Info(Path("file"))
+        Assert.False(Control("cmdunpackbackup").Enabled)
+    End Sub
+
+    <Fact>
     Public Sub Details_ListsTheItemsOfTheFileFoundByInfo()
         Start()
         Samples.Write(FileTypes.List2_0, Path("List.FFA"), 2)
@@ -137,6 +157,27 @@ Public Class FileToolsTests
         Click("cmddetails")
         Assert.Contains("d1    " & Dir & "    bob", Log())
         Assert.Contains("f1    " & Dir & "\f1    bob", Log())
+    End Sub
+
+    ''' <summary>A library whose account bytes are no SID, then one cut short since Info read it.</summary>
+    <Fact>
+    Public Sub Details_LogsAFileThatFailsAndFreesThePathAndTheFile()
+        Start()
+        Samples.Write(FileTypes.Library1_1, Path("file"))
+        Dim Whole As Byte() = IO.File.ReadAllBytes(Path("file"))
+        Dim Data As Library1_1 = Samples.Get(Path("file"), New Library1_1)
+        Data.PCs(0).Users(0).Sid = {1, 2, 3}
+        IO.File.Delete(Path("file"))
+        Samples.Put(Path("file"), Data)
+        Info(Path("file"))
+        Click("cmddetails")
+        Assert.True(Form.txtpath.Enabled And Control("cmdbrowse").Enabled)
+        IO.File.WriteAllBytes(Path("file"), Whole.Take(Whole.Length - 4).ToArray())
+        Click("cmddetails")
+        IO.File.WriteAllBytes(Path("file"), Whole)
+        Click("cmddetails")
+        Assert.Contains("S-1-1-0", Log())
+        Assert.EndsWith("Completed", Log())
     End Sub
 
     <Fact>
