@@ -73,6 +73,9 @@ Partial Public Class frmmain
                     If Save.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
                     OutputPath = Save.FileName
                 End If
+                ' Binary mode writes over the old bytes and leaves the rest, so a file already there is
+                ' deleted first and the output holds the new data alone.
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, v1_0)
                 FileClose(1)
@@ -127,6 +130,7 @@ Partial Public Class frmmain
                     If Save.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
                     OutputPath = Save.FileName
                 End If
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, v1_0)
                 FileClose(1)
@@ -195,6 +199,7 @@ Partial Public Class frmmain
                     If Save.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
                     OutputPath = Save.FileName
                 End If
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, v1_0)
                 FileClose(1)
@@ -263,6 +268,7 @@ ErrorHandler:
                     If Save.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
                     OutputPath = Save.FileName
                 End If
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, v1_1)
                 FileClose(1)
@@ -318,6 +324,7 @@ ErrorHandler:
                     If Save.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
                     OutputPath = Save.FileName
                 End If
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, v1_1out)
                 FileClose(1)
@@ -387,6 +394,7 @@ ErrorHandler:
                     If Save.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
                     OutputPath = Save.FileName
                 End If
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, v1_1)
                 FileClose(1)

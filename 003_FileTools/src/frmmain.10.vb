@@ -101,6 +101,9 @@ Partial Public Class frmmain
                     OutputPath = Save.FileName
                 End If
 
+                ' Binary mode writes over the old bytes and leaves the rest, so a file already there is
+                ' deleted first and the output holds the new data alone.
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, NewData)
                 FileClose(1)
@@ -199,6 +202,7 @@ Partial Public Class frmmain
                     OutputPath = Save.FileName
                 End If
 
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, NewData)
                 FileClose(1)
@@ -297,6 +301,7 @@ Partial Public Class frmmain
                     OutputPath = Save.FileName
                 End If
 
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, NewData)
                 FileClose(1)
@@ -370,6 +375,7 @@ ErrorHandler:
                     OutputPath = Save.FileName
                 End If
 
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, FData1_0)
                 FileClose(1)
@@ -424,6 +430,7 @@ ErrorHandler:
                     OutputPath = Save.FileName
                 End If
 
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, FData1_0)
                 FileClose(1)
@@ -485,6 +492,7 @@ ErrorHandler:
                     OutputPath = Save.FileName
                 End If
 
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, FData1_0)
                 FileClose(1)
@@ -651,7 +659,8 @@ ErrorHandler:
     End Function
 
     ''' <summary>
-    ''' Writes a converted file to OutputPath, which the Save dialog sets unless cmdlineUpdate is on.
+    ''' Writes a converted file to OutputPath, which the Save dialog sets unless cmdlineUpdate is on,
+    ''' in place of any file there.
     ''' </summary>
     Private Sub SaveUpdate(ByVal Data As ValueType, ByVal Filter As String)
         If Not cmdlineUpdate Then
@@ -661,6 +670,7 @@ ErrorHandler:
             If Save.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
             OutputPath = Save.FileName
         End If
+        IO.File.Delete(OutputPath)
         FileOpen(1, OutputPath, OpenMode.Binary)
         FilePut(1, Data)
         FileClose(1)

@@ -85,6 +85,9 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.Files(i).Adder = CType(TempAdder, User1_0)
+                                    ' Binary mode writes over the old bytes and leaves the rest, so the
+                                    ' file is deleted first and holds the corrected data alone.
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -162,6 +165,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.Folders(i).Adder = CType(TempAdder, User1_0)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -245,6 +249,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.Files(i).Adder = CType(TempAdder, User1_1)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -322,6 +327,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.Folders(i).Adder = CType(TempAdder, User1_1)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -405,6 +411,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.Files(i).Adder = CType(TempAdder, User1_1)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -482,6 +489,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.Folders(i).Adder = CType(TempAdder, User1_1)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -565,6 +573,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.Files(i).Adder = CType(TempAdder, User2_0)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -642,6 +651,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.Folders(i).Adder = CType(TempAdder, User2_0)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -743,6 +753,7 @@ Partial Public Class frmmain
                         If users.Users(i).Level = 0 And users.Users(i).Name <> "Admin" Then
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.LevelWrong(LangID), Messages.MessageTypes.Error)
                             users.Users(i).Level = 1
+                            IO.File.Delete(txtpath.Text)
                             FileOpen(1, txtpath.Text, OpenMode.Binary)
                             FilePut(1, users)
                             FileClose(1)
@@ -763,6 +774,7 @@ Partial Public Class frmmain
                                 Crypt.MValue = 5
                                 Crypt.QValue = 4
                                 users.Users(i).PWD = Crypt.Encrypt(users.Users(i).PWD)
+                                IO.File.Delete(txtpath.Text)
                                 FileOpen(1, txtpath.Text, OpenMode.Binary)
                                 FilePut(1, users)
                                 FileClose(1)
@@ -798,6 +810,7 @@ Partial Public Class frmmain
                                     Crypt.MValue = 5
                                     Crypt.QValue = 4
                                     users.Users(i).PWD = Crypt.Encrypt(users.Users(i).PWD)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, users)
                                     FileClose(1)
@@ -880,6 +893,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.List.Files(i).Adder = CType(TempAdder, User1_0)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -957,6 +971,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.List.Folders(i).Adder = CType(TempAdder, User1_0)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -1041,6 +1056,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.List.Files(i).Adder = CType(TempAdder, User1_1)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -1118,6 +1134,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.List.Folders(i).Adder = CType(TempAdder, User1_1)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -1202,6 +1219,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.List.Files(i).Adder = CType(TempAdder, User1_1)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -1279,6 +1297,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.List.Folders(i).Adder = CType(TempAdder, User1_1)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -1365,6 +1384,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.List.Files(i).Adder = CType(TempAdder, User2_0)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -1442,6 +1462,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.List.Folders(i).Adder = CType(TempAdder, User2_0)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -1458,6 +1479,7 @@ Partial Public Class frmmain
                         If file.Users.Users(i).Level = 0 And file.Users.Users(i).Name <> "Admin" Then
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.LevelWrong(LangID), Messages.MessageTypes.Error)
                             file.Users.Users(i).Level = 1
+                            IO.File.Delete(txtpath.Text)
                             FileOpen(1, txtpath.Text, OpenMode.Binary)
                             FilePut(1, file)
                             FileClose(1)
@@ -1478,6 +1500,7 @@ Partial Public Class frmmain
                                 Crypt.MValue = 5
                                 Crypt.QValue = 4
                                 file.Users.Users(i).PWD = Crypt.Encrypt(file.Users.Users(i).PWD)
+                                IO.File.Delete(txtpath.Text)
                                 FileOpen(1, txtpath.Text, OpenMode.Binary)
                                 FilePut(1, file)
                                 FileClose(1)
@@ -1513,6 +1536,7 @@ Partial Public Class frmmain
                                     Crypt.MValue = 5
                                     Crypt.QValue = 4
                                     file.Users.Users(i).PWD = Crypt.Encrypt(file.Users.Users(i).PWD)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)

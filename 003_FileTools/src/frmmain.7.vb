@@ -21,7 +21,7 @@ Partial Public Class frmmain
     Private Sub cmdcreatebackup_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdcreatebackup.Click
         Msg.AddMesage(BackUp.CreateNew(LangID), Messages.MessageTypes.Info)
         ' Both versions start as "None". A file whose type does not match any of the cases
-        ' below keeps that value for the comparison further down.
+        ' below keeps that value, which the comparison further down refuses.
         Dim List As String, Users As String, Output As String, ListVer As String = "None", UserVer As String = "None"
 
         Open.Title = BackUp.SelectFile(LangID)
@@ -58,8 +58,8 @@ Partial Public Class frmmain
                 ' Both files must report the same version string before anything is written,
                 ' because the backup layout is chosen from the list file alone. A 1.2 list
                 ' with a 1.1 users file is refused here, even though both are read with the
-                ' same 1.1 structures below.
-                If Not ListVer = UserVer Then
+                ' same 1.1 structures below, and so are two files of no version found.
+                If Not ListVer = UserVer Or ListVer = "None" Then
                     Msg.AddMesage(BackUp.WrongFile(LangID), Messages.MessageTypes.Error) : Exit Sub
                 Else
                     Save.Title = BackUp.SelectFile(LangID)
@@ -95,6 +95,9 @@ Partial Public Class frmmain
                                 ' The pack time comes from the local clock at the moment the
                                 ' two files are combined, not from either input file.
                                 Bak1_0.BakDate = Now
+                                ' Binary mode writes over the old bytes and leaves the rest, so a file
+                                ' already there is deleted first and holds the new data alone.
+                                IO.File.Delete(Output)
                                 FileOpen(1, Output, OpenMode.Binary)
                                 FilePut(1, Bak1_0)
                                 FileClose(1)
@@ -111,6 +114,7 @@ Partial Public Class frmmain
                                 FileClose(1)
                                 Bak1_1.Users = Users1_1
                                 Bak1_1.BakDate = Now
+                                IO.File.Delete(Output)
                                 FileOpen(1, Output, OpenMode.Binary)
                                 FilePut(1, Bak1_1)
                                 FileClose(1)
@@ -130,6 +134,7 @@ Partial Public Class frmmain
                                 FileClose(1)
                                 Bak1_1.Users = Users1_1
                                 Bak1_1.BakDate = Now
+                                IO.File.Delete(Output)
                                 FileOpen(1, Output, OpenMode.Binary)
                                 FilePut(1, Bak1_1)
                                 FileClose(1)
@@ -146,6 +151,7 @@ Partial Public Class frmmain
                                 FileClose(1)
                                 Bak2_0.Users = Users2_0
                                 Bak2_0.BakDate = Now
+                                IO.File.Delete(Output)
                                 FileOpen(1, Output, OpenMode.Binary)
                                 FilePut(1, Bak2_0)
                                 FileClose(1)
@@ -214,10 +220,12 @@ Partial Public Class frmmain
                         ' The list part goes to the first chosen path and the users part to
                         ' the second. Keep the order of the two dialogs in step with this.
                         List1_0 = Bak1_0.List
+                        IO.File.Delete(Output1)
                         FileOpen(1, Output1, OpenMode.Binary)
                         FilePut(1, List1_0)
                         FileClose(1)
                         Users1_0 = Bak1_0.Users
+                        IO.File.Delete(Output2)
                         FileOpen(1, Output2, OpenMode.Binary)
                         FilePut(1, Users1_0)
                         FileClose(1)
@@ -248,10 +256,12 @@ Partial Public Class frmmain
                         FileGet(1, Bak1_1)
                         FileClose(1)
                         List1_1 = Bak1_1.List
+                        IO.File.Delete(Output1)
                         FileOpen(1, Output1, OpenMode.Binary)
                         FilePut(1, List1_1)
                         FileClose(1)
                         Users1_1 = Bak1_1.Users
+                        IO.File.Delete(Output2)
                         FileOpen(1, Output2, OpenMode.Binary)
                         FilePut(1, Users1_1)
                         FileClose(1)
@@ -284,10 +294,12 @@ Partial Public Class frmmain
                         FileGet(1, Bak1_1)
                         FileClose(1)
                         List1_1 = Bak1_1.List
+                        IO.File.Delete(Output1)
                         FileOpen(1, Output1, OpenMode.Binary)
                         FilePut(1, List1_1)
                         FileClose(1)
                         Users1_1 = Bak1_1.Users
+                        IO.File.Delete(Output2)
                         FileOpen(1, Output2, OpenMode.Binary)
                         FilePut(1, Users1_1)
                         FileClose(1)
@@ -318,10 +330,12 @@ Partial Public Class frmmain
                         FileGet(1, Bak2_0)
                         FileClose(1)
                         List2_0 = Bak2_0.List
+                        IO.File.Delete(Output1)
                         FileOpen(1, Output1, OpenMode.Binary)
                         FilePut(1, List2_0)
                         FileClose(1)
                         Users2_0 = Bak2_0.Users
+                        IO.File.Delete(Output2)
                         FileOpen(1, Output2, OpenMode.Binary)
                         FilePut(1, Users2_0)
                         FileClose(1)

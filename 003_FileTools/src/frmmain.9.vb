@@ -54,6 +54,9 @@ Partial Public Class frmmain
                     If Save.ShowDialog = Windows.Forms.DialogResult.Cancel Then GoTo done
                     OutputPath = Save.FileName
                 End If
+                ' Binary mode writes over the old bytes and leaves the rest, so a file already there is
+                ' deleted first and the output holds the new data alone.
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, L1_1)
                 FileClose(1)
@@ -104,6 +107,7 @@ Partial Public Class frmmain
                     If Save.ShowDialog = Windows.Forms.DialogResult.Cancel Then GoTo done
                     OutputPath = Save.FileName
                 End If
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, L1_1_b)
                 FileClose(1)
@@ -168,6 +172,7 @@ Partial Public Class frmmain
                     If Save.ShowDialog = Windows.Forms.DialogResult.Cancel Then GoTo done
                     OutputPath = Save.FileName
                 End If
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, L1_1)
                 FileClose(1)

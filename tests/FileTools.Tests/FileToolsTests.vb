@@ -83,16 +83,19 @@ Public Class FileToolsTests
 
     ''' <summary>
     ''' Runs Action and answers its Open and Save dialogs with Files, in order; a dialog shown again
-    ''' (one FileDialog keeps its window) is answered again. Returns the number of dialogs.
+    ''' (one FileDialog keeps its window) is answered again, and a file there already is overwritten.
+    ''' Returns the number of dialogs.
     ''' </summary>
     Private Function Answer(ByVal Action As Action, ByVal ParamArray Files() As String) As Integer
         Dim Queue As New Queue(Of String)(Files)
         Dim Count As Integer = 0
         Dim Fill As Action(Of Form) = Sub(Dialog)
+                                          If Not Dialog.Controls.OfType(Of ComboBox).Any() Then Dialogs.Click(Dialog, "OK") : Return
                                           Count += 1
                                           If Queue.Count = 0 Then Dialogs.Click(Dialog, "Cancel") : Return
                                           Dialog.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = Queue.Dequeue()
-                                          CType(Dialog.AcceptButton, Button).PerformClick()
+                                          ' Accepted once the timer's turn is over, so that it can answer an overwrite prompt.
+                                          Dialog.BeginInvoke(New MethodInvoker(AddressOf CType(Dialog.AcceptButton, Button).PerformClick))
                                       End Sub
         Dialogs.WithAnswers(Action, Sub(f)
                                         AddHandler f.VisibleChanged, Sub() If f.Visible Then f.BeginInvoke(Fill, f)
@@ -275,10 +278,22 @@ Public Class FileToolsTests
         Start()
         Samples.Write(FileTypes.List2_0, Path("List.FFA"))
         Samples.Write(FileTypes.UsersList2_0, Path("Users.FFA"))
+        IO.File.WriteAllBytes(Path("b.FFAB"), New Byte(4999) {})
         Assert.Equal(3, Answer(Sub() Click("cmdcreatebackup"), Path("List.FFA"), Path("Users.FFA"), Path("b.FFAB")))
         Dim Bak As BackUp2_0 = Samples.Get(Path("b.FFAB"), New BackUp2_0)
         Assert.Equal({"f0", "bob"}, {Bak.List.Files(0).Name, Bak.Users.LastUser.Name})
         Assert.Equal(FileTypes.BackUp2_0, Info(Path("b.FFAB")))
+        Samples.Write(FileTypes.BackUp2_0, Path("s.FFAB"))
+        Assert.Equal(New IO.FileInfo(Path("s.FFAB")).Length, New IO.FileInfo(Path("b.FFAB")).Length)
+    End Sub
+
+    <Fact>
+    Public Sub CreateBackup_RefusesTwoFilesOfNoVersionFound()
+        Start()
+        Samples.Write(FileTypes.Unknown, Path("a"))
+        Samples.Write(FileTypes.Unknown, Path("b"))
+        Assert.Equal(2, Answer(Sub() Click("cmdcreatebackup"), Path("a"), Path("b"), Path("b.FFAB")))
+        Assert.Contains("The files versions are different!", Log())
     End Sub
 
     <Theory>
@@ -289,6 +304,8 @@ Public Class FileToolsTests
         Samples.Write(Kind - 8, Path("List.FFA"))
         Samples.Write(Kind - 4, Path("Users.FFA"))
         Info(Path("b.FFAB"))
+        IO.File.WriteAllBytes(Path("l.FFA"), New Byte(4999) {})
+        IO.File.WriteAllBytes(Path("u.FFA"), New Byte(4999) {})
         Assert.Equal(2, Answer(Sub() Click("cmdunpackbackup"), Path("l.FFA"), Path("u.FFA")))
         Assert.Equal(IO.File.ReadAllBytes(Path("List.FFA")), IO.File.ReadAllBytes(Path("l.FFA")))
         Assert.Equal(IO.File.ReadAllBytes(Path("Users.FFA")), IO.File.ReadAllBytes(Path("u.FFA")))
