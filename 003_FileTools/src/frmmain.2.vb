@@ -133,13 +133,15 @@ Partial Public Class frmmain
 
         ' OpenSubKey returns Nothing when the key is absent, and LangID -1 then goes to every
         ' language lookup.
-        If IsNothing(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access")) = True Then
+        Dim Key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access")
+        If IsNothing(Key) = True Then
             MsgBox("Unable to find the language data!")
             LangID = -1
         Else
             ' If the Language value is missing, GetValue returns Nothing, and CInt turns that into
             ' 0.
-            LangID = CInt(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("Language"))
+            LangID = CInt(Key.GetValue("Language"))
+            Key.Close()
         End If
 
         ' Menu items are not form controls, so they are passed to the interface text setup

@@ -20,13 +20,14 @@ Partial Public Class frmmain
 
 
     Private Sub frmmain_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        Dim g As Graphics = Me.CreateGraphics()
+        Dim g As Graphics = e.Graphics
         Dim p As New Pen(Color.FromArgb(0, 255, 0))
         g.Clear(Color.Black)
         ' At Width 800 this spans x -300 to 500 and the next 300 to 1100, overlapping mid-form;
         ' height ends at the list's top.
         g.DrawEllipse(p, New RectangleF(-Me.Width / 8 * 3, 0, Me.Width, lstnotes.Top))
         g.DrawEllipse(p, New RectangleF(Me.Width / 8 * 3, 0, Me.Width, lstnotes.Top))
+        p.Dispose()
 
     End Sub
 

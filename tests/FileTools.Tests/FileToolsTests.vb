@@ -390,6 +390,15 @@ Public Class FileToolsTests
         Assert.Equal("", Log())
     End Sub
 
+    <Fact>
+    Public Sub Paint_DrawsWithTheGraphicsItIsGiven()
+        Start()
+        Using Picture As New Drawing.Bitmap(100, 100), G As Drawing.Graphics = Drawing.Graphics.FromImage(Picture)
+            GetType(Form).GetMethod("OnPaint", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Form, {New PaintEventArgs(G, New Drawing.Rectangle(0, 0, 100, 100))})
+            Assert.Equal(Drawing.Color.Black.ToArgb(), Picture.GetPixel(50, 50).ToArgb())
+        End Using
+    End Sub
+
     <Theory>
     <InlineData(0, "FileTools", "Information", "Completed")>
     <InlineData(1, "Strumenti per file", "Informazioni", "Completato")>
