@@ -20,6 +20,7 @@ Partial Public Class frmmain
         RaiseEvent UpdateCompleted()
     End Sub
     Private Sub mnulist1_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnulist1_0.Click
+        On Error GoTo ErrorHandler
         Select Case DataType
             Case FileTypes.List1_1
                 'List 1.1 -> 1.0
@@ -72,6 +73,9 @@ Partial Public Class frmmain
                     If Save.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
                     OutputPath = Save.FileName
                 End If
+                ' Binary mode writes over the old bytes and leaves the rest, so a file already there is
+                ' deleted first and the output holds the new data alone.
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, v1_0)
                 FileClose(1)
@@ -126,6 +130,7 @@ Partial Public Class frmmain
                     If Save.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
                     OutputPath = Save.FileName
                 End If
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, v1_0)
                 FileClose(1)
@@ -194,14 +199,22 @@ Partial Public Class frmmain
                     If Save.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
                     OutputPath = Save.FileName
                 End If
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, v1_0)
                 FileClose(1)
         End Select
         RaiseEvent UpdateCompleted()
+        Exit Sub
+ErrorHandler:
+        ' A file that fails to read or write is logged as an error, and file number 1 is closed for
+        ' the next conversion.
+        FileClose(1)
+        Msg.AddMesage(Err.Description, Messages.MessageTypes.Error)
     End Sub
 
     Private Sub mnulist1_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnulist1_1.Click
+        On Error GoTo ErrorHandler
         Select Case DataType
             Case FileTypes.List1_0
                 'List 1.0 -> 1.1
@@ -255,6 +268,7 @@ Partial Public Class frmmain
                     If Save.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
                     OutputPath = Save.FileName
                 End If
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, v1_1)
                 FileClose(1)
@@ -310,6 +324,7 @@ Partial Public Class frmmain
                     If Save.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
                     OutputPath = Save.FileName
                 End If
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, v1_1out)
                 FileClose(1)
@@ -379,10 +394,15 @@ Partial Public Class frmmain
                     If Save.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
                     OutputPath = Save.FileName
                 End If
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, v1_1)
                 FileClose(1)
         End Select
         RaiseEvent UpdateCompleted()
+        Exit Sub
+ErrorHandler:
+        FileClose(1)
+        Msg.AddMesage(Err.Description, Messages.MessageTypes.Error)
     End Sub
 End Class

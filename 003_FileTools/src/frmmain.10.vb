@@ -4,6 +4,7 @@ Partial Public Class frmmain
 #Region "Update History"
 
     Sub mnulist2_0_Click(sender As Object, e As System.EventArgs) Handles mnulist2_0.Click
+        On Error GoTo ErrorHandler
         Select Case DataType
             Case FileTypes.List10
                 Dim FData As New List1_0
@@ -100,6 +101,9 @@ Partial Public Class frmmain
                     OutputPath = Save.FileName
                 End If
 
+                ' Binary mode writes over the old bytes and leaves the rest, so a file already there is
+                ' deleted first and the output holds the new data alone.
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, NewData)
                 FileClose(1)
@@ -198,6 +202,7 @@ Partial Public Class frmmain
                     OutputPath = Save.FileName
                 End If
 
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, NewData)
                 FileClose(1)
@@ -296,12 +301,19 @@ Partial Public Class frmmain
                     OutputPath = Save.FileName
                 End If
 
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, NewData)
                 FileClose(1)
         End Select
 
         RaiseEvent UpdateCompleted()
+        Exit Sub
+ErrorHandler:
+        ' A file that fails to read or write is logged as an error, and file number 1 is closed for
+        ' the next conversion.
+        FileClose(1)
+        Msg.AddMesage(Err.Description, Messages.MessageTypes.Error)
     End Sub
 
 #End Region
@@ -309,6 +321,7 @@ Partial Public Class frmmain
 #Region "Users List"
 
     Private Sub mnuusers1_0_Click(sender As System.Object, e As System.EventArgs) Handles mnuusers1_0.Click
+        On Error GoTo ErrorHandler
         Select Case DataType
             Case FileTypes.UsersList1_1
                 Dim FData1_1 As New UsersList1_1
@@ -333,12 +346,12 @@ Partial Public Class frmmain
                     FData1_0.Users(i).SaveUser = FData1_1.Users(i).SaveUser
                     FData1_0.Users(i).SeeACL = FData1_1.Users(i).SeeACL
                 Next
+                ' The first user is the Admin, with the Admin's rights and its own password.
                 FData1_0.Users(0).AddItems = True
                 FData1_0.Users(0).AutoLogIn = False
                 FData1_0.Users(0).EditACL = True
                 FData1_0.Users(0).LoadList = True
                 FData1_0.Users(0).Name = "Admin"
-                FData1_0.Users(0).PWD = "Admin"
                 FData1_0.Users(0).RemoveItems = True
                 FData1_0.Users(0).SaveList = True
                 FData1_0.Users(0).SeeACL = True
@@ -362,6 +375,7 @@ Partial Public Class frmmain
                     OutputPath = Save.FileName
                 End If
 
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, FData1_0)
                 FileClose(1)
@@ -393,7 +407,6 @@ Partial Public Class frmmain
                 FData1_0.Users(0).EditACL = True
                 FData1_0.Users(0).LoadList = True
                 FData1_0.Users(0).Name = "Admin"
-                FData1_0.Users(0).PWD = "Admin"
                 FData1_0.Users(0).RemoveItems = True
                 FData1_0.Users(0).SaveList = True
                 FData1_0.Users(0).SeeACL = True
@@ -417,6 +430,7 @@ Partial Public Class frmmain
                     OutputPath = Save.FileName
                 End If
 
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, FData1_0)
                 FileClose(1)
@@ -455,7 +469,6 @@ Partial Public Class frmmain
                 FData1_0.Users(0).EditACL = True
                 FData1_0.Users(0).LoadList = True
                 FData1_0.Users(0).Name = "Admin"
-                FData1_0.Users(0).PWD = "Admin"
                 FData1_0.Users(0).RemoveItems = True
                 FData1_0.Users(0).SaveList = True
                 FData1_0.Users(0).SeeACL = True
@@ -479,30 +492,45 @@ Partial Public Class frmmain
                     OutputPath = Save.FileName
                 End If
 
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, FData1_0)
                 FileClose(1)
         End Select
 
         RaiseEvent UpdateCompleted()
+        Exit Sub
+ErrorHandler:
+        FileClose(1)
+        Msg.AddMesage(Err.Description, Messages.MessageTypes.Error)
     End Sub
 
     Private Sub mnuusers1_1_Click(sender As System.Object, e As System.EventArgs) Handles mnuusers1_1.Click
+        On Error GoTo ErrorHandler
         Dim NewData As UsersList1_1 = ReadUsers1_1()
         If Not IsNothing(NewData.Users) Then
             NewData.FileVersion = SIDLibFileVer
             SaveUpdate(NewData, "FilesAndFolders Access list|*.FFA")
         End If
         RaiseEvent UpdateCompleted()
+        Exit Sub
+ErrorHandler:
+        FileClose(1)
+        Msg.AddMesage(Err.Description, Messages.MessageTypes.Error)
     End Sub
 
     Private Sub mnuusers1_2_Click(sender As System.Object, e As System.EventArgs) Handles mnuusers1_2.Click
+        On Error GoTo ErrorHandler
         Dim NewData As UsersList1_1 = ReadUsers1_1()
         If Not IsNothing(NewData.Users) Then
             NewData.FileVersion = "1.2"
             SaveUpdate(NewData, "FilesAndFolders Access list|*.FFA")
         End If
         RaiseEvent UpdateCompleted()
+        Exit Sub
+ErrorHandler:
+        FileClose(1)
+        Msg.AddMesage(Err.Description, Messages.MessageTypes.Error)
     End Sub
 
     ''' <summary>
@@ -510,6 +538,7 @@ Partial Public Class frmmain
     ''' encrypted as Files &amp; Folders Access expects, and only Admin keeps level 0.
     ''' </summary>
     Sub mnuusers2_0_Click(sender As Object, e As System.EventArgs) Handles mnuusers2_0.Click
+        On Error GoTo ErrorHandler
         Dim FData As UsersList1_1
         If DataType <> FileTypes.UsersList2_0 Then FData = ReadUsers1_1()
         If Not IsNothing(FData.Users) Then
@@ -549,6 +578,10 @@ Partial Public Class frmmain
             SaveUpdate(NewData, "FilesAndFolders Access list|*.FFA")
         End If
         RaiseEvent UpdateCompleted()
+        Exit Sub
+ErrorHandler:
+        FileClose(1)
+        Msg.AddMesage(Err.Description, Messages.MessageTypes.Error)
     End Sub
 
     ''' <summary>
@@ -626,7 +659,8 @@ Partial Public Class frmmain
     End Function
 
     ''' <summary>
-    ''' Writes a converted file to OutputPath, which the Save dialog sets unless cmdlineUpdate is on.
+    ''' Writes a converted file to OutputPath, which the Save dialog sets unless cmdlineUpdate is on,
+    ''' in place of any file there.
     ''' </summary>
     Private Sub SaveUpdate(ByVal Data As ValueType, ByVal Filter As String)
         If Not cmdlineUpdate Then
@@ -636,6 +670,7 @@ Partial Public Class frmmain
             If Save.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
             OutputPath = Save.FileName
         End If
+        IO.File.Delete(OutputPath)
         FileOpen(1, OutputPath, OpenMode.Binary)
         FilePut(1, Data)
         FileClose(1)
@@ -646,6 +681,7 @@ Partial Public Class frmmain
 #Region "Library"
 
     Private Sub mnulib1_0_Click(sender As System.Object, e As System.EventArgs) Handles mnulib1_0.Click
+        On Error GoTo ErrorHandler
         Select Case DataType
             Case FileTypes.Library1_1
                 Dim FData As New Library1_1
@@ -660,9 +696,14 @@ Partial Public Class frmmain
                 SaveUpdate(NewData, "FilesAndFolders Access library|*.SLib")
         End Select
         RaiseEvent UpdateCompleted()
+        Exit Sub
+ErrorHandler:
+        FileClose(1)
+        Msg.AddMesage(Err.Description, Messages.MessageTypes.Error)
     End Sub
 
     Private Sub mnulib1_1_Click(sender As System.Object, e As System.EventArgs) Handles mnulib1_1.Click
+        On Error GoTo ErrorHandler
         Select Case DataType
             Case FileTypes.Library1_0
                 Dim FData As New Library1_0
@@ -678,6 +719,10 @@ Partial Public Class frmmain
                 SaveUpdate(NewData, "FilesAndFolders Access library|*.SLib")
         End Select
         RaiseEvent UpdateCompleted()
+        Exit Sub
+ErrorHandler:
+        FileClose(1)
+        Msg.AddMesage(Err.Description, Messages.MessageTypes.Error)
     End Sub
 
 #End Region

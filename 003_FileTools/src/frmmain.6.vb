@@ -4,6 +4,7 @@ Partial Public Class frmmain
     Inherits System.Windows.Forms.Form
 
     Private Sub cmdcheck_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdcheck.Click
+        On Error GoTo ErrorHandler
         txtpath.Enabled = False
         cmdbrowse.Enabled = False
         Msg.AddMesage(Languages.FileTools.Main.MsgLog.Messges.Info(LangID) + txtpath.Text, Messages.MessageTypes.Info)
@@ -45,7 +46,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
-                                TempAdder = tempfile1_1.Users(0)
+                                TempAdder = CType(tempfile1_1.Users(0), User1_0)
                                 For z = 0 To tempfile1_1.Users.GetUpperBound(0)
                                     If file.Files(i).Adder.Name = tempfile1_1.Users(z).Name Then
                                         problems = False
@@ -57,7 +58,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
-                                TempAdder = tempfile1_1.Users(0)
+                                TempAdder = CType(tempfile1_1.Users(0), User1_0)
                                 For z = 0 To tempfile1_1.Users.GetUpperBound(0)
                                     If file.Files(i).Adder.Name = tempfile1_1.Users(z).Name Then
                                         problems = False
@@ -84,6 +85,9 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.Files(i).Adder = CType(TempAdder, User1_0)
+                                    ' Binary mode writes over the old bytes and leaves the rest, so the
+                                    ' file is deleted first and holds the corrected data alone.
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -122,7 +126,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
-                                TempAdder = tempfile1_1.Users(0)
+                                TempAdder = CType(tempfile1_1.Users(0), User1_0)
                                 For z = 0 To tempfile1_1.Users.GetUpperBound(0)
                                     If file.Folders(i).Adder.Name = tempfile1_1.Users(z).Name Then
                                         problems = False
@@ -134,7 +138,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
-                                TempAdder = tempfile1_1.Users(0)
+                                TempAdder = CType(tempfile1_1.Users(0), User1_0)
                                 For z = 0 To tempfile1_1.Users.GetUpperBound(0)
                                     If file.Folders(i).Adder.Name = tempfile1_1.Users(z).Name Then
                                         problems = False
@@ -161,6 +165,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.Folders(i).Adder = CType(TempAdder, User1_0)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -244,6 +249,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.Files(i).Adder = CType(TempAdder, User1_1)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -321,6 +327,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.Folders(i).Adder = CType(TempAdder, User1_1)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -404,6 +411,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.Files(i).Adder = CType(TempAdder, User1_1)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -481,6 +489,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.Folders(i).Adder = CType(TempAdder, User1_1)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -564,6 +573,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.Files(i).Adder = CType(TempAdder, User2_0)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -641,6 +651,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.Folders(i).Adder = CType(TempAdder, User2_0)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -742,6 +753,7 @@ Partial Public Class frmmain
                         If users.Users(i).Level = 0 And users.Users(i).Name <> "Admin" Then
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.LevelWrong(LangID), Messages.MessageTypes.Error)
                             users.Users(i).Level = 1
+                            IO.File.Delete(txtpath.Text)
                             FileOpen(1, txtpath.Text, OpenMode.Binary)
                             FilePut(1, users)
                             FileClose(1)
@@ -762,6 +774,7 @@ Partial Public Class frmmain
                                 Crypt.MValue = 5
                                 Crypt.QValue = 4
                                 users.Users(i).PWD = Crypt.Encrypt(users.Users(i).PWD)
+                                IO.File.Delete(txtpath.Text)
                                 FileOpen(1, txtpath.Text, OpenMode.Binary)
                                 FilePut(1, users)
                                 FileClose(1)
@@ -797,6 +810,7 @@ Partial Public Class frmmain
                                     Crypt.MValue = 5
                                     Crypt.QValue = 4
                                     users.Users(i).PWD = Crypt.Encrypt(users.Users(i).PWD)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, users)
                                     FileClose(1)
@@ -840,7 +854,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
-                                TempAdder = tempfile1_1.Users(0)
+                                TempAdder = CType(tempfile1_1.Users(0), User1_0)
                                 For z = 0 To tempfile1_1.Users.GetUpperBound(0)
                                     If file.List.Files(i).Adder.Name = tempfile1_1.Users(z).Name Then
                                         problems = False
@@ -852,7 +866,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
-                                TempAdder = tempfile1_1.Users(0)
+                                TempAdder = CType(tempfile1_1.Users(0), User1_0)
                                 For z = 0 To tempfile1_1.Users.GetUpperBound(0)
                                     If file.List.Files(i).Adder.Name = tempfile1_1.Users(z).Name Then
                                         problems = False
@@ -879,6 +893,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.List.Files(i).Adder = CType(TempAdder, User1_0)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -917,7 +932,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
-                                TempAdder = tempfile1_1.Users(0)
+                                TempAdder = CType(tempfile1_1.Users(0), User1_0)
                                 For z = 0 To tempfile1_1.Users.GetUpperBound(0)
                                     If file.List.Folders(i).Adder.Name = tempfile1_1.Users(z).Name Then
                                         problems = False
@@ -929,7 +944,7 @@ Partial Public Class frmmain
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
-                                TempAdder = tempfile1_1.Users(0)
+                                TempAdder = CType(tempfile1_1.Users(0), User1_0)
                                 For z = 0 To tempfile1_1.Users.GetUpperBound(0)
                                     If file.List.Folders(i).Adder.Name = tempfile1_1.Users(z).Name Then
                                         problems = False
@@ -956,6 +971,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.List.Folders(i).Adder = CType(TempAdder, User1_0)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -1040,6 +1056,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.List.Files(i).Adder = CType(TempAdder, User1_1)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -1117,6 +1134,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.List.Folders(i).Adder = CType(TempAdder, User1_1)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -1201,6 +1219,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.List.Files(i).Adder = CType(TempAdder, User1_1)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -1278,6 +1297,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.List.Folders(i).Adder = CType(TempAdder, User1_1)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -1364,6 +1384,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.List.Files(i).Adder = CType(TempAdder, User2_0)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -1441,6 +1462,7 @@ Partial Public Class frmmain
                             Select Case CInt(MsgBox(Languages.FileTools.Main.MsgLog.Check.ChangeUser(LangID), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question))
                                 Case MsgBoxResult.Yes
                                     file.List.Folders(i).Adder = CType(TempAdder, User2_0)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -1457,6 +1479,7 @@ Partial Public Class frmmain
                         If file.Users.Users(i).Level = 0 And file.Users.Users(i).Name <> "Admin" Then
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.LevelWrong(LangID), Messages.MessageTypes.Error)
                             file.Users.Users(i).Level = 1
+                            IO.File.Delete(txtpath.Text)
                             FileOpen(1, txtpath.Text, OpenMode.Binary)
                             FilePut(1, file)
                             FileClose(1)
@@ -1477,6 +1500,7 @@ Partial Public Class frmmain
                                 Crypt.MValue = 5
                                 Crypt.QValue = 4
                                 file.Users.Users(i).PWD = Crypt.Encrypt(file.Users.Users(i).PWD)
+                                IO.File.Delete(txtpath.Text)
                                 FileOpen(1, txtpath.Text, OpenMode.Binary)
                                 FilePut(1, file)
                                 FileClose(1)
@@ -1512,6 +1536,7 @@ Partial Public Class frmmain
                                     Crypt.MValue = 5
                                     Crypt.QValue = 4
                                     file.Users.Users(i).PWD = Crypt.Encrypt(file.Users.Users(i).PWD)
+                                    IO.File.Delete(txtpath.Text)
                                     FileOpen(1, txtpath.Text, OpenMode.Binary)
                                     FilePut(1, file)
                                     FileClose(1)
@@ -1537,5 +1562,12 @@ Finished:
         txtpath.Enabled = True
         cmdbrowse.Enabled = True
         Msg.AddMesage(Languages.FileTools.Main.MsgLog.Messges.Completed(LangID), Messages.MessageTypes.Info)
+        Exit Sub
+ErrorHandler:
+        ' A file that fails to read or write is logged as an error, and file number 1 is closed for
+        ' the next click.
+        FileClose(1)
+        Msg.AddMesage(Err.Description, Messages.MessageTypes.Error)
+        Resume Finished
     End Sub
 End Class

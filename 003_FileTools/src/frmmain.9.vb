@@ -5,6 +5,7 @@ Partial Public Class frmmain
     Inherits System.Windows.Forms.Form
 #Region "Change Extension List"
     Private Sub mnulist1_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnulist1_2.Click
+        On Error GoTo ErrorHandler
         Select Case DataType
             Case FileTypes.List_1_0
                 Dim L1_0 As New List1_0, L1_1 As New List1_1
@@ -53,6 +54,9 @@ Partial Public Class frmmain
                     If Save.ShowDialog = Windows.Forms.DialogResult.Cancel Then GoTo done
                     OutputPath = Save.FileName
                 End If
+                ' Binary mode writes over the old bytes and leaves the rest, so a file already there is
+                ' deleted first and the output holds the new data alone.
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, L1_1)
                 FileClose(1)
@@ -103,6 +107,7 @@ Partial Public Class frmmain
                     If Save.ShowDialog = Windows.Forms.DialogResult.Cancel Then GoTo done
                     OutputPath = Save.FileName
                 End If
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, L1_1_b)
                 FileClose(1)
@@ -167,12 +172,19 @@ Partial Public Class frmmain
                     If Save.ShowDialog = Windows.Forms.DialogResult.Cancel Then GoTo done
                     OutputPath = Save.FileName
                 End If
+                IO.File.Delete(OutputPath)
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, L1_1)
                 FileClose(1)
         End Select
         RaiseEvent UpdateCompleted()
 done:
+        Exit Sub
+ErrorHandler:
+        ' A file that fails to read or write is logged as an error, and file number 1 is closed for
+        ' the next conversion.
+        FileClose(1)
+        Msg.AddMesage(Err.Description, Messages.MessageTypes.Error)
     End Sub
 #End Region
 End Class

@@ -83,16 +83,19 @@ Public Class FileToolsTests
 
     ''' <summary>
     ''' Runs Action and answers its Open and Save dialogs with Files, in order; a dialog shown again
-    ''' (one FileDialog keeps its window) is answered again. Returns the number of dialogs.
+    ''' (one FileDialog keeps its window) is answered again, and a file there already is overwritten.
+    ''' Returns the number of dialogs.
     ''' </summary>
     Private Function Answer(ByVal Action As Action, ByVal ParamArray Files() As String) As Integer
         Dim Queue As New Queue(Of String)(Files)
         Dim Count As Integer = 0
         Dim Fill As Action(Of Form) = Sub(Dialog)
+                                          If Not Dialog.Controls.OfType(Of ComboBox).Any() Then Dialogs.Click(Dialog, "OK") : Return
                                           Count += 1
                                           If Queue.Count = 0 Then Dialogs.Click(Dialog, "Cancel") : Return
                                           Dialog.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = Queue.Dequeue()
-                                          CType(Dialog.AcceptButton, Button).PerformClick()
+                                          ' Accepted once the timer's turn is over, so that it can answer an overwrite prompt.
+                                          Dialog.BeginInvoke(New MethodInvoker(AddressOf CType(Dialog.AcceptButton, Button).PerformClick))
                                       End Sub
         Dialogs.WithAnswers(Action, Sub(f)
                                         AddHandler f.VisibleChanged, Sub() If f.Visible Then f.BeginInvoke(Fill, f)
@@ -130,6 +133,26 @@ Public Class FileToolsTests
     End Sub
 
     <Fact>
+    Public Sub Info_LogsASidFileWhoseBytesAreNoSidAndFreesThePath()
+        Start()
+        Samples.Put(Path("file"), New Sid1_0 With {.PCName = "PC1", .UserName = "Everyone", .Sid = {1, 2, 3}})
+        Assert.Equal(FileTypes.Sid1_0, Info(Path("file")))
+        Assert.True(Form.txtpath.Enabled And Control("cmdbrowse").Enabled And Control("cmdinfo").Enabled)
+        Assert.EndsWith("Completed", Log())
+    End Sub
+
+    <Fact>
+    Public Sub Info_TurnsUnpackOffForAFileThatIsNoBackup()
+        Start()
+        Samples.Write(FileTypes.BackUp2_0, Path("file"))
+        Info(Path("file"))
+        IO.File.Delete(Path("file"))
+        Samples.Write(FileTypes.List2_0, Path("file"))
+        Info(Path("file"))
+        Assert.False(Control("cmdunpackbackup").Enabled)
+    End Sub
+
+    <Fact>
     Public Sub Details_ListsTheItemsOfTheFileFoundByInfo()
         Start()
         Samples.Write(FileTypes.List2_0, Path("List.FFA"), 2)
@@ -137,6 +160,27 @@ Public Class FileToolsTests
         Click("cmddetails")
         Assert.Contains("d1    " & Dir & "    bob", Log())
         Assert.Contains("f1    " & Dir & "\f1    bob", Log())
+    End Sub
+
+    ''' <summary>A library whose account bytes are no SID, then one cut short since Info read it.</summary>
+    <Fact>
+    Public Sub Details_LogsAFileThatFailsAndFreesThePathAndTheFile()
+        Start()
+        Samples.Write(FileTypes.Library1_1, Path("file"))
+        Dim Whole As Byte() = IO.File.ReadAllBytes(Path("file"))
+        Dim Data As Library1_1 = Samples.Get(Path("file"), New Library1_1)
+        Data.PCs(0).Users(0).Sid = {1, 2, 3}
+        IO.File.Delete(Path("file"))
+        Samples.Put(Path("file"), Data)
+        Info(Path("file"))
+        Click("cmddetails")
+        Assert.True(Form.txtpath.Enabled And Control("cmdbrowse").Enabled)
+        IO.File.WriteAllBytes(Path("file"), Whole.Take(Whole.Length - 4).ToArray())
+        Click("cmddetails")
+        IO.File.WriteAllBytes(Path("file"), Whole)
+        Click("cmddetails")
+        Assert.Contains("S-1-1-0", Log())
+        Assert.EndsWith("Completed", Log())
     End Sub
 
     <Fact>
@@ -164,16 +208,36 @@ Public Class FileToolsTests
         Assert.Contains("The password of the user has not been encrypted", Log())
     End Sub
 
-    ''' <summary>The installed users file (2.0, as the installer writes it) with Admin alone.</summary>
-    Private Sub WriteAdminAlone()
-        Samples.Put(Path("Users.FFA"), New UsersList2_0 With {.FileVersion = "2.0", .Users = {New User2_0 With {.Name = "Admin"}}})
+    <Fact>
+    Public Sub Check_ReadsAPasswordBeyondAscii()
+        Start()
+        Samples.Write(FileTypes.UsersList2_0, Path("Users.FFA"))
+        Dim Data As UsersList2_0 = Samples.Get(Path("Users.FFA"), New UsersList2_0)
+        Data.Users(0).PWD = Crypt("5€", 2, True)
+        IO.File.Delete(Path("Users.FFA"))
+        Samples.Put(Path("Users.FFA"), Data)
+        Form.txtpath.Text = Path("Users.FFA")
+        Click("cmdcheck")
+        Assert.DoesNotContain("corrupted", Log())
+        Assert.Contains("The password of the user is correct", Log())
+        Assert.Equal("5€", Crypt(Crypt("5€", 2, True), 2, False))
+    End Sub
+
+    ''' <summary>The installed users file (2.0, as the installer writes it, or 1.1) with Admin alone.</summary>
+    Private Sub WriteAdminAlone(Optional ByVal Users As FileTypes = FileTypes.UsersList2_0)
+        If Users = FileTypes.UsersList1_1 Then
+            Samples.Put(Path("Users.FFA"), New UsersList1_1 With {.FileVersion = "1.1", .Users = {New User1_1 With {.Name = "Admin"}}})
+        Else
+            Samples.Put(Path("Users.FFA"), New UsersList2_0 With {.FileVersion = "2.0", .Users = {New User2_0 With {.Name = "Admin"}}})
+        End If
     End Sub
 
     <Theory>
-    <InlineData(FileTypes.List1_0)> <InlineData(FileTypes.List1_1)> <InlineData(FileTypes.List2_0)>
-    Public Sub Check_GivesListItemsWhoseAdderIsNotInTheInstalledUsersFileToItsFirstUser(ByVal Kind As FileTypes)
+    <InlineData(FileTypes.List1_0, FileTypes.UsersList2_0)> <InlineData(FileTypes.List1_1, FileTypes.UsersList2_0)>
+    <InlineData(FileTypes.List2_0, FileTypes.UsersList2_0)> <InlineData(FileTypes.List1_0, FileTypes.UsersList1_1)>
+    Public Sub Check_GivesListItemsWhoseAdderIsNotInTheInstalledUsersFileToItsFirstUser(ByVal Kind As FileTypes, ByVal Users As FileTypes)
         Start()
-        WriteAdminAlone()
+        WriteAdminAlone(Users)
         Samples.Write(Kind, Path("List.FFA"))
         Form.txtpath.Text = Path("List.FFA")
         Dim Seen = Dialogs.WithAnswers(Sub() Click("cmdcheck"), Sub(f) Dialogs.Click(f, "Yes"))
@@ -214,10 +278,22 @@ Public Class FileToolsTests
         Start()
         Samples.Write(FileTypes.List2_0, Path("List.FFA"))
         Samples.Write(FileTypes.UsersList2_0, Path("Users.FFA"))
+        IO.File.WriteAllBytes(Path("b.FFAB"), New Byte(4999) {})
         Assert.Equal(3, Answer(Sub() Click("cmdcreatebackup"), Path("List.FFA"), Path("Users.FFA"), Path("b.FFAB")))
         Dim Bak As BackUp2_0 = Samples.Get(Path("b.FFAB"), New BackUp2_0)
         Assert.Equal({"f0", "bob"}, {Bak.List.Files(0).Name, Bak.Users.LastUser.Name})
         Assert.Equal(FileTypes.BackUp2_0, Info(Path("b.FFAB")))
+        Samples.Write(FileTypes.BackUp2_0, Path("s.FFAB"))
+        Assert.Equal(New IO.FileInfo(Path("s.FFAB")).Length, New IO.FileInfo(Path("b.FFAB")).Length)
+    End Sub
+
+    <Fact>
+    Public Sub CreateBackup_RefusesTwoFilesOfNoVersionFound()
+        Start()
+        Samples.Write(FileTypes.Unknown, Path("a"))
+        Samples.Write(FileTypes.Unknown, Path("b"))
+        Assert.Equal(2, Answer(Sub() Click("cmdcreatebackup"), Path("a"), Path("b"), Path("b.FFAB")))
+        Assert.Contains("The files versions are different!", Log())
     End Sub
 
     <Theory>
@@ -228,6 +304,8 @@ Public Class FileToolsTests
         Samples.Write(Kind - 8, Path("List.FFA"))
         Samples.Write(Kind - 4, Path("Users.FFA"))
         Info(Path("b.FFAB"))
+        IO.File.WriteAllBytes(Path("l.FFA"), New Byte(4999) {})
+        IO.File.WriteAllBytes(Path("u.FFA"), New Byte(4999) {})
         Assert.Equal(2, Answer(Sub() Click("cmdunpackbackup"), Path("l.FFA"), Path("u.FFA")))
         Assert.Equal(IO.File.ReadAllBytes(Path("List.FFA")), IO.File.ReadAllBytes(Path("l.FFA")))
         Assert.Equal(IO.File.ReadAllBytes(Path("Users.FFA")), IO.File.ReadAllBytes(Path("u.FFA")))
@@ -259,6 +337,21 @@ Public Class FileToolsTests
         MenuItem.PerformClick()
         Assert.Equal(Target, Info(Path("out")))
         Assert.Equal(Samples.Describe(Path("in"), Kind), Samples.Describe(Path("out"), Target))
+    End Sub
+
+    <Fact>
+    Public Sub Convert_ToUsers1_0KeepsThePasswordOfTheFirstUser()
+        Start()
+        Samples.Write(FileTypes.UsersList2_0, Path("in"))
+        Dim Data As UsersList2_0 = Samples.Get(Path("in"), New UsersList2_0)
+        Data.Users(0).PWD = Crypt("s3cret", 2, True)
+        Samples.Put(Path("in"), Data)
+        Form.txtpath.Text = Path("in")
+        Click("cmdupdate")
+        Form.cmdlineUpdate = True
+        Form.OutputPath = Path("out")
+        CType(GetType(frmmain).GetProperty("mnuusers1_0", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Form), ToolStripMenuItem).PerformClick()
+        Assert.Equal("s3cret", CType(Samples.Get(Path("out"), New UsersList1_0), UsersList1_0).Users(0).PWD)
     End Sub
 
     ''' <summary>
@@ -295,6 +388,15 @@ Public Class FileToolsTests
         Assert.EndsWith("This program searches errors in FilesAndFoldres Access data files and try to repaire them", Log())
         Click("cmdclear")
         Assert.Equal("", Log())
+    End Sub
+
+    <Fact>
+    Public Sub Paint_DrawsWithTheGraphicsItIsGiven()
+        Start()
+        Using Picture As New Drawing.Bitmap(100, 100), G As Drawing.Graphics = Drawing.Graphics.FromImage(Picture)
+            GetType(Form).GetMethod("OnPaint", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Form, {New PaintEventArgs(G, New Drawing.Rectangle(0, 0, 100, 100))})
+            Assert.Equal(Drawing.Color.Black.ToArgb(), Picture.GetPixel(50, 50).ToArgb())
+        End Using
     End Sub
 
     <Theory>
