@@ -95,6 +95,15 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
         End Select
     End Sub
 
+    ''' <summary>
+    ''' The index of the selected PC node under the root: the selected node's own, or its parent's
+    ''' when a user node is selected.
+    ''' </summary>
+    Private Function SelectedPC() As Integer
+        If TreeLibrary.SelectedNode.Level = 2 Then Return TreeLibrary.SelectedNode.Parent.Index
+        Return TreeLibrary.SelectedNode.Index
+    End Function
+
     Private Sub ClearLib()
         On Error GoTo L
         TreeLibrary.Nodes.Clear()
@@ -269,9 +278,7 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
         If IsNothing(TreeLibrary.SelectedNode) OrElse (TreeLibrary.SelectedNode.Level = 0) Then Exit Sub
 
         Dim PCTemp As PC
-        ' The PC index is the index of the PC node under the root: the selected node's own, or its
-        ' parent's when a user node is selected.
-        Dim PCIndex As Integer = If(TreeLibrary.SelectedNode.Level = 2, TreeLibrary.SelectedNode.Parent.Index, TreeLibrary.SelectedNode.Index)
+        Dim PCIndex As Integer = SelectedPC()
         PCTemp = LibFile.PCs(PCIndex)
 
         frmPCdata.txtname.Text = PCTemp.Name
@@ -335,8 +342,7 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
         UserTemp.Description = UserDesc
         UserTemp.Group = UserGroup
         UserTemp.Sid = UserSid
-        ' The user goes to the PC of the PC node, or of the selected user node's parent.
-        Dim PCIndex As Integer = If(TreeLibrary.SelectedNode.Level = 2, TreeLibrary.SelectedNode.Parent.Index, TreeLibrary.SelectedNode.Index)
+        Dim PCIndex As Integer = SelectedPC()
         ReDim Preserve LibFile.PCs(PCIndex).Users(LibFile.PCs(PCIndex).Users.GetUpperBound(0) + 1)
         LibFile.PCs(PCIndex).Users(LibFile.PCs(PCIndex).Users.GetUpperBound(0)) = UserTemp
 
