@@ -159,30 +159,23 @@ Public Class JobTests
     Public Sub EditRule_ShowsTheUserOfTheEditedRule()
         Dim Main As frmmain = Ffa.Start(0)
         Try
-            CType(Ffa.Part(Main, "lstlist"), ListView).Items.Add(New ListViewItem({"BIG.FFA", IO.Path.Combine(Main.ProgPath, "BIG.FFA"), "File", "3", "Admin"})).Selected = True
             Dim Row As ListViewItem = Nothing
             ' Mono cannot read or change the access list: its error windows are answered with Continue.
-            Dim Answer As Action(Of Form) = Nothing
-            Answer = Sub(f)
-                         If TypeName(f) = "MsgError" Then
-                             Dialogs.Click(f, "Continue")
-                         ElseIf TypeName(f) = "MessageBoxForm" Then
-                             Dialogs.Click(f, "Yes")
-                         ElseIf TypeOf f Is frmnewrule Then
-                             CType(Ffa.Part(f, "cmbevent"), ComboBox).SelectedItem = "Modify"
-                             CType(Ffa.Part(f, "cmbtype"), ComboBox).SelectedItem = "Allow"
-                             CType(Ffa.Part(f, "cmdsave"), Button).PerformClick()
-                         ElseIf TypeOf f Is frmACLEditor Then
-                             Ffa.AfterLoad(f, Sub()
-                                                  Dim Rules As ListView = CType(Ffa.Part(f, "lstrules"), ListView)
-                                                  Rules.Items.Add(New ListViewItem({"Read", "Allow", "131209", "Everyone"})).Selected = True
-                                                  Dialogs.WithAnswers(Sub() CType(Ffa.Part(f, "cmdedit"), Button).PerformClick(), Answer)
-                                                  Row = Rules.Items(Rules.Items.Count - 1)
-                                                  Dialogs.Click(f, "Cancel")
-                                              End Sub)
-                         End If
-                     End Sub
-            Dialogs.WithAnswers(Sub() Ffa.Click(Main, "ChangeAccessToolStripMenuItem"), Answer)
+            InEditor(Main, Sub(f)
+                               Dim Rules As ListView = CType(Ffa.Part(f, "lstrules"), ListView)
+                               Rules.Items.Add(New ListViewItem({"Read", "Allow", "131209", "Everyone"})).Selected = True
+                               Dialogs.WithAnswers(Sub() CType(Ffa.Part(f, "cmdedit"), Button).PerformClick(),
+                                                   Sub(o)
+                                                       If TypeName(o) = "MsgError" Then
+                                                           Dialogs.Click(o, "Continue")
+                                                       ElseIf TypeName(o) = "MessageBoxForm" Then
+                                                           Dialogs.Click(o, "Yes")
+                                                       Else
+                                                           SaveRule(o, "Modify", "Allow")
+                                                       End If
+                                                   End Sub)
+                               Row = Rules.Items(Rules.Items.Count - 1)
+                           End Sub)
             Assert.Equal({"Modify", "Allow", "197055", CType(Ffa.Window("frmACLEditor"), frmACLEditor).SIDName(Main.UserID)}, Row.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(c) c.Text))
         Finally
             Main.Close()
