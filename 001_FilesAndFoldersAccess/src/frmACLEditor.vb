@@ -128,10 +128,10 @@ err_:   frmMain.AddLog(MsgLog.General.ErrorOcc(frmMain.LangID))
         ' Result 0 resumes at the statement after the failing one. Result 1 abandons the handler,
         ' and result 2 saves the log and ends the whole process.
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'ok
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
-            Case 2 'esci
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 frmMain.DoSaveLog()
                 End
         End Select
@@ -172,10 +172,10 @@ err_:   frmMain.AddLog(MsgLog.General.ErrorOcc(frmMain.LangID))
         Exit Sub
 err_:   frmMain.AddLog(MsgLog.General.ErrorOcc(frmMain.LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'ok
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
-            Case 2 'esci
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 frmMain.DoSaveLog()
                 End
         End Select
@@ -204,10 +204,10 @@ err_:   frmMain.AddLog(MsgLog.General.ErrorOcc(frmMain.LangID))
         Exit Sub
 err_:   frmMain.AddLog(MsgLog.General.ErrorOcc(frmMain.LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'ok
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
-            Case 2 'esci
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 frmMain.DoSaveLog()
                 End
         End Select
@@ -251,10 +251,10 @@ err_:   frmMain.AddLog(MsgLog.General.ErrorOcc(frmMain.LangID))
         Exit Sub
 err_:   frmMain.AddLog(MsgLog.General.ErrorOcc(frmMain.LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'ok
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
-            Case 2 'esci
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 frmMain.DoSaveLog()
                 End
         End Select
@@ -288,10 +288,10 @@ err_:   frmMain.AddLog(MsgLog.General.ErrorOcc(frmMain.LangID))
         Exit Sub
 err_:   frmMain.AddLog(MsgLog.General.ErrorOcc(frmMain.LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'ok
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
-            Case 2 'esci
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 frmMain.DoSaveLog()
                 End
         End Select
@@ -316,10 +316,10 @@ err_:   frmMain.AddLog(MsgLog.General.ErrorOcc(frmMain.LangID))
         Exit Sub
 err_:   frmMain.AddLog(MsgLog.General.ErrorOcc(frmMain.LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'ok
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
-            Case 2 'esci
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 frmMain.DoSaveLog()
                 End
         End Select
@@ -391,11 +391,11 @@ err_:   frmMain.AddLog(MsgLog.General.ErrorOcc(frmMain.LangID))
         Exit Sub
 err_:   frmMain.AddLog(MsgLog.General.ErrorOcc(frmMain.LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'ok
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
+            Case MsgError.Resume.Same
                 FileClose(1)
-            Case 2 'esci
+            Case MsgError.Resume.Exi
                 frmMain.DoSaveLog()
                 End
         End Select
@@ -430,10 +430,10 @@ err_:   frmMain.AddLog(MsgLog.General.ErrorOcc(frmMain.LangID))
         Exit Sub
 err_:   frmMain.AddLog(MsgLog.General.ErrorOcc(frmMain.LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'ok
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
-            Case 2 'esci
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 frmMain.DoSaveLog()
                 End
         End Select
@@ -462,10 +462,10 @@ err_:   frmMain.AddLog(MsgLog.General.ErrorOcc(frmMain.LangID))
         Exit Sub
 err_:   frmMain.AddLog(MsgLog.General.ErrorOcc(frmMain.LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'ok
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
-            Case 2 'esci
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 frmMain.DoSaveLog()
                 End
         End Select

@@ -19,11 +19,11 @@ Public Class frmLibdata
         Languages.FilesAndFoldersAccess.Libdata.frmLibdata.InterfaceTexts(Me, frmmain.LangID)
         Exit Sub
 Err:    Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case Is = 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case Is = 1
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case Is = 2
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub

@@ -17,11 +17,11 @@ Public Class frmUserInfo
         End With
         Exit Sub
 Err:    Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case Is = 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case Is = 1
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case Is = 2
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub

@@ -39,11 +39,11 @@ Public Class frmUserdata
         txtsid.Text = New Security.Principal.SecurityIdentifier(Sid, 0).Value
         Exit Sub
 Err:    Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case Is = 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case Is = 1
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case Is = 2
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub
@@ -55,11 +55,11 @@ Err:    Select Case MsgError.MsgError.MsgError(Me, Err)
         If Sid IsNot Nothing Then txtsid.Text = New Security.Principal.SecurityIdentifier(Sid, 0).Value
         Exit Sub
 Err:    Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case Is = 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case Is = 1
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case Is = 2
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub

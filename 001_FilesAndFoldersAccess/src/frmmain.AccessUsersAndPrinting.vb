@@ -31,11 +31,11 @@ ErrorHandler:
         ' failing one, 1 leaves the handler, and 2 saves the log, then End stops the whole
         ' application at once.
         Select Case MsgError.MsgError.MsgError(Me, Err())
-            Case 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case 2
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select
@@ -57,11 +57,11 @@ ErrorHandler:
 ErrorHandler:
         AddLog(MsgLog.General.ErrorOcc(LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err())
-            Case 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case 2
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select
@@ -82,11 +82,11 @@ ErrorHandler:
 ErrorHandler:
         AddLog(MsgLog.General.ErrorOcc(LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err())
-            Case 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case 2
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select
@@ -130,11 +130,11 @@ ErrorHandler:
 ErrorHandler:
         AddLog(MsgLog.General.ErrorOcc(LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err())
-            Case 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case 2
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select
@@ -168,11 +168,11 @@ ErrorHandler:
 ErrorHandler:
         AddLog(MsgLog.General.ErrorOcc(LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err())
-            Case 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case 2
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select
@@ -198,11 +198,11 @@ ErrorHandler:
 ErrorHandler:
         AddLog(MsgLog.General.ErrorOcc(LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err())
-            Case 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case 2
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select
@@ -214,11 +214,11 @@ ErrorHandler:
 ErrorHandler:
         AddLog(MsgLog.General.ErrorOcc(LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err())
-            Case 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case 2
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select
@@ -229,11 +229,11 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         Select Case MsgError.MsgError.MsgError(Me, Err())
-            Case 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case 2
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select
@@ -258,11 +258,11 @@ ErrorHandler:
 ErrorHandler:
         AddLog(MsgLog.General.ErrorOcc(LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err())
-            Case 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case 2
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select
@@ -282,11 +282,11 @@ ErrorHandler:
 ErrorHandler:
         AddLog(MsgLog.General.ErrorOcc(LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err())
-            Case 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case 2
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select
@@ -314,11 +314,11 @@ ErrorHandler:
 ErrorHandler:
         AddLog(MsgLog.General.ErrorOcc(LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err())
-            Case 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case 2
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select
@@ -394,13 +394,13 @@ ErrorHandler:
 ErrorHandler:
         AddLog(MsgLog.General.ErrorOcc(LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err())
-            Case 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
+            Case MsgError.Resume.Same
                 ' Here a result of 1 ends the job by clearing HasMorePages rather than leaving the
                 ' sub early, so PrintPage is not called again.
                 e.HasMorePages = False
-            Case 2
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select
@@ -456,11 +456,11 @@ ErrorHandler:
 ErrorHandler:
         AddLog(MsgLog.General.ErrorOcc(LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err())
-            Case 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
+            Case MsgError.Resume.Same
                 e.HasMorePages = False
-            Case 2
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select
@@ -485,11 +485,11 @@ ErrorHandler:
 ErrorHandler:
         AddLog(MsgLog.General.ErrorOcc(LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err())
-            Case 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case 2
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select
@@ -524,11 +524,11 @@ ErrorHandler:
 ErrorHandler:
         AddLog(MsgLog.General.ErrorOcc(LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err())
-            Case 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case 2
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select

@@ -91,11 +91,11 @@ err:
         AddLog(MsgLog.General.ErrorOcc(LangID))
         FileClose(1)
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'Ignora
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1 'Riprova
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case 2 'Esce
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select
@@ -130,11 +130,11 @@ Start:
 err:
         AddLog(MsgLog.General.ErrorOcc(LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'Ignora
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1 'Riprova
+            Case MsgError.Resume.Same
                 Resume Start
-            Case 2 'Esce
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select
@@ -245,11 +245,11 @@ err:
         AddLog(MsgLog.General.ErrorOcc(LangID))
         FileClose(1)
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'Ignora
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1 'Riprova
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case 2 'Esce
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select
@@ -306,11 +306,11 @@ err:
 err:
         AddLog(MsgLog.General.ErrorOcc(LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'Ignora
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1 'Riprova
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case 2 'Esce
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select
@@ -350,11 +350,11 @@ err:
 err:
         AddLog(MsgLog.General.ErrorOcc(LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'Ignora
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1 'Riprova
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case 2 'Esce
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select
@@ -394,11 +394,11 @@ err:
 err:
         AddLog(MsgLog.General.ErrorOcc(LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'Ignora
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1 'Riprova
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case 2 'Esce
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select

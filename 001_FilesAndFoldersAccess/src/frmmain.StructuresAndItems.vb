@@ -104,10 +104,10 @@ Partial Public Class frmmain
 ' leaves the sub, and 2 writes the log and ends the program.
 Err:    AddLog(MsgLog.General.ErrorOcc(LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err())
-            Case 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
-            Case 2
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select
@@ -159,10 +159,10 @@ Err:    AddLog(MsgLog.General.ErrorOcc(LangID))
         Exit Sub
 Err:    AddLog(MsgLog.General.ErrorOcc(LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err())
-            Case 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
-            Case 2
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select
@@ -222,10 +222,10 @@ Err:    AddLog(MsgLog.General.ErrorOcc(LangID))
         Exit Sub
 Err:    AddLog(MsgLog.General.ErrorOcc(LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err())
-            Case 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
-            Case 2
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select
@@ -340,10 +340,10 @@ Err:    AddLog(MsgLog.General.ErrorOcc(LangID))
         GoTo CloseFiles
 Err:    AddLog(MsgLog.General.ErrorOcc(LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err())
-            Case 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
-            Case 2
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select
@@ -387,11 +387,11 @@ CloseFiles:
         Exit Sub
 Err:    AddLog(MsgLog.General.ErrorOcc(LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err())
-            Case 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
+            Case MsgError.Resume.Same
                 FileClose(1)
-            Case 2
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select
@@ -436,11 +436,11 @@ Err:    AddLog(MsgLog.General.ErrorOcc(LangID))
         Exit Sub
 Err:    AddLog(MsgLog.General.ErrorOcc(LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err())
-            Case 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
+            Case MsgError.Resume.Same
                 FileClose(1)
-            Case 2
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select
@@ -455,10 +455,10 @@ Err:    AddLog(MsgLog.General.ErrorOcc(LangID))
         Exit Sub
 Err:    AddLog(MsgLog.General.ErrorOcc(LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err())
-            Case 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
-            Case 2
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select
@@ -472,10 +472,10 @@ Err:    AddLog(MsgLog.General.ErrorOcc(LangID))
         Exit Sub
 Err:    AddLog(MsgLog.General.ErrorOcc(LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err())
-            Case 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
-            Case 2
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 DoSaveLog()
                 End
         End Select

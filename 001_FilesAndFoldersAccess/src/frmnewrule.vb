@@ -35,11 +35,11 @@ Public Class frmnewrule
         Exit Sub
 ' A result of 0 resumes at the next statement, 1 leaves the sub, and 2 ends the whole application.
 Err:    Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case Is = 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case Is = 1
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case Is = 2
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub
@@ -69,12 +69,12 @@ Err:    Select Case MsgError.MsgError.MsgError(Me, Err)
         Me.Close()
         Exit Sub
 Err:    Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case Is = 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case Is = 1
+            Case MsgError.Resume.Same
                 If frmmain.UserID Is frmmain.Everyone Then frmmain.UserID = OldUser
                 Exit Sub
-            Case Is = 2
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub

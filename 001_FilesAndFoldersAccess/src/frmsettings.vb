@@ -21,11 +21,11 @@ Public Class frmsettings
         Exit Sub
 Err:    frmmain.AddLog(Languages.FilesAndFoldersAccess.MsgLog.General.ErrorOcc(frmmain.LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case 2
+            Case MsgError.Resume.Exi
                 frmmain.DoSaveLog()
                 End
         End Select
@@ -47,11 +47,11 @@ Err:    frmmain.AddLog(Languages.FilesAndFoldersAccess.MsgLog.General.ErrorOcc(f
         Exit Sub
 Err:    frmmain.AddLog(Languages.FilesAndFoldersAccess.MsgLog.General.ErrorOcc(frmmain.LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case 2
+            Case MsgError.Resume.Exi
                 frmmain.DoSaveLog()
                 End
         End Select

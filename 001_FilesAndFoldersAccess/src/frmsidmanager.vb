@@ -87,10 +87,10 @@ Public Class frmsidmanager
 ' Result 0 resumes at the statement after the one that failed. Result 1 leaves the Select and the
 ' routine returns. Result 2 ends the program with End.
 L:      Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'Continuar
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1 'Reintentar
-            Case 2
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub
@@ -117,10 +117,10 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
         SidManager.frmSidManager.InterfaceTexts(Me, frmmain.LangID)
         Exit Sub
 L:      Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'Continuar
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1 'Reintentar
-            Case 2
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub
@@ -148,10 +148,10 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
         SidManager.frmSidManager.InterfaceTexts(Me, frmmain.LangID)
         Exit Sub
 L:      Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'Continuar
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1 'Reintentar
-            Case 2
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub
@@ -163,10 +163,10 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
         SidManager.frmSidManager.InterfaceTexts(Me, frmmain.LangID)
         Exit Sub
 L:      Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'Continuar
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1 'Reintentar
-            Case 2
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub
@@ -194,11 +194,11 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
         UpdateLib()
         Exit Sub
 L:      Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'Continuar
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1 'Reintentar
+            Case MsgError.Resume.Same
                 FileClose(1)
-            Case 2
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub
@@ -215,10 +215,10 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
         FileClose(1)
         Exit Sub
 L:      Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'Continuar
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1 'Reintentar
-            Case 2
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub
@@ -240,10 +240,10 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
 
         Exit Sub
 L:      Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'Continuar
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1 'Reintentar
-            Case 2
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub
@@ -265,10 +265,10 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
         UpdateLib()
         Exit Sub
 L:      Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'Continuar
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1 'Reintentar
-            Case 2
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub
@@ -292,10 +292,10 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
         UpdateLib()
         Exit Sub
 L:      Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'Continuar
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1 'Reintentar
-            Case 2
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub
@@ -323,10 +323,10 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
         UpdateLib()
         Exit Sub
 L:      Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'Continuar
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1 'Reintentar
-            Case 2
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub
@@ -349,10 +349,10 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
         UpdateLib()
         Exit Sub
 L:      Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'Continuar
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1 'Reintentar
-            Case 2
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub
@@ -383,10 +383,10 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
         UpdateLib()
         Exit Sub
 L:      Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'Continuar
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1 'Reintentar
-            Case 2
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub
@@ -411,10 +411,10 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
         UpdateLib()
         Exit Sub
 L:      Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'Continuar
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1 'Reintentar
-            Case 2
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub
@@ -436,10 +436,10 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
         End If
         Exit Sub
 L:      Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'Continuar
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1 'Reintentar
-            Case 2
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub
@@ -455,10 +455,10 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
         UpdateLib()
         Exit Sub
 L:      Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'Continuar
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1 'Reintentar
-            Case 2
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub
@@ -521,10 +521,10 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
         Progress.Visible = False
         Exit Sub
 L:      Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'Continuar
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1 'Reintentar
-            Case 2
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub
@@ -579,10 +579,10 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
         Progress.Visible = False
         Exit Sub
 L:      Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'Continuar
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1 'Reintentar
-            Case 2
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub
@@ -598,10 +598,10 @@ L:      Select Case MsgError.MsgError.MsgError(Me, Err)
         frmmain.AddedUsers(frmmain.AddedUsers.GetUpperBound(0)).Sid = lstusers.SelectedItems(0).Tag
         Exit Sub
 L:      Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'Continuar
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case 1 'Reintentar
-            Case 2
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub
