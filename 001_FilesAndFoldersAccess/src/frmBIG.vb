@@ -22,7 +22,7 @@ Public Class frmBIG
         End Try
 
         ' See if is in a supported version
-        If z.FileVersion <> "1.0" Then
+        If z.FileVersion <> frmwinusers.BIGLastVersion Then
             ' cmdsave_Click always writes "1.0", so any other value means the record does not
             ' match this layout.
             MsgBox(Languages.FilesAndFoldersAccess.Main.Messages.DialogBoxes.FileNotValid(frmmain.LangID))
@@ -61,8 +61,8 @@ Public Class frmBIG
     Private Sub cmdsave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdsave.Click
         Dim z As New frmwinusers.BuiltInGroups
         ' frmBIG_Load accepts only this value. A change to the record layout needs a new version
-        ' string in both places.
-        z.FileVersion = "1.0"
+        ' string in BIGLastVersion.
+        z.FileVersion = frmwinusers.BIGLastVersion
         z.AccountOperators = lstgroups.GetItemChecked(0)
         z.Administrators = lstgroups.GetItemChecked(1)
         z.Anonymous = lstgroups.GetItemChecked(2)

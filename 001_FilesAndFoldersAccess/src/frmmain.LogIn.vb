@@ -131,7 +131,7 @@ Err:
 
         AddedTmpList = False
 
-        If SaveFile.FileVersion <> "2.0" Then
+        If SaveFile.FileVersion <> ListFileVer Then
             MsgBox(Languages.FilesAndFoldersAccess.Main.Messages.DialogBoxes.FileNotValid(LangID), MsgBoxStyle.Critical)
             End
         End If

@@ -213,7 +213,7 @@ err:
         FileGet(1, UsersFile)
         FileClose(1)
 
-        If UsersFile.FileVersion <> "2.0" Then
+        If UsersFile.FileVersion <> UsersFileVer Then
             MsgBox(Messages.DialogBoxes.FileNotValid(LangID))
             End
         End If

@@ -31,7 +31,7 @@ Public Class frmtemplist
                 Exit Sub
             Case Else
                 Dim TempList As New frmmain.List
-                TempList.FileVersion = "2.0"
+                TempList.FileVersion = frmmain.ListFileVer
                 ' With nothing ticked the bound is -1, giving an empty array and a loop that never
                 ' runs.
                 ReDim TempList.Files(lstfiles.CheckedItems.Count - 1)
@@ -49,7 +49,7 @@ Public Class frmtemplist
                 FileClose(1)
                 If chkdelete.Checked = True Then
                     Dim TempSaveFile As New frmmain.List
-                    TempSaveFile.FileVersion = "2.0"
+                    TempSaveFile.FileVersion = frmmain.ListFileVer
                     ' The kept array holds only the unticked entries, e.g. 10 files with 3 ticked
                     ' gives bounds 0 to 6.
                     ReDim TempSaveFile.Files(lstfiles.Items.Count - lstfiles.CheckedItems.Count - 1)
