@@ -227,8 +227,7 @@ err_:   frmMain.AddLog(MsgLog.General.ErrorOcc(frmMain.LangID))
         'modifica annullata?
         If Canceled Then Exit Sub
         'sei sicuro?
-        Dim Result = MsgBox(ACLEditor.Messages.Rules.DoEdit(frmMain.LangID), MsgBoxStyle.YesNo + MsgBoxStyle.Question)
-        If Result = MsgBoxResult.No Then Exit Sub
+        If MsgBox(ACLEditor.Messages.Rules.DoEdit(frmMain.LangID), MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
         'nuova regola
         If lstrules.SelectedItems.Count = 0 Then Exit Sub
         ' The edited row is re-added at the end, so row order no longer follows RulesList.
@@ -271,8 +270,7 @@ err_:   frmMain.AddLog(MsgLog.General.ErrorOcc(frmMain.LangID))
         'vecchia regola
         Dim R As New System.Security.AccessControl.FileSystemAccessRule(st, CInt(lstrules.SelectedItems(0).SubItems(2).Text), [Enum].Parse(TR.AccessControlType.GetType, lstrules.SelectedItems(0).SubItems(1).Text)) 'preleva la regola selezionata e la trasforma in regola (mentre la vecchia è ancora presente)
         'sei sicuro?
-        Dim Result = MsgBox(ACLEditor.Messages.Rules.DoDelete(frmMain.LangID), MsgBoxStyle.YesNo + MsgBoxStyle.Question)
-        If Result = MsgBoxResult.No Then Exit Sub
+        If MsgBox(ACLEditor.Messages.Rules.DoDelete(frmMain.LangID), MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
         'nuova regola
         If lstrules.SelectedItems.Count = 0 Then Exit Sub
         lstrules.SelectedItems(0).Remove() 'rimuovi nella listview

@@ -76,14 +76,11 @@ Err:
     End Function
     Public Sub LogIn()
         On Error GoTo Err
-        Dim MsgResult As Object
         AddLog(Languages.FilesAndFoldersAccess.MsgLog.Main.TryLogIn(LangID))
         If Logged Then
-            MsgResult = MsgBox(Languages.FilesAndFoldersAccess.Main.Messages.Log.AlredyLogged(LangID), _
-                               MsgBoxStyle.YesNo + MsgBoxStyle.Question)
-            If MsgResult = MsgBoxResult.No Then Exit Sub
-            Dim I As System.EventArgs = New System.EventArgs()
-            LogOutToolStripMenuItem_Click(Me, I)
+            If MsgBox(Languages.FilesAndFoldersAccess.Main.Messages.Log.AlredyLogged(LangID), _
+                      MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
+            LogOutToolStripMenuItem_Click(Me, New System.EventArgs())
         End If
 
         If UsersFile.LastUser.AutoLogIn Then

@@ -54,7 +54,7 @@ Partial Public Class frmmain
         Dim Files As Integer = -1
         Dim Folders As Integer = -1
         For i = 0 To lstlist.Items.Count - 1
-            If CType(lstlist.Items(i).SubItems.Item(2).Text, String) = "File" Then Files += 1 Else If CType(lstlist.Items(i).SubItems.Item(2).Text, String) = Messages.List.Folder(LangID) Then Folders += 1
+            If lstlist.Items(i).SubItems.Item(2).Text = "File" Then Files += 1 Else If lstlist.Items(i).SubItems.Item(2).Text = Messages.List.Folder(LangID) Then Folders += 1
         Next
 
         ReDim SaveFile.Files(Files)
@@ -63,17 +63,17 @@ Partial Public Class frmmain
         Folders = 0
 
         For y = 0 To lstlist.Items.Count - 1
-            If CType(lstlist.Items(y).SubItems.Item(2).Text, String) = "File" Then
-                SaveFile.Files(Files).Name = CType(lstlist.Items.Item(y).Text, String)
-                SaveFile.Files(Files).Path = CType(lstlist.Items.Item(y).SubItems.Item(1).Text, String)
-                SaveFile.Files(Files).Adder = UserBYName(CType(lstlist.Items.Item(y).SubItems.Item(4).Text, String))
+            If lstlist.Items(y).SubItems.Item(2).Text = "File" Then
+                SaveFile.Files(Files).Name = lstlist.Items.Item(y).Text
+                SaveFile.Files(Files).Path = lstlist.Items.Item(y).SubItems.Item(1).Text
+                SaveFile.Files(Files).Adder = UserBYName(lstlist.Items.Item(y).SubItems.Item(4).Text)
 
                 Files += 1
             Else
-                If CType(lstlist.Items(y).SubItems.Item(2).Text, String) = Messages.List.Folder(LangID) Then
-                    SaveFile.Folders(Folders).Name = CType(lstlist.Items.Item(y).Text, String)
-                    SaveFile.Folders(Folders).Path = CType(lstlist.Items.Item(y).SubItems.Item(1).Text, String)
-                    SaveFile.Folders(Folders).Adder = UserBYName(CType(lstlist.Items.Item(y).SubItems.Item(4).Text, String))
+                If lstlist.Items(y).SubItems.Item(2).Text = Messages.List.Folder(LangID) Then
+                    SaveFile.Folders(Folders).Name = lstlist.Items.Item(y).Text
+                    SaveFile.Folders(Folders).Path = lstlist.Items.Item(y).SubItems.Item(1).Text
+                    SaveFile.Folders(Folders).Adder = UserBYName(lstlist.Items.Item(y).SubItems.Item(4).Text)
 
                     Folders += 1
                 End If

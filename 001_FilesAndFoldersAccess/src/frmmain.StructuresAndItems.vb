@@ -83,17 +83,15 @@ Partial Public Class frmmain
         ' Column 2 holds the localized File or Folder label, and that label decides how the item
         ' is opened.
         If lstlist.SelectedItems.Item(0).SubItems(2).Text = Main.Messages.List.File(LangID) Then
-            Dim ext, ext2 As String
-            ext2 = ""
-            ext = ""
+            Dim ext, AssociatedProgram As String
             ext = My.Computer.FileSystem.GetFileInfo(lstlist.SelectedItems.Item(0).SubItems(1).Text).Extension
             If ext.ToLower = ".exe" Then
                 ' Executables are started directly. Any other file is passed, in quotes, to the
                 ' program that FindAssociatedProgram returns for its extension.
                 Shell(lstlist.SelectedItems.Item(0).SubItems(1).Text, AppWinStyle.NormalFocus)
             Else
-                ext2 = FindAssociatedProgram(ext)
-                Shell(ext2 & " " & Chr(34) & lstlist.SelectedItems.Item(0).SubItems(1).Text & Chr(34), AppWinStyle.NormalFocus)
+                AssociatedProgram = FindAssociatedProgram(ext)
+                Shell(AssociatedProgram & " " & Chr(34) & lstlist.SelectedItems.Item(0).SubItems(1).Text & Chr(34), AppWinStyle.NormalFocus)
             End If
         Else
             Shell(Environ("WinDir") & "\explorer.exe " & lstlist.SelectedItems.Item(0).SubItems(1).Text, AppWinStyle.NormalFocus)

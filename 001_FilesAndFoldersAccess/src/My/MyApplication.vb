@@ -8,11 +8,9 @@ Namespace My
             My.Forms.frmmain.AddLog("Started")
             For i = 0 To My.Application.CommandLineArgs.Count - 1
                 If My.Application.CommandLineArgs(i) = "/ras" Then
-                    Dim rawdata As String = ""
-                    rawdata = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\Sett.tmp")
                     ' Fields are "|"-separated in fixed order: path, language, log view,
                     ' change-user, save-log, log path. Fewer than six fields throws.
-                    sett = Split(rawdata, "|")
+                    sett = Split(My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\Sett.tmp"), "|")
                     My.Forms.frmmain.ProgPath = sett(0)
                     My.Forms.frmmain.LangID = CInt(sett(1))
                     My.Forms.frmlogwin.LogInView = CInt(sett(2))
