@@ -1,12 +1,12 @@
 Imports Languages.FilesAndFoldersAccess.LogIn
 Public Class frmlogwin
-    Dim Log As Boolean = False
+    Dim LoggedIn As Boolean = False
     Dim Index As Integer = -1
     Public LogInView As Integer
 
     Private Sub frmlogin_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         On Error GoTo ErrHandler
-        If Log = False Then
+        If LoggedIn = False Then
             frmmain.LoggedUser = frmmain.NotLogged
             frmmain.Logged = False
         End If
@@ -92,7 +92,7 @@ ErrHandler:    'User defined error handler
                 TempEnc.DValue = aa + 2
                 frmmain.UsersFile.Users(aa).PWD = TempEnc.Decrypt(frmmain.UsersFile.Users(aa).PWD)
             Next aa
-            Log = True
+            LoggedIn = True
             Me.Close()
         Else
             MsgBox(Messages.Users.Wrong(frmmain.LangID), MsgBoxStyle.Critical)

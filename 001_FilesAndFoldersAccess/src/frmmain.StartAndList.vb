@@ -218,18 +218,18 @@ err:
             End
         End If
 
-        Dim Encode As Crypt = New Crypt
-        Dim i2 As Object
+        Dim Decode As Crypt = New Crypt
+        Dim i As Object
 
-        Encode.MValue = 5
-        Encode.QValue = 4
-        Encode.AValue = 1
-        Encode.BValue = 86
-        Encode.CValue = 15
+        Decode.MValue = 5
+        Decode.QValue = 4
+        Decode.AValue = 1
+        Decode.BValue = 86
+        Decode.CValue = 15
 
-        For i2 = 0 To UsersFile.Users.GetUpperBound(0)
-            Encode.DValue = i2 + 2
-            UsersFile.Users(i2).PWD = Encode.Decrypt(UsersFile.Users(i2).PWD)
+        For i = 0 To UsersFile.Users.GetUpperBound(0)
+            Decode.DValue = i + 2
+            UsersFile.Users(i).PWD = Decode.Decrypt(UsersFile.Users(i).PWD)
         Next
 
         AddLog(MsgLog.Main.Initialized(LangID))

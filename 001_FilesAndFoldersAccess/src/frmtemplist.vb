@@ -22,7 +22,7 @@ Public Class frmtemplist
     End Sub
 
     Private Sub cmdsave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdsave.Click
-        On Error GoTo Description
+        On Error GoTo ErrorHandler
         frmmain.Save.Title = "Select a file"
         frmmain.Save.Filter = "FilesAndFolders Access List|*.FFA"
         frmmain.Save.FilterIndex = 0
@@ -79,7 +79,7 @@ Public Class frmtemplist
         End Select
         Exit Sub
 
-Description:
+ErrorHandler:
         frmmain.AddLog(MsgLog.General.ErrorOcc(frmmain.LangID))
         FileClose(1)
         Select Case MsgError.MsgError.MsgError(Me, Err)

@@ -140,17 +140,17 @@ ErrorHandler:
 
         End If
 
-        Dim trov As Boolean = False
+        Dim Found As Boolean = False
 
         For i As Integer = 0 To lstdetails.Items.Count - 1
 
             If txtname.Text = lstdetails.Items(i).Text Then
-                trov = True
+                Found = True
             End If
 
         Next
 
-        If trov Then
+        If Found Then
             MsgBox(Languages.FilesAndFoldersAccess.UsersManager.Messages.Password.AlredyExist(frmmain.LangID), MsgBoxStyle.Critical)
 
             Exit Sub
@@ -251,17 +251,17 @@ ErrorHandler:
             Exit Sub
         End If
 
-        Dim trov As Boolean = False
+        Dim Found As Boolean = False
 
         For i As Integer = 0 To lstdetails.Items.Count - 1
 
             If txtname.Text = lstdetails.Items(i).Text And Not lstusers.SelectedIndex = i Then
-                trov = True
+                Found = True
             End If
 
         Next
 
-        If trov Then
+        If Found Then
             MsgBox(Languages.FilesAndFoldersAccess.UsersManager.Messages.Password.AlredyExist(frmmain.LangID), MsgBoxStyle.Critical)
 
             Exit Sub
