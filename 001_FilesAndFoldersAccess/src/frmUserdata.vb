@@ -34,7 +34,7 @@ Public Class frmUserdata
         FileOpen(1, Open.FileName, OpenMode.Binary)
         FileGet(1, Loaded)
         FileClose(1)
-        Sid = Loaded.a
+        Sid = Loaded.BinaryForm
         If txtname.Text = "" Then txtname.Text = Loaded.UserName
         txtsid.Text = New Security.Principal.SecurityIdentifier(Sid, 0).Value
         Exit Sub

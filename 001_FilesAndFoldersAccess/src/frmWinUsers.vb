@@ -39,7 +39,7 @@ Public Class frmwinusers
     End Structure
     Public BUILTIN() As Security.Principal.SecurityIdentifier
 
-    Private UserN As Integer
+    Private LastProfile As Integer
     ''' <summary>
     ''' One buffer is shared by load and export. Each overwrites all of its fields before use.
     ''' </summary>
@@ -256,7 +256,7 @@ err:
         ' A loaded entry lives only in the list. cmdupdate clears the list, so the entry is gone
         ' after an update.
         lstusers.Items.Add(Sid.PCName & "\" & Sid.UserName)
-        lstusers.Items(lstusers.Items.Count - 1).Tag = Sid.a
+        lstusers.Items(lstusers.Items.Count - 1).Tag = Sid.BinaryForm
 
         frmmain.AddLog(MsgLog.General.Completed(frmmain.LangID))
 
@@ -292,7 +292,7 @@ Err:
         ' UserName "User1". With no backslash, index 1 is out of range and the error handler runs.
         Sid.PCName = Split(lstusers.SelectedItems(0).Text, "\")(0)
         Sid.UserName = Split(lstusers.SelectedItems(0).Text, "\", , )(1)
-        Sid.a = CType(lstusers.SelectedItems(0).Tag, Byte())
+        Sid.BinaryForm = CType(lstusers.SelectedItems(0).Tag, Byte())
         FileOpen(1, Save.FileName, OpenMode.Binary)
         FilePut(1, Sid)
         FileClose(1)
@@ -327,20 +327,20 @@ Err:
 
     Private Sub cmdupdate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdupdate.Click
         On Error GoTo err
-        Dim Users As Object, Sequence() As Byte
+        Dim PathParts As Object, Sequence() As Byte
         lstusers.Items.Clear()
         ' SubKeyCount - 1 is the index of the last profile subkey, so the loop below covers every
         ' profile. With no profiles it is -1 and the loop does not run.
-        UserN = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\ProfileList").SubKeyCount - 1
-        Dim Users2() As String = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\ProfileList").GetSubKeyNames
-        For cnt As Integer = 0 To UserN
+        LastProfile = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\ProfileList").SubKeyCount - 1
+        Dim ProfileKeys() As String = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\ProfileList").GetSubKeyNames
+        For cnt As Integer = 0 To LastProfile
             ' The last path segment of ProfileImagePath (the profile folder name) is used as the
             ' account name, giving "ComputerName\FolderName".
-            Users = Split(CType(Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\ProfileList\" & Users2(cnt)).GetValue("ProfileImagePath"), String), "\")
-            lstusers.Items.Add(My.Computer.Name & "\" & Users(UBound(Users)))
+            PathParts = Split(CType(Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\ProfileList\" & ProfileKeys(cnt)).GetValue("ProfileImagePath"), String), "\")
+            lstusers.Items.Add(My.Computer.Name & "\" & PathParts(UBound(PathParts)))
             ' Tag holds the registry "Sid" value. cmdchange and cmdexport cast Tag to Byte(), so
             ' every list source must store the binary SID form.
-            lstusers.Items(lstusers.Items.Count - 1).Tag = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\ProfileList\" & Users2(cnt)).GetValue("Sid")
+            lstusers.Items(lstusers.Items.Count - 1).Tag = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\ProfileList\" & ProfileKeys(cnt)).GetValue("Sid")
         Next
         ReDim Sequence(-1)
         For cnt As Integer = 0 To BUILTIN.GetUpperBound(0)

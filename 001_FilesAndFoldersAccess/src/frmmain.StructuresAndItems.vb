@@ -54,7 +54,7 @@ Partial Public Class frmmain
     Structure Sid
         Dim PCName As String
         Dim UserName As String
-        Dim a() As Byte
+        Dim BinaryForm() As Byte
     End Structure
     Public Structure BackUp
         Dim BakDate As Date
@@ -206,15 +206,15 @@ Err:    AddLog(MsgLog.General.ErrorOcc(LangID))
 
         If lstlist.SelectedItems.Count = 0 Then Exit Sub
         If lstlist.SelectedItems.Item(0).SubItems(3).Text = Main.Messages.List.NotFound(LangID) Then MsgBox(Main.Messages.List.NFMsg(LangID)) : Exit Sub
-        Dim Chang As String = "", j As Integer
+        Dim ParentPath As String = "", j As Integer
         Dim Parts() As String = Split(lstlist.SelectedItems.Item(0).SubItems(1).Text, "\")
-        Chang = Parts(0)
+        ParentPath = Parts(0)
         ' The loop stops one short of the last part, so the file or folder name is dropped and
         ' only its parent path is opened. For example, "C:\a\b.txt" becomes "C:\a".
         For j = 1 To Parts.GetUpperBound(0) - 1
-            Chang = Chang & "\" & Parts(j)
+            ParentPath = ParentPath & "\" & Parts(j)
         Next
-        Shell(Environ("WinDir") & "\explorer.exe " & Chang, AppWinStyle.NormalFocus)
+        Shell(Environ("WinDir") & "\explorer.exe " & ParentPath, AppWinStyle.NormalFocus)
 
         AddLog(MsgLog.Main.ItemOpened(LangID))
         Exit Sub
@@ -254,7 +254,7 @@ Err:    AddLog(MsgLog.General.ErrorOcc(LangID))
 
         AddedTmpList = True
         Dim i As Integer
-        Dim clist, clist1 As New List
+        Dim SavedList, AddedList As New List
         i = 0
         AddLog(MsgLog.Main.TryAddTempList(LangID))
         ' A user who is not logged in is asked to log in first, and the LoadList permission is
@@ -269,25 +269,25 @@ Err:    AddLog(MsgLog.General.ErrorOcc(LangID))
         ' memory. Channel numbers 1 and 2 are fixed, so both are closed together below.
         FileOpen(1, ProgPath & "\List.FFA", OpenMode.Binary)
         FileOpen(2, Open.FileName, OpenMode.Binary)
-        FileGet(1, clist)
-        FileGet(2, clist1)
+        FileGet(1, SavedList)
+        FileGet(2, AddedList)
         FileClose(1, 2)
         ' Each new upper bound is the sum of both upper bounds plus 1. For example, 3 files plus 2
         ' files gives 2 + 1 + 1 = 4, which is 5 slots.
-        ReDim SaveFile.Files(clist.Files.GetUpperBound(0) + clist1.Files.GetUpperBound(0) + 1), SaveFile.Folders(clist.Folders.GetUpperBound(0) + clist1.Folders.GetUpperBound(0) + 1)
-        For i = 0 To clist.Files.GetUpperBound(0)
-            SaveFile.Files(i) = clist.Files(i)
+        ReDim SaveFile.Files(SavedList.Files.GetUpperBound(0) + AddedList.Files.GetUpperBound(0) + 1), SaveFile.Folders(SavedList.Folders.GetUpperBound(0) + AddedList.Folders.GetUpperBound(0) + 1)
+        For i = 0 To SavedList.Files.GetUpperBound(0)
+            SaveFile.Files(i) = SavedList.Files(i)
         Next
-        For i = 0 To clist1.Files.GetUpperBound(0)
+        For i = 0 To AddedList.Files.GetUpperBound(0)
             ' The second list's entries go after the first list's entries, starting at the first
             ' list's upper bound plus 1.
-            SaveFile.Files(clist.Files.GetUpperBound(0) + 1 + i) = clist1.Files(i)
+            SaveFile.Files(SavedList.Files.GetUpperBound(0) + 1 + i) = AddedList.Files(i)
         Next
-        For i = 0 To clist.Folders.GetUpperBound(0)
-            SaveFile.Folders(i) = clist.Folders(i)
+        For i = 0 To SavedList.Folders.GetUpperBound(0)
+            SaveFile.Folders(i) = SavedList.Folders(i)
         Next
-        For i = 0 To clist1.Folders.GetUpperBound(0)
-            SaveFile.Folders(clist.Folders.GetUpperBound(0) + 1 + i) = clist1.Folders(i)
+        For i = 0 To AddedList.Folders.GetUpperBound(0)
+            SaveFile.Folders(SavedList.Folders.GetUpperBound(0) + 1 + i) = AddedList.Folders(i)
         Next
         lstlist.Items.Clear()
         For i = 0 To UBound(SaveFile.Files, 1)

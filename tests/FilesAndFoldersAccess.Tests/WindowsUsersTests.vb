@@ -73,8 +73,8 @@ Public Class WindowsUsersTests
             Dim SidFile As String = IO.Path.Combine(Main.ProgPath, "Bob.sid")
             Dim Bob As New frmmain.Sid With {.PCName = "PC1", .UserName = "Bob"}
             Dim Id As New Security.Principal.SecurityIdentifier("S-1-5-21-1-2-3-1001")
-            ReDim Bob.a(Id.BinaryLength - 1)
-            Id.GetBinaryForm(Bob.a, 0)
+            ReDim Bob.BinaryForm(Id.BinaryLength - 1)
+            Id.GetBinaryForm(Bob.BinaryForm, 0)
             FileOpen(1, SidFile, OpenMode.Binary) : FilePut(1, Bob) : FileClose(1)
 
             Dim Tip As String = "", PCs As String = "", Users As String = ""
@@ -125,11 +125,11 @@ Public Class WindowsUsersTests
             Assert.Equal("1", Users)
             Assert.Equal("Bob", Manager.UserName)
             Assert.Equal("Staff", Manager.UserGroup)
-            Assert.Equal(Bob.a, Manager.UserSid)
+            Assert.Equal(Bob.BinaryForm, Manager.UserSid)
             Dim Sid As New frmmain.Sid
             FileOpen(1, Exported, OpenMode.Binary) : FileGet(1, Sid) : FileClose(1)
             Assert.Equal({"PC1", "Bob"}, {Sid.PCName, Sid.UserName})
-            Assert.Equal(Bob.a, Sid.a)
+            Assert.Equal(Bob.BinaryForm, Sid.BinaryForm)
         Finally
             Main.Close()
         End Try
