@@ -10,7 +10,7 @@ Public Class frmUserdata
 
     Private Sub cmdok_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdok.Click
         If Sid Is Nothing Then
-            MsgBox(Languages.FilesAndFoldersAccess.Userdata.Messages.Msg.Note(frmmain.LangID), MsgBoxStyle.Exclamation)
+            MsgBox(Languages.FilesAndFoldersAccess.Userdata.Messages.Msg.SelectUser(frmmain.LangID), MsgBoxStyle.Exclamation)
             Exit Sub
         End If
         frmsidmanager.Canceled = False

@@ -183,7 +183,7 @@ err:
         Document.DefaultPageSettings.Landscape = True
         ACLList.DefaultPageSettings.Landscape = True
 
-        AddLog(MsgLog.Main.RA(LangID) & My.User.Name)
+        AddLog(MsgLog.Main.RunningAs(LangID) & My.User.Name)
         Show()
 
         NotLogged.Name = ""

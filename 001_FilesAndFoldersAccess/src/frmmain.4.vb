@@ -9,7 +9,7 @@ Partial Public Class frmmain
         If lstlist.SelectedItems.Count = 0 Then
             MsgBox(Main.Messages.DialogBoxes.NoItemSelected(LangID))
         Else
-            AddLog(MsgLog.Main.TryCACL(LangID))
+            AddLog(MsgLog.Main.TryChangeACL(LangID))
             If Logged = False Then
                 LogIn()
             End If

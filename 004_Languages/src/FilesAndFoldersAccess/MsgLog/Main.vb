@@ -116,7 +116,7 @@ Public Module Main
             Case Else : Return "Print settings changed:" '0
         End Select
     End Function
-    Public Function RA(ByVal LangID As Integer) As String
+    Public Function RunningAs(ByVal LangID As Integer) As String
         Select Case LangID
             Case 0 : Return "Running as: "
             Case 1 : Return "In esecuzione come: "
@@ -165,7 +165,7 @@ Public Module Main
             Case Else : Return "Adding a temp list ..." '0
         End Select
     End Function
-    Public Function TryCACL(ByVal LangID As Integer) As String
+    Public Function TryChangeACL(ByVal LangID As Integer) As String
         Select Case LangID
             Case 0 : Return "Changing the access ..."
             Case 1 : Return "Modifica degli accessi ..."

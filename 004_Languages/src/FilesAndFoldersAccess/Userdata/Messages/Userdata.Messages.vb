@@ -6,7 +6,7 @@ Public Module Msg
     ''' <summary>
     ''' Any LangID other than 1, including out-of-range values, returns the English warning.
     ''' </summary>
-    Public Function Note(ByVal LangID As Integer) As String
+    Public Function SelectUser(ByVal LangID As Integer) As String
         Select Case LangID
             Case 0
                 Return "You have to select an user!"
