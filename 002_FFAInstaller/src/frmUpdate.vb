@@ -162,10 +162,10 @@ End Select
         Progress.Value += 1
         ' One converter serves both files, and each block sets all three properties first. Input
         ' and output are the same file, so it is rewritten in place.
-        Dim printerfile As New BFFAIToFT.Update
+        Dim Updater As New BFFAIToFT.Update
         Dim lret As Boolean
         If chkusers.Checked Then
-            With printerfile
+            With Updater
                 .DataType = BFFAIToFT.Update.FileTypes.Users
                 .InputPath = txtpath.Text & "\Users.FFA"
                 .OutputPath = txtpath.Text & "\Users.FFA"
@@ -179,7 +179,7 @@ End Select
         End If
 
         If chklist.Checked Then
-            With printerfile
+            With Updater
                 .DataType = BFFAIToFT.Update.FileTypes.List
                 .InputPath = txtpath.Text & "\List.FFA"
                 .OutputPath = txtpath.Text & "\List.FFA"
