@@ -164,12 +164,11 @@ Public Class frmLanguage
         On Error GoTo rig
 
         Dim ProcessInfo As System.Diagnostics.ProcessStartInfo
-        Dim Install As System.Diagnostics.Process
 
         ProcessInfo = New System.Diagnostics.ProcessStartInfo
 
         ProcessInfo.FileName = My.Application.Info.DirectoryPath & "\Help\index.htm"
-        Install = System.Diagnostics.Process.Start(ProcessInfo)
+        System.Diagnostics.Process.Start(ProcessInfo)
         Exit Sub
 rig:
         Select Case MsgError.MsgError.MsgError(Me, Err)

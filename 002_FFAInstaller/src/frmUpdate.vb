@@ -111,7 +111,6 @@ End Select
 
     Private Sub cmdnext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdnext.Click
         On Error GoTo Errore
-        Dim sVersione As String = ""
 
         Progress.Value = 0
         ' The steps below add one each, ten in all, and the bar is reset to 0 once the data files

@@ -447,7 +447,6 @@ err_Renamed:
             My.Computer.FileSystem.DeleteDirectory(PPath + "\Help", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
 
             'Path
-            Dim Tpath As String
             Dim path2() As String = {}
 
             ' Builds cumulative paths. For example, "C:\A\B" gives {"C:", "C:\A", "C:\A\B"}, which
@@ -507,8 +506,7 @@ err_Renamed:
             If My.Computer.FileSystem.FileExists(AllProgPath + "\Files & Folders Access.lnk") Then
                 My.Computer.FileSystem.DeleteFile(AllProgPath + "\Files & Folders Access.lnk", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
 
-                Tpath = AllProgPath
-                path2 = Tpath.Split("\")
+                path2 = AllProgPath.Split("\")
 
                 ' Same cumulative-path walk as above for the shortcut folder and its parents.
                 ReDim path3(path2.GetUpperBound(0))
