@@ -10,15 +10,15 @@ Public Class frmLanguage
     ''' 0 to 500, and i = 255 draws pure blue (0, 0, 255).
     ''' </summary>
     Private Sub frmLanguage_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        Dim x As Graphics = Me.CreateGraphics
+        Dim g As Graphics = Me.CreateGraphics
         Dim i As Integer
         For i = 0 To 255
 
             Dim col As Color = Color.FromArgb(255 - i, 255 - i, 255)
 
             Using P As New Pen(col)
-                x.DrawLine(P, i, 48, 500 - i, 48)
-                x.DrawLine(P, i, 47, 500 - i, 47)
+                g.DrawLine(P, i, 48, 500 - i, 48)
+                g.DrawLine(P, i, 47, 500 - i, 47)
             End Using
 
         Next
@@ -28,20 +28,20 @@ Public Class frmLanguage
             Dim col As Color = Color.FromArgb(255 - i, 255 - i, 255)
 
             Using P As New Pen(col)
-                x.DrawLine(P, i, 343, 500 - i, 343)
-                x.DrawLine(P, i, 342, 500 - i, 342)
+                g.DrawLine(P, i, 343, 500 - i, 343)
+                g.DrawLine(P, i, 342, 500 - i, 342)
             End Using
 
         Next
-        x.Dispose()
+        g.Dispose()
     End Sub
 
     Private Sub cmdclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdclose.Click
 
-        Dim xError As String = "Do you really want exit?"
+        Dim Msg As String = "Do you really want exit?"
         ' An index of -1 means no language is picked yet, so the English text stays.
-        If Not cmblang.SelectedIndex = -1 Then xError = Installer.General.CloseMsg(cmblang.SelectedIndex)
-        If MsgBox(xError, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+        If Not cmblang.SelectedIndex = -1 Then Msg = Installer.General.CloseMsg(cmblang.SelectedIndex)
+        If MsgBox(Msg, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             End
         End If
     End Sub

@@ -6,15 +6,15 @@ Public Class frmLicense
     ''' step with it.
     ''' </summary>
     Private Sub frmLicense_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        Dim x As Graphics = Me.CreateGraphics
+        Dim g As Graphics = Me.CreateGraphics
         Dim i As Integer
         For i = 0 To 255
 
             Dim col As Color = Color.FromArgb(255 - i, 255 - i, 255)
 
             Using P As New Pen(col)
-                x.DrawLine(P, i, 48, 500 - i, 48)
-                x.DrawLine(P, i, 47, 500 - i, 47)
+                g.DrawLine(P, i, 48, 500 - i, 48)
+                g.DrawLine(P, i, 47, 500 - i, 47)
             End Using
 
         Next
@@ -24,12 +24,12 @@ Public Class frmLicense
             Dim col As Color = Color.FromArgb(255 - i, 255 - i, 255)
 
             Using P As New Pen(col)
-                x.DrawLine(P, i, 343, 500 - i, 343)
-                x.DrawLine(P, i, 342, 500 - i, 342)
+                g.DrawLine(P, i, 343, 500 - i, 343)
+                g.DrawLine(P, i, 342, 500 - i, 342)
             End Using
 
         Next
-        x.Dispose()
+        g.Dispose()
     End Sub
 
     Private Sub cmdnext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdnext.Click
@@ -40,12 +40,12 @@ Public Class frmLicense
     End Sub
 
     Private Sub cmdclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdclose.Click
-        Dim xError As String = "Do you really want exit?"
+        Dim Msg As String = "Do you really want exit?"
         ' Lang comes from the language screen, which sets it before opening this form. The default
         ' text above is always replaced.
-        xError = Installer.General.CloseMsg(Lang)
+        Msg = Installer.General.CloseMsg(Lang)
 
-        If MsgBox(xError, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+        If MsgBox(Msg, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
 
             End
         End If
