@@ -142,7 +142,7 @@ err_Renamed:
 
         Dim AllShortcut As IWshShortcut
         Dim I As Integer
-        Dim path3() As String
+        Dim Folders() As String
         Dim PPath As String = ""
 
         Dim Shell As New WshShell()
@@ -174,13 +174,13 @@ err_Renamed:
             'Create Path if not exists
             If My.Computer.FileSystem.DirectoryExists(Path) = False Then
                 ' Each prefix of Path is checked and created in turn, parents before children.
-                path3 = Path.Split("\")
+                Folders = Path.Split("\")
                 Dim TPath As String = ""
 
-                TPath = path3(0)
+                TPath = Folders(0)
 
-                For I = 1 To path3.GetUpperBound(0)
-                    TPath = TPath & "\" & path3(I)
+                For I = 1 To Folders.GetUpperBound(0)
+                    TPath = TPath & "\" & Folders(I)
 
                     If Not My.Computer.FileSystem.DirectoryExists(TPath) Then
                         My.Computer.FileSystem.CreateDirectory(TPath)
@@ -352,15 +352,15 @@ err_Renamed:
             Progress.Value += 1
             'Create shortcuts
             If AllProg = True Then
-                path3 = AllProgPath.Split("\")
+                Folders = AllProgPath.Split("\")
                 Dim TPath As String = ""
 
                 ' No trailing backslash here, because CreatePath adds one before each folder. The
                 ' loop stops at the first IOException.
-                TPath = path3(0)
+                TPath = Folders(0)
 
-                For I = 1 To path3.GetUpperBound(0)
-                    If CreatePath(TPath, path3, I) = True Then
+                For I = 1 To Folders.GetUpperBound(0)
+                    If CreatePath(TPath, Folders, I) = True Then
                         Exit For
                     End If
                 Next
@@ -447,23 +447,23 @@ err_Renamed:
             My.Computer.FileSystem.DeleteDirectory(PPath + "\Help", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
 
             'Path
-            Dim path2() As String = {}
+            Dim Parts() As String = {}
 
             ' Builds cumulative paths. For example, "C:\A\B" gives {"C:", "C:\A", "C:\A\B"}, which
             ' DeletePath walks from the deepest upward.
-            path2 = PPath.Split("\")
+            Parts = PPath.Split("\")
 
-            ReDim path3(path2.GetUpperBound(0))
+            ReDim Folders(Parts.GetUpperBound(0))
 
-            path3(0) = path2(0)
+            Folders(0) = Parts(0)
 
-            For I = 1 To path2.GetUpperBound(0)
-                path3(I) = path3(I - 1) & "\" & path2(I)
+            For I = 1 To Parts.GetUpperBound(0)
+                Folders(I) = Folders(I - 1) & "\" & Parts(I)
             Next
             ' Must run after every file in PPath is gone, since only empty folders are removed.
             ' Stops at the first folder still in use, leaving shared parents in place.
-            For I = 0 To path3.GetUpperBound(0)
-                If DeletePath(path3, I) = True Then
+            For I = 0 To Folders.GetUpperBound(0)
+                If DeletePath(Folders, I) = True Then
                     Exit For
                 End If
             Next
@@ -506,18 +506,18 @@ err_Renamed:
             If My.Computer.FileSystem.FileExists(AllProgPath + "\Files & Folders Access.lnk") Then
                 My.Computer.FileSystem.DeleteFile(AllProgPath + "\Files & Folders Access.lnk", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
 
-                path2 = AllProgPath.Split("\")
+                Parts = AllProgPath.Split("\")
 
                 ' Same cumulative-path walk as above for the shortcut folder and its parents.
-                ReDim path3(path2.GetUpperBound(0))
+                ReDim Folders(Parts.GetUpperBound(0))
 
-                path3(0) = path2(0)
+                Folders(0) = Parts(0)
 
-                For I = 1 To path2.GetUpperBound(0)
-                    path3(I) = path3(I - 1) & "\" & path2(I)
+                For I = 1 To Parts.GetUpperBound(0)
+                    Folders(I) = Folders(I - 1) & "\" & Parts(I)
                 Next
-                For I = 0 To path3.GetUpperBound(0)
-                    If DeletePath(path3, I) = True Then
+                For I = 0 To Folders.GetUpperBound(0)
+                    If DeletePath(Folders, I) = True Then
                         Exit For
                     End If
                 Next
