@@ -20,11 +20,11 @@ Err_:
         ' failing one, 1 leaves this handler, and 2 ends the whole process. Every handler in this
         ' form uses the same rule.
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0
+            Case MsgError.Err_Action.Resume_Next
                 Resume Next
-            Case 1
+            Case MsgError.Err_Action.Exit_Sub
                 Exit Sub
-            Case 2
+            Case MsgError.Err_Action.End_App
                 End
 
         End Select
@@ -64,11 +64,11 @@ Err_:
         Exit Sub
 Err_:
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0
+            Case MsgError.Err_Action.Resume_Next
                 Resume Next
-            Case 1
+            Case MsgError.Err_Action.Exit_Sub
                 Exit Sub
-            Case 2
+            Case MsgError.Err_Action.End_App
                 End
 
 
@@ -85,11 +85,11 @@ Err_:
         Exit Sub
 Err_:
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0
+            Case MsgError.Err_Action.Resume_Next
                 Resume Next
-            Case 1
+            Case MsgError.Err_Action.Exit_Sub
                 Exit Sub
-            Case 2
+            Case MsgError.Err_Action.End_App
                 End
 
 
@@ -105,11 +105,11 @@ Err_:
         Exit Sub
 Err_:
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0
+            Case MsgError.Err_Action.Resume_Next
                 Resume Next
-            Case 1
+            Case MsgError.Err_Action.Exit_Sub
                 Exit Sub
-            Case 2
+            Case MsgError.Err_Action.End_App
                 End
 
 
@@ -125,11 +125,11 @@ Err_:
         Exit Sub
 Err_:
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0
+            Case MsgError.Err_Action.Resume_Next
                 Resume Next
-            Case 1
+            Case MsgError.Err_Action.Exit_Sub
                 Exit Sub
-            Case 2
+            Case MsgError.Err_Action.End_App
                 End
 
 
@@ -162,11 +162,11 @@ Err_:
         Exit Sub
 Err_:
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0
+            Case MsgError.Err_Action.Resume_Next
                 Resume Next
-            Case 1
+            Case MsgError.Err_Action.Exit_Sub
                 Exit Sub
-            Case 2
+            Case MsgError.Err_Action.End_App
                 End
 
 
@@ -200,11 +200,11 @@ Err_:
         Exit Sub
 Err_:
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0
+            Case MsgError.Err_Action.Resume_Next
                 Resume Next
-            Case 1
+            Case MsgError.Err_Action.Exit_Sub
                 Exit Sub
-            Case 2
+            Case MsgError.Err_Action.End_App
                 End
 
 
@@ -236,11 +236,11 @@ Err_:
         Exit Sub
 Err_:
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0
+            Case MsgError.Err_Action.Resume_Next
                 Resume Next
-            Case 1
+            Case MsgError.Err_Action.Exit_Sub
                 Exit Sub
-            Case 2
+            Case MsgError.Err_Action.End_App
                 End
 
 
