@@ -27,12 +27,12 @@ Partial Public Class frmupdate
 Exit Sub
 Errore:
 Select Case MsgError.MsgError.MsgError(Me, Err)
-    Case 0 'Riprova
+    Case MsgError.Err_Action.Resume_Next
         ' Resume Next carries on after the failing statement; it does not run that statement
         ' again.
         Resume Next
-    Case 1 'Ignora
-    Case 2 'Chiudi
+    Case MsgError.Err_Action.Exit_Sub
+    Case MsgError.Err_Action.End_App
         End
 End Select
     End Sub
@@ -64,10 +64,10 @@ End Select
         Exit Sub
 err:
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case 0 'Riprova
+            Case MsgError.Err_Action.Resume_Next
                 Resume Next
-            Case 1 'Ignora
-            Case 2 'Chiudi
+            Case MsgError.Err_Action.Exit_Sub
+            Case MsgError.Err_Action.End_App
                 End
         End Select
     End Sub
@@ -83,10 +83,10 @@ err:
 Exit Sub
 Errore:
 Select Case MsgError.MsgError.MsgError(Me, Err)
-    Case 0 'Riprova
+    Case MsgError.Err_Action.Resume_Next
         Resume Next
-    Case 1 'Ignora
-    Case 2 'Chiudi
+    Case MsgError.Err_Action.Exit_Sub
+    Case MsgError.Err_Action.End_App
         End
 End Select
     End Sub
@@ -101,17 +101,16 @@ End Select
 Exit Sub
 Errore:
 Select Case MsgError.MsgError.MsgError(Me, Err)
-    Case 0 'Riprova
+    Case MsgError.Err_Action.Resume_Next
         Resume Next
-    Case 1 'Ignora
-    Case 2 'Chiudi
+    Case MsgError.Err_Action.Exit_Sub
+    Case MsgError.Err_Action.End_App
         End
 End Select
     End Sub
 
     Private Sub cmdnext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdnext.Click
         On Error GoTo Errore
-        Dim sVersione As String = ""
 
         Progress.Value = 0
         ' The steps below add one each, ten in all, and the bar is reset to 0 once the data files
@@ -162,10 +161,10 @@ End Select
         Progress.Value += 1
         ' One converter serves both files, and each block sets all three properties first. Input
         ' and output are the same file, so it is rewritten in place.
-        Dim printerfile As New BFFAIToFT.Update
+        Dim Updater As New BFFAIToFT.Update
         Dim lret As Boolean
         If chkusers.Checked Then
-            With printerfile
+            With Updater
                 .DataType = BFFAIToFT.Update.FileTypes.Users
                 .InputPath = txtpath.Text & "\Users.FFA"
                 .OutputPath = txtpath.Text & "\Users.FFA"
@@ -179,7 +178,7 @@ End Select
         End If
 
         If chklist.Checked Then
-            With printerfile
+            With Updater
                 .DataType = BFFAIToFT.Update.FileTypes.List
                 .InputPath = txtpath.Text & "\List.FFA"
                 .OutputPath = txtpath.Text & "\List.FFA"
@@ -196,10 +195,10 @@ End Select
 Exit Sub
 Errore:
 Select Case MsgError.MsgError.MsgError(Me, Err)
-    Case 0 'Riprova
+    Case MsgError.Err_Action.Resume_Next
         Resume Next
-    Case 1 'Ignora
-    Case 2 'Chiudi
+    Case MsgError.Err_Action.Exit_Sub
+    Case MsgError.Err_Action.End_App
         End
 End Select
 End Sub
