@@ -3,80 +3,25 @@ Partial Public Class frmmain
 
     Public Delegate Sub UpdateCompletedEventHandler()
 
-    ''' <summary>
-    ''' Kinds and versions of the files this tool reads. The parts of this form spell the same kind
-    ''' in several ways, so each value has several names.
-    ''' </summary>
+    ''' <summary>Kinds and versions of the files this tool reads.</summary>
     Public Enum FileTypes
         Unknown = 0
-        Unkown = 0
-        NoFoundFile = 0
-        NoFFAFile = 0
-        NotFFAFile = 0
-        FFAList1_0 = 1
         List1_0 = 1
-        Lists1_0 = 1
-        ACL_List = 1
-        List_1_0 = 1
-        List10 = 1
-        FFAList1_1 = 2
         List1_1 = 2
-        Lists1_1 = 2
-        SIDLib_List = 2
-        List_1_1 = 2
-        List11 = 2
-        FFAList1_2 = 3
         List1_2 = 3
-        Lists1_2 = 3
-        Net12_List = 3
-        List1_1_1 = 3
-        List12 = 3
-        FFAList2_0 = 4
         List2_0 = 4
-        Lists2_0 = 4
-        Net20_List = 4
-        List_2_0 = 4
-        FFAUsers1_0 = 5
         UsersList1_0 = 5
-        ACL_UsersList = 5
-        FFAUsers1_1 = 6
         UsersList1_1 = 6
-        SIDLib_UsersList = 6
-        FFAUsers1_2 = 7
         UsersList1_2 = 7
-        Net12_UsersList = 7
-        UsersList1_1_1 = 7
-        FFAUsers2_0 = 8
         UsersList2_0 = 8
-        Users2_0 = 8
-        Net20_UsersList = 8
-        FFABackUp1_0 = 9
         BackUp1_0 = 9
-        ACL_Backup = 9
-        FFABackUp1_1 = 10
         BackUp1_1 = 10
-        SIDLib_Backup = 10
-        FFABackUp1_2 = 11
         BackUp1_2 = 11
-        Net12_Backup = 11
-        BackUp1_1_1 = 11
-        FFABackUp2_0 = 12
         BackUp2_0 = 12
-        Net20_Backup = 12
-        FFAACLFile1_0 = 13
         ACL1_0 = 13
-        NoInfo = 13
-        NetX_Backup = 13
-        FFASIDLibFile1_0 = 14
         Library1_0 = 14
-        ACL_Library = 14
-        FFASIDLibFile1_1 = 15
         Library1_1 = 15
-        SIDLib_Library = 15
-        FFASIDFile1_0 = 16
         Sid1_0 = 16
-        LibraryNoInfo = 16
-        Net12_Library = 16
     End Enum
 
 #Region "Structures"

@@ -34,10 +34,10 @@ Partial Public Class frmmain
             List = Open.FileName
             ' An undetected list file leaves ListVer as "None".
             Select Case DetectListFileVer(List)
-                Case FileTypes.ACL_List : ListVer = ACLFileVer
-                Case FileTypes.SIDLib_List : ListVer = SIDLibFileVer
-                Case FileTypes.Net12_List : ListVer = "1.2"
-                Case FileTypes.Net20_List : ListVer = "2.0"
+                Case FileTypes.List1_0 : ListVer = ACLFileVer
+                Case FileTypes.List1_1 : ListVer = SIDLibFileVer
+                Case FileTypes.List1_2 : ListVer = "1.2"
+                Case FileTypes.List2_0 : ListVer = "2.0"
             End Select
             Msg.AddMesage(BackUp.InputList(LangID) & List, Messages.MessageTypes.Notice)
             Open.Title = BackUp.SelectFile(LangID)
@@ -49,10 +49,10 @@ Partial Public Class frmmain
                 Users = Open.FileName
                 ' An undetected users file leaves UserVer as "None".
                 Select Case DetectUsersFileVer(Users)
-                    Case FileTypes.ACL_UsersList : UserVer = ACLFileVer
-                    Case FileTypes.SIDLib_UsersList : UserVer = SIDLibFileVer
-                    Case FileTypes.Net12_UsersList : UserVer = "1.2"
-                    Case FileTypes.Net20_UsersList : UserVer = "2.0"
+                    Case FileTypes.UsersList1_0 : UserVer = ACLFileVer
+                    Case FileTypes.UsersList1_1 : UserVer = SIDLibFileVer
+                    Case FileTypes.UsersList1_2 : UserVer = "1.2"
+                    Case FileTypes.UsersList2_0 : UserVer = "2.0"
                 End Select
                 Msg.AddMesage(BackUp.InputUsers(LangID) & Users, Messages.MessageTypes.Notice)
                 ' Both files must report the same version string before anything is written,
@@ -76,7 +76,7 @@ Partial Public Class frmmain
                         ' now decides which backup structure is built, so both files are read
                         ' with that one layout.
                         Select Case DetectListFileVer(List)
-                            Case FileTypes.ACL_List
+                            Case FileTypes.List1_0
                                 Dim List1_0 As New List1_0
                                 Dim Users1_0 As New UsersList1_0
                                 Dim Bak1_0 As New BackUp1_0
@@ -101,7 +101,7 @@ Partial Public Class frmmain
                                 FileOpen(1, Output, OpenMode.Binary)
                                 FilePut(1, Bak1_0)
                                 FileClose(1)
-                            Case FileTypes.SIDLib_List
+                            Case FileTypes.List1_1
                                 Dim List1_1 As New List1_1
                                 Dim Users1_1 As New UsersList1_1
                                 Dim Bak1_1 As New BackUp1_1
@@ -119,9 +119,9 @@ Partial Public Class frmmain
                                 FilePut(1, Bak1_1)
                                 FileClose(1)
                             ' Version 1.2 files are read and written with the 1.1 structures,
-                            ' the same as SIDLib files. Only the version string recorded above
+                            ' the same as 1.1 files. Only the version string recorded above
                             ' differs.
-                            Case FileTypes.Net12_List
+                            Case FileTypes.List1_2
                                 Dim List1_1 As New List1_1
                                 Dim Users1_1 As New UsersList1_1
                                 Dim Bak1_1 As New BackUp1_1
@@ -138,7 +138,7 @@ Partial Public Class frmmain
                                 FileOpen(1, Output, OpenMode.Binary)
                                 FilePut(1, Bak1_1)
                                 FileClose(1)
-                            Case FileTypes.Net20_List
+                            Case FileTypes.List2_0
                                 Dim List2_0 As New List2_0
                                 Dim Users2_0 As New UsersList2_0
                                 Dim Bak2_0 As New BackUp2_0
@@ -183,15 +183,15 @@ Partial Public Class frmmain
 
         ' The not-available cases only log an error and change no file.
         Select Case DataType
-            Case FileTypes.ACL_List : Msg.AddMesage(Check.FunctionNotAvailable(LangID), Messages.MessageTypes.Error)
-            Case FileTypes.ACL_UsersList : Msg.AddMesage(Check.FunctionNotAvailable(LangID), Messages.MessageTypes.Error)
-            Case FileTypes.SIDLib_List : Msg.AddMesage(Check.FunctionNotAvailable(LangID), Messages.MessageTypes.Error)
-            Case FileTypes.SIDLib_UsersList : Msg.AddMesage(Check.FunctionNotAvailable(LangID), Messages.MessageTypes.Error)
-            Case FileTypes.Net12_List : Msg.AddMesage(Check.FunctionNotAvailable(LangID), Messages.MessageTypes.Error)
-            Case FileTypes.Net12_UsersList : Msg.AddMesage(Check.FunctionNotAvailable(LangID), Messages.MessageTypes.Error)
-            Case FileTypes.Net20_List : Msg.AddMesage(Check.FunctionNotAvailable(LangID), Messages.MessageTypes.Error)
-            Case FileTypes.Net20_UsersList : Msg.AddMesage(Check.FunctionNotAvailable(LangID), Messages.MessageTypes.Error)
-            Case FileTypes.ACL_Backup
+            Case FileTypes.List1_0 : Msg.AddMesage(Check.FunctionNotAvailable(LangID), Messages.MessageTypes.Error)
+            Case FileTypes.UsersList1_0 : Msg.AddMesage(Check.FunctionNotAvailable(LangID), Messages.MessageTypes.Error)
+            Case FileTypes.List1_1 : Msg.AddMesage(Check.FunctionNotAvailable(LangID), Messages.MessageTypes.Error)
+            Case FileTypes.UsersList1_1 : Msg.AddMesage(Check.FunctionNotAvailable(LangID), Messages.MessageTypes.Error)
+            Case FileTypes.List1_2 : Msg.AddMesage(Check.FunctionNotAvailable(LangID), Messages.MessageTypes.Error)
+            Case FileTypes.UsersList1_2 : Msg.AddMesage(Check.FunctionNotAvailable(LangID), Messages.MessageTypes.Error)
+            Case FileTypes.List2_0 : Msg.AddMesage(Check.FunctionNotAvailable(LangID), Messages.MessageTypes.Error)
+            Case FileTypes.UsersList2_0 : Msg.AddMesage(Check.FunctionNotAvailable(LangID), Messages.MessageTypes.Error)
+            Case FileTypes.BackUp1_0
                 Dim List1_0 As New List1_0
                 Dim Users1_0 As New UsersList1_0
                 Dim Bak1_0 As New BackUp1_0
@@ -231,7 +231,7 @@ Partial Public Class frmmain
                         FileClose(1)
                     End If
                 End If
-            Case FileTypes.SIDLib_Backup
+            Case FileTypes.BackUp1_1
                 Dim List1_1 As New List1_1
                 Dim Users1_1 As New UsersList1_1
                 Dim Bak1_1 As New BackUp1_1
@@ -269,7 +269,7 @@ Partial Public Class frmmain
                 End If
             ' A 1.2 backup is unpacked with the 1.1 layout, matching how such backups are
             ' packed above.
-            Case FileTypes.Net12_Backup
+            Case FileTypes.BackUp1_2
                 Dim List1_1 As New List1_1
                 Dim Users1_1 As New UsersList1_1
                 Dim Bak1_1 As New BackUp1_1
@@ -305,7 +305,7 @@ Partial Public Class frmmain
                         FileClose(1)
                     End If
                 End If
-            Case FileTypes.Net20_Backup
+            Case FileTypes.BackUp2_0
                 Dim List2_0 As New List2_0
                 Dim Users2_0 As New UsersList2_0
                 Dim Bak2_0 As New BackUp2_0
@@ -341,13 +341,13 @@ Partial Public Class frmmain
                         FileClose(1)
                     End If
                 End If
-            ' Backups of this type are recognised but cannot be unpacked.
-            Case FileTypes.NetX_Backup : Msg.AddMesage(Check.FunctionNotAvailable(LangID), Messages.MessageTypes.Error)
-            Case FileTypes.ACL_Library : Msg.AddMesage(Check.FunctionNotAvailable(LangID), Messages.MessageTypes.Error)
-            Case FileTypes.SIDLib_Library : Msg.AddMesage(Check.FunctionNotAvailable(LangID), Messages.MessageTypes.Error)
-            Case FileTypes.Net12_Library : Msg.AddMesage(Check.FunctionNotAvailable(LangID), Messages.MessageTypes.Error)
+            ' These types are recognised but cannot be unpacked.
+            Case FileTypes.ACL1_0 : Msg.AddMesage(Check.FunctionNotAvailable(LangID), Messages.MessageTypes.Error)
+            Case FileTypes.Library1_0 : Msg.AddMesage(Check.FunctionNotAvailable(LangID), Messages.MessageTypes.Error)
+            Case FileTypes.Library1_1 : Msg.AddMesage(Check.FunctionNotAvailable(LangID), Messages.MessageTypes.Error)
+            Case FileTypes.Sid1_0 : Msg.AddMesage(Check.FunctionNotAvailable(LangID), Messages.MessageTypes.Error)
             ' The path was detected as something other than a file this tool handles.
-            Case FileTypes.NotFFAFile : Msg.AddMesage(Errors.NotFFAFile(LangID), Messages.MessageTypes.Error)
+            Case FileTypes.Unknown : Msg.AddMesage(Errors.NotFFAFile(LangID), Messages.MessageTypes.Error)
         End Select
         ' This message is also logged after the not-available and not-a-file errors, and when
         ' DataType matches no case. It is skipped only when a dialog is cancelled, because
@@ -367,18 +367,18 @@ Partial Public Class frmmain
     Private Sub cmdupdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdupdate.Click
         DataType = DetectFile(txtpath.Text)
         Select Case DataType
-            Case FileTypes.ACL_List : mnulist1_1.Enabled = True : mnulist1_2.Enabled = True : mnulist2_0.Enabled = True
-            Case FileTypes.SIDLib_List : mnulist1_0.Enabled = True : mnulist1_2.Enabled = True : mnulist2_0.Enabled = True
-            Case FileTypes.Net12_List : mnulist1_0.Enabled = True : mnulist1_1.Enabled = True : mnulist2_0.Enabled = True
-            Case FileTypes.Net20_List : mnulist1_0.Enabled = True : mnulist1_1.Enabled = True : mnulist1_2.Enabled = True
-            Case FileTypes.ACL_UsersList : mnuusers1_1.Enabled = True : mnuusers1_2.Enabled = True : mnuusers2_0.Enabled = True
-            Case FileTypes.SIDLib_UsersList : mnuusers1_0.Enabled = True : mnuusers1_2.Enabled = True : mnuusers2_0.Enabled = True
-            Case FileTypes.Net12_UsersList : mnuusers1_0.Enabled = True : mnuusers1_1.Enabled = True : mnuusers2_0.Enabled = True
-            Case FileTypes.Net20_UsersList : mnuusers1_0.Enabled = True : mnuusers1_1.Enabled = True : mnuusers1_2.Enabled = True
+            Case FileTypes.List1_0 : mnulist1_1.Enabled = True : mnulist1_2.Enabled = True : mnulist2_0.Enabled = True
+            Case FileTypes.List1_1 : mnulist1_0.Enabled = True : mnulist1_2.Enabled = True : mnulist2_0.Enabled = True
+            Case FileTypes.List1_2 : mnulist1_0.Enabled = True : mnulist1_1.Enabled = True : mnulist2_0.Enabled = True
+            Case FileTypes.List2_0 : mnulist1_0.Enabled = True : mnulist1_1.Enabled = True : mnulist1_2.Enabled = True
+            Case FileTypes.UsersList1_0 : mnuusers1_1.Enabled = True : mnuusers1_2.Enabled = True : mnuusers2_0.Enabled = True
+            Case FileTypes.UsersList1_1 : mnuusers1_0.Enabled = True : mnuusers1_2.Enabled = True : mnuusers2_0.Enabled = True
+            Case FileTypes.UsersList1_2 : mnuusers1_0.Enabled = True : mnuusers1_1.Enabled = True : mnuusers2_0.Enabled = True
+            Case FileTypes.UsersList2_0 : mnuusers1_0.Enabled = True : mnuusers1_1.Enabled = True : mnuusers1_2.Enabled = True
             ' A 1.0 library enables only the 1.1 library entry.
-            Case FileTypes.ACL_Library : mnulib1_1.Enabled = True
+            Case FileTypes.Library1_0 : mnulib1_1.Enabled = True
             ' A 1.1 library enables only the 1.0 library entry.
-            Case FileTypes.SIDLib_Library : mnulib1_0.Enabled = True
+            Case FileTypes.Library1_1 : mnulib1_0.Enabled = True
         End Select
         ' The path and browse button are locked while the conversion menu is open. This keeps
         ' the path matching the DataType the menu was built from.

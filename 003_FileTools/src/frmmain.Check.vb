@@ -12,7 +12,7 @@ Partial Public Class frmmain
             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Errors.NoFileSelected(LangID), Messages.MessageTypes.Error)
         Else
             Select Case DetectFile(txtpath.Text)
-                Case FileTypes.Lists1_0
+                Case FileTypes.List1_0
                     Dim file As New List1_0
                     Dim problems As Boolean = True
                     FileOpen(1, txtpath.Text, OpenMode.Binary)
@@ -176,7 +176,7 @@ Partial Public Class frmmain
                         End If
                         Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
                     Next
-                Case FileTypes.Lists1_1
+                Case FileTypes.List1_1
                     Dim file As New List1_1
                     Dim problems As Boolean = True
                     FileOpen(1, txtpath.Text, OpenMode.Binary)
@@ -338,7 +338,7 @@ Partial Public Class frmmain
                         End If
                         Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
                     Next
-                Case FileTypes.Lists1_2
+                Case FileTypes.List1_2
                     Dim file As New List1_1
                     Dim problems As Boolean = True
                     FileOpen(1, txtpath.Text, OpenMode.Binary)
@@ -500,7 +500,7 @@ Partial Public Class frmmain
                         End If
                         Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
                     Next
-                Case FileTypes.Lists2_0
+                Case FileTypes.List2_0
                     Dim file As New List2_0
                     Dim problems As Boolean = True
                     FileOpen(1, txtpath.Text, OpenMode.Binary)
@@ -728,7 +728,7 @@ Partial Public Class frmmain
                         End If
                         Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
                     Next
-                Case FileTypes.Users2_0
+                Case FileTypes.UsersList2_0
                     Dim users As New UsersList2_0
                     Dim Crypt As New Crypt
                     Dim split As String() = New String() {}
@@ -1554,7 +1554,7 @@ Partial Public Class frmmain
                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Messges.NoInfo(LangID), Messages.MessageTypes.Error)
                 Case 16
                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Messges.NoInfo(LangID), Messages.MessageTypes.Error)
-                Case FileTypes.NoFFAFile
+                Case FileTypes.Unknown
                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Errors.NotFFAFile(LangID), Messages.MessageTypes.Error)
             End Select
         End If

@@ -7,7 +7,7 @@ Partial Public Class frmmain
     Private Sub mnulist1_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnulist1_2.Click
         On Error GoTo ErrorHandler
         Select Case DataType
-            Case FileTypes.List_1_0
+            Case FileTypes.List1_0
                 Dim L1_0 As New List1_0, L1_1 As New List1_1
                 FileOpen(1, txtpath.Text, OpenMode.Binary)
                 FileGet(1, L1_0)
@@ -60,7 +60,7 @@ Partial Public Class frmmain
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, L1_1)
                 FileClose(1)
-            Case FileTypes.List_1_1
+            Case FileTypes.List1_1
                 Dim L1_1_a As New List1_1, L1_1_b As New List1_1
                 FileOpen(1, txtpath.Text, OpenMode.Binary)
                 FileGet(1, L1_1_a)
@@ -111,7 +111,7 @@ Partial Public Class frmmain
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, L1_1_b)
                 FileClose(1)
-            Case FileTypes.List_2_0
+            Case FileTypes.List2_0
                 Dim L2_0 As New List2_0, L1_1 As New List1_1
                 FileOpen(1, txtpath.Text, OpenMode.Binary)
                 FileGet(1, L2_0)

@@ -6,7 +6,7 @@ Partial Public Class frmmain
     Sub mnulist2_0_Click(sender As Object, e As System.EventArgs) Handles mnulist2_0.Click
         On Error GoTo ErrorHandler
         Select Case DataType
-            Case FileTypes.List10
+            Case FileTypes.List1_0
                 Dim FData As New List1_0
                 Dim NewData As New List2_0
                 FileOpen(1, txtpath.Text, OpenMode.Binary)
@@ -107,7 +107,7 @@ Partial Public Class frmmain
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, NewData)
                 FileClose(1)
-            Case FileTypes.List11
+            Case FileTypes.List1_1
                 Dim FData As New List1_1
                 Dim NewData As New List2_0
                 FileOpen(1, txtpath.Text, OpenMode.Binary)
@@ -206,7 +206,7 @@ Partial Public Class frmmain
                 FileOpen(1, OutputPath, OpenMode.Binary)
                 FilePut(1, NewData)
                 FileClose(1)
-            Case FileTypes.List12
+            Case FileTypes.List1_2
                 Dim FData As New List1_1
                 Dim NewData As New List2_0
                 FileOpen(1, txtpath.Text, OpenMode.Binary)

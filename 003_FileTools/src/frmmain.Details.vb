@@ -58,9 +58,9 @@ Partial Public Class frmmain
                 For a As Integer = 0 To x.Folders.GetUpperBound(0)
                     Msg.AddMesage("       " & " " & x.Folders(a).Name & "    " & x.Folders(a).Path & "    " & x.Folders(a).Adder.Name, Messages.MessageTypes.Notice)
                 Next
-            Case FileTypes.List1_1_1
-                ' List1_1_1 files are read into the List1_1 structure. This case works only while
-                ' both formats share one binary layout; if 1.1.1 gets fields of its own, FileGet
+            Case FileTypes.List1_2
+                ' Version 1.2 lists are read into the List1_1 structure. This case works only while
+                ' both formats share one binary layout; if 1.2 gets fields of its own, FileGet
                 ' here will read them with the 1.1 layout and print misaligned values.
                 Dim x As List1_1
                 FileOpen(1, txtpath.Text, OpenMode.Binary)
@@ -130,8 +130,8 @@ Partial Public Class frmmain
                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Details.CanSeeACL(LangID) & x.Users(a).SeeACL.ToString, Messages.MessageTypes.Notice)
                     Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
                 Next
-            Case FileTypes.UsersList1_1_1
-                ' UsersList1_1_1 files are read with the UsersList1_1 structure. The two versions
+            Case FileTypes.UsersList1_2
+                ' Version 1.2 users lists are read with the UsersList1_1 structure. The two versions
                 ' must keep the same binary layout, and the printout shows only the 1.1 permission
                 ' set.
                 Dim x As UsersList1_1
@@ -246,8 +246,8 @@ Partial Public Class frmmain
                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Details.CanSeeACL(LangID) & x.Users.Users(a).SeeACL.ToString, Messages.MessageTypes.Notice)
                     Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
                 Next
-            Case FileTypes.BackUp1_1_1
-                ' BackUp1_1_1 files are read with the BackUp1_1 structure. The 1.1.1 backup layout
+            Case FileTypes.BackUp1_2
+                ' Version 1.2 backups are read with the BackUp1_1 structure. The 1.2 backup layout
                 ' must stay identical to 1.1, including the nested list and users parts.
                 Dim x As BackUp1_1
                 FileOpen(1, txtpath.Text, OpenMode.Binary)
@@ -315,7 +315,7 @@ Partial Public Class frmmain
                     Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
                 Next
             ' No file is opened in this case. Only the NoInfo message is logged.
-            Case FileTypes.NoInfo
+            Case FileTypes.ACL1_0
                 Msg.AddMesage(Languages.FileTools.Main.MsgLog.Messges.NoInfo(LangID), Messages.MessageTypes.Error)
             Case FileTypes.Library1_0
                 Dim x As Library1_0
@@ -367,15 +367,15 @@ Partial Public Class frmmain
                     Next
                     Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
                 Next
-            ' LibraryNoInfo logs the same NoInfo message as the list types and opens no file.
-            Case FileTypes.LibraryNoInfo
+            ' A SID file logs the same NoInfo message as an ACL file and opens no file.
+            Case FileTypes.Sid1_0
                 Msg.AddMesage(Languages.FileTools.Main.MsgLog.Messges.NoInfo(LangID), Messages.MessageTypes.Error)
             ' Unknown opens no file and reports that the file is not of a recognised type.
             Case FileTypes.Unknown
                 Msg.AddMesage(Languages.FileTools.Main.MsgLog.Errors.NotFFAFile(LangID), Messages.MessageTypes.Error)
         End Select
 Finished:
-        ' This is reached after every case, including NoInfo, LibraryNoInfo, Unknown and any
+        ' This is reached after every case, including ACL1_0, Sid1_0, Unknown and any
         ' DataType value no Case matches, and after the error handler below.
         txtpath.Enabled = True
         cmdbrowse.Enabled = True

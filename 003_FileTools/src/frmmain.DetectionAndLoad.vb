@@ -25,7 +25,7 @@ Partial Public Class frmmain
             FileGet(1, ACL1_0)
             If ACL1_0.FileVersion <> ACLFileVer Then Throw New FormatException
             FileClose(1)
-            Return FileTypes.FFAACLFile1_0
+            Return FileTypes.ACL1_0
         Catch
             ' File number 1 must be closed before the next attempt opens the file again under the
             ' same number.
@@ -37,7 +37,7 @@ Partial Public Class frmmain
                 FileGet(1, SIDFile1_0)
                 If Not EOF(1) Then Throw New FormatException
                 FileClose(1)
-                Return FileTypes.FFASIDFile1_0
+                Return FileTypes.Sid1_0
             Catch
                 FileClose(1)
                 Try
@@ -47,7 +47,7 @@ Partial Public Class frmmain
                     FileGet(1, Lib1_0)
                     If Not EOF(1) Then Throw New FormatException
                     FileClose(1)
-                    Return FileTypes.FFASIDLibFile1_0
+                    Return FileTypes.Library1_0
                 Catch
                     FileClose(1)
                     Try
@@ -60,7 +60,7 @@ Partial Public Class frmmain
                         ' version string equals SIDLibFileVer.
                         Select Case Lib1_1.FileVersion
                             Case SIDLibFileVer
-                                Return FileTypes.FFASIDLibFile1_1
+                                Return FileTypes.Library1_1
                             Case Else
                                 Throw New FormatException
                         End Select
@@ -72,11 +72,11 @@ Partial Public Class frmmain
                             FileOpen(1, Path, OpenMode.Binary)
                             FileGet(1, ListFile1_0)
                             FileClose(1)
-                            Return FileTypes.FFAList1_0
+                            Return FileTypes.List1_0
                         Catch
                             FileClose(1)
                             ' This is reached only after every layout has failed to read.
-                            Return FileTypes.Unkown
+                            Return FileTypes.Unknown
                         End Try
                     End Try
                 End Try
@@ -88,25 +88,25 @@ Partial Public Class frmmain
     ''' <param name="Path">File path</param>
     ''' <returns>FileType</returns>
     Private Function DetectFile(ByVal Path) As FileTypes
-        Dim FileType As FileTypes = FileTypes.Unkown
+        Dim FileType As FileTypes = FileTypes.Unknown
         ' List Files
         FileType = DetectListFileVer(Path)
-        If FileType <> FileTypes.Unkown Then
+        If FileType <> FileTypes.Unknown Then
             Return FileType
         End If
         ' Users list files
         FileType = DetectUsersFileVer(Path)
-        If FileType <> FileTypes.Unkown Then
+        If FileType <> FileTypes.Unknown Then
             Return FileType
         End If
         ' Back up files
         FileType = DetectBackUpFileVer(Path)
-        If FileType <> FileTypes.Unkown Then
+        If FileType <> FileTypes.Unknown Then
             Return FileType
         End If
         ' Others
         FileType = DetectOthersFileVer(Path)
-        If FileType <> FileTypes.Unkown Then
+        If FileType <> FileTypes.Unknown Then
             Return FileType
         End If
     End Function

@@ -192,7 +192,7 @@ Partial Public Class frmmain
                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Messges.SDDL(LangID) & New Security.Principal.SecurityIdentifier(Data.Sid, 0).Value, Messages.MessageTypes.Notice)
                     cmddetails.Enabled = False
                 ' The file exists but matched none of the known formats.
-                Case FileTypes.NoFoundFile
+                Case FileTypes.Unknown
                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Errors.NotFFAFile(LangID), Messages.MessageTypes.Error)
                     cmddetails.Enabled = False
             End Select

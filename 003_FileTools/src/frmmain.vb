@@ -39,8 +39,8 @@ Partial Public Class frmmain
             FileGet(1, ListFile1_1)
             FileClose(1)
             Select Case ListFile1_1.FileVersion
-                Case SIDLibFileVer : Return FileTypes.FFAList1_1
-                Case "1.2" : Return FileTypes.FFAList1_2
+                Case SIDLibFileVer : Return FileTypes.List1_1
+                Case "1.2" : Return FileTypes.List1_2
                 Case Else : Throw New FormatException
             End Select
         Catch
@@ -52,12 +52,12 @@ Partial Public Class frmmain
                 FileGet(1, ListFile2_0)
                 FileClose(1)
                 Select Case ListFile2_0.FileVersion
-                    Case "2.0" : Return FileTypes.FFAList2_0
+                    Case "2.0" : Return FileTypes.List2_0
                 End Select
             Catch
                 FileClose(1)
                 ' Unknown comes only from every layout failing to read.
-                Return FileTypes.Unkown
+                Return FileTypes.Unknown
             End Try
         End Try
     End Function
@@ -73,7 +73,7 @@ Partial Public Class frmmain
             ' A 1.0 file has no version, so it counts as 1.0 when it reads without error to its end.
             If Not EOF(1) Then Throw New FormatException
             FileClose(1)
-            Return FileTypes.FFAUsers1_0
+            Return FileTypes.UsersList1_0
         Catch
             FileClose(1)
             Try
@@ -82,8 +82,8 @@ Partial Public Class frmmain
                 FileGet(1, UsersFile1_1)
                 FileClose(1)
                 Select Case UsersFile1_1.FileVersion
-                    Case SIDLibFileVer : Return FileTypes.FFAUsers1_1
-                    Case "1.2" : Return FileTypes.FFAUsers1_2
+                    Case SIDLibFileVer : Return FileTypes.UsersList1_1
+                    Case "1.2" : Return FileTypes.UsersList1_2
                     Case Else : Throw New FormatException
                 End Select
             Catch
@@ -94,11 +94,11 @@ Partial Public Class frmmain
                     FileGet(1, UsersFile2_0)
                     FileClose(1)
                     Select Case UsersFile2_0.FileVersion
-                        Case "2.0" : Return FileTypes.FFAUsers2_0
+                        Case "2.0" : Return FileTypes.UsersList2_0
                     End Select
                 Catch
                     FileClose(1)
-                    Return FileTypes.Unkown
+                    Return FileTypes.Unknown
                 End Try
             End Try
         End Try
@@ -112,7 +112,7 @@ Partial Public Class frmmain
             ' No version here either, so a 1.0 backup must read without error to the end of the file.
             If Not EOF(1) Then Throw New FormatException
             FileClose(1)
-            Return FileTypes.FFABackUp1_0
+            Return FileTypes.BackUp1_0
         Catch
             FileClose(1)
             Try
@@ -123,8 +123,8 @@ Partial Public Class frmmain
                 ' Backups carry their version in the embedded users list, not in a header of their
                 ' own.
                 Select Case BackUpFile1_1.Users.FileVersion
-                    Case SIDLibFileVer : Return FileTypes.FFABackUp1_1
-                    Case "1.2" : Return FileTypes.FFABackUp1_2
+                    Case SIDLibFileVer : Return FileTypes.BackUp1_1
+                    Case "1.2" : Return FileTypes.BackUp1_2
                     Case Else : Throw New FormatException
                 End Select
             Catch
@@ -135,11 +135,11 @@ Partial Public Class frmmain
                     FileGet(1, BackUpFile2_0)
                     FileClose(1)
                     Select Case BackUpFile2_0.Users.FileVersion
-                        Case "2.0" : Return FileTypes.FFABackUp2_0
+                        Case "2.0" : Return FileTypes.BackUp2_0
                     End Select
                 Catch
                     FileClose(1)
-                    Return FileTypes.Unkown
+                    Return FileTypes.Unknown
                 End Try
             End Try
         End Try
