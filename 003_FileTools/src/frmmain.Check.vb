@@ -28,7 +28,7 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
@@ -108,7 +108,7 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
@@ -192,7 +192,7 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
@@ -270,7 +270,7 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
@@ -354,7 +354,7 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
@@ -432,7 +432,7 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
@@ -516,7 +516,7 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
@@ -594,7 +594,7 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
@@ -836,7 +836,7 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
@@ -914,7 +914,7 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
@@ -999,7 +999,7 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
@@ -1077,7 +1077,7 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
@@ -1162,7 +1162,7 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
@@ -1240,7 +1240,7 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
@@ -1327,7 +1327,7 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
@@ -1405,7 +1405,7 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
                                 FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
@@ -1546,13 +1546,13 @@ Partial Public Class frmmain
                         End If
                         Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
                     Next
-                Case 13
+                Case FileTypes.ACL1_0
                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Messges.NoInfo(LangID), Messages.MessageTypes.Error)
-                Case 14
+                Case FileTypes.Library1_0
                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Messges.NoInfo(LangID), Messages.MessageTypes.Error)
-                Case 15
+                Case FileTypes.Library1_1
                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Messges.NoInfo(LangID), Messages.MessageTypes.Error)
-                Case 16
+                Case FileTypes.Sid1_0
                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Messges.NoInfo(LangID), Messages.MessageTypes.Error)
                 Case FileTypes.Unknown
                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Errors.NotFFAFile(LangID), Messages.MessageTypes.Error)
