@@ -1,5 +1,3 @@
-Imports Microsoft.Win32
-
 Partial Public Class frmmain
     Inherits System.Windows.Forms.Form
 
@@ -28,10 +26,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -43,7 +41,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = CType(tempfile1_1.Users(0), User1_0)
@@ -55,7 +53,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = CType(tempfile1_1.Users(0), User1_0)
@@ -67,7 +65,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = CType(f.Users(0), User1_0)
@@ -108,10 +106,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -123,7 +121,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = CType(tempfile1_1.Users(0), User1_0)
@@ -135,7 +133,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = CType(tempfile1_1.Users(0), User1_0)
@@ -147,7 +145,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = CType(f.Users(0), User1_0)
@@ -192,10 +190,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -207,7 +205,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -219,7 +217,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -231,7 +229,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = CType(f.Users(0), User1_1)
@@ -270,10 +268,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -285,7 +283,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -297,7 +295,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -309,7 +307,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = CType(f.Users(0), User1_1)
@@ -354,10 +352,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -369,7 +367,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -381,7 +379,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -393,7 +391,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = CType(f.Users(0), User1_1)
@@ -432,10 +430,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -447,7 +445,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -459,7 +457,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -471,7 +469,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = CType(f.Users(0), User1_1)
@@ -516,10 +514,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -531,7 +529,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -543,7 +541,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -555,7 +553,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = f.Users(0)
@@ -594,10 +592,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -609,7 +607,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -621,7 +619,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -633,7 +631,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = f.Users(0)
@@ -836,10 +834,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -851,7 +849,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = CType(tempfile1_1.Users(0), User1_0)
@@ -863,7 +861,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = CType(tempfile1_1.Users(0), User1_0)
@@ -875,7 +873,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = CType(f.Users(0), User1_0)
@@ -914,10 +912,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -929,7 +927,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = CType(tempfile1_1.Users(0), User1_0)
@@ -941,7 +939,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = CType(tempfile1_1.Users(0), User1_0)
@@ -953,7 +951,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = CType(f.Users(0), User1_0)
@@ -999,10 +997,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -1014,7 +1012,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -1026,7 +1024,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -1038,7 +1036,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = CType(f.Users(0), User1_1)
@@ -1077,10 +1075,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -1092,7 +1090,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -1104,7 +1102,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -1116,7 +1114,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = CType(f.Users(0), User1_1)
@@ -1162,10 +1160,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -1177,7 +1175,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -1189,7 +1187,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -1201,7 +1199,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = CType(f.Users(0), User1_1)
@@ -1240,10 +1238,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -1255,7 +1253,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -1267,7 +1265,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -1279,7 +1277,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = CType(f.Users(0), User1_1)
@@ -1327,10 +1325,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -1342,7 +1340,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -1354,7 +1352,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -1366,7 +1364,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = f.Users(0)
@@ -1405,10 +1403,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -1420,7 +1418,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -1432,7 +1430,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -1444,7 +1442,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = f.Users(0)
