@@ -435,34 +435,34 @@ ErrorHandler:
                 FilePut(1, FData1_0)
                 FileClose(1)
             Case FileTypes.UsersList2_0
-                Dim FData1_2 As New UsersList2_0
+                Dim FData2_0 As New UsersList2_0
                 Dim FData1_0 As New UsersList1_0
 
                 FileOpen(1, txtpath.Text, OpenMode.Binary)
-                FileGet(1, FData1_2)
+                FileGet(1, FData2_0)
                 FileClose(1)
 
-                ReDim FData1_0.Users(FData1_2.Users.GetUpperBound(0))
+                ReDim FData1_0.Users(FData2_0.Users.GetUpperBound(0))
                 Dim C As New Crypt
-                For i As Integer = 0 To FData1_2.Users.GetUpperBound(0)
-                    FData1_0.Users(i).AddItems = FData1_2.Users(i).AddItems
-                    FData1_0.Users(i).AutoLogIn = FData1_2.Users(i).AutoLogIn
-                    FData1_0.Users(i).ChangeOther = FData1_2.Users(i).ChangeOther
-                    FData1_0.Users(i).EditACL = FData1_2.Users(i).EditACL
-                    FData1_0.Users(i).LoadList = FData1_2.Users(i).LoadList
-                    FData1_0.Users(i).LoadUser = FData1_2.Users(i).LoadUser
-                    FData1_0.Users(i).Name = FData1_2.Users(i).Name
+                For i As Integer = 0 To FData2_0.Users.GetUpperBound(0)
+                    FData1_0.Users(i).AddItems = FData2_0.Users(i).AddItems
+                    FData1_0.Users(i).AutoLogIn = FData2_0.Users(i).AutoLogIn
+                    FData1_0.Users(i).ChangeOther = FData2_0.Users(i).ChangeOther
+                    FData1_0.Users(i).EditACL = FData2_0.Users(i).EditACL
+                    FData1_0.Users(i).LoadList = FData2_0.Users(i).LoadList
+                    FData1_0.Users(i).LoadUser = FData2_0.Users(i).LoadUser
+                    FData1_0.Users(i).Name = FData2_0.Users(i).Name
                     C.AValue = 1
                     C.BValue = 86
                     C.CValue = 15
                     C.DValue = i + 2
                     C.MValue = 5
                     C.QValue = 4
-                    FData1_0.Users(i).PWD = C.Decrypt(FData1_2.Users(i).PWD)
-                    FData1_0.Users(i).RemoveItems = FData1_2.Users(i).RemoveItems
-                    FData1_0.Users(i).SaveList = FData1_2.Users(i).SaveList
-                    FData1_0.Users(i).SaveUser = FData1_2.Users(i).SaveUser
-                    FData1_0.Users(i).SeeACL = FData1_2.Users(i).SeeACL
+                    FData1_0.Users(i).PWD = C.Decrypt(FData2_0.Users(i).PWD)
+                    FData1_0.Users(i).RemoveItems = FData2_0.Users(i).RemoveItems
+                    FData1_0.Users(i).SaveList = FData2_0.Users(i).SaveList
+                    FData1_0.Users(i).SaveUser = FData2_0.Users(i).SaveUser
+                    FData1_0.Users(i).SeeACL = FData2_0.Users(i).SeeACL
                 Next
                 FData1_0.Users(0).AddItems = True
                 FData1_0.Users(0).AutoLogIn = False
@@ -477,8 +477,8 @@ ErrorHandler:
                 FData1_0.Users(0).ChangeOther = False
 
                 Dim FindLast As Integer = 0
-                For i As Integer = 0 To FData1_2.Users.GetUpperBound(0)
-                    If FData1_2.LastUser.Name = FData1_2.Users(i).Name Then
+                For i As Integer = 0 To FData2_0.Users.GetUpperBound(0)
+                    If FData2_0.LastUser.Name = FData2_0.Users(i).Name Then
                         FindLast = i
                         Exit For
                     End If
