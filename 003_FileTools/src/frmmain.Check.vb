@@ -784,8 +784,7 @@ Partial Public Class frmmain
                                 Crypt.DValue = i + 2
                                 Crypt.MValue = 5
                                 Crypt.QValue = 4
-                                Dim temps As String = Crypt.Decrypt(users.Users(i).PWD)
-                                split = temps.Split(CChar("|"))
+                                split = Crypt.Decrypt(users.Users(i).PWD).Split(CChar("|"))
                                 If split.GetUpperBound(0) = 0 Then
                                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PWDOK(LangID), Messages.MessageTypes.Notice)
                                 Else
@@ -1510,8 +1509,7 @@ Partial Public Class frmmain
                                 Crypt.DValue = i + 2
                                 Crypt.MValue = 5
                                 Crypt.QValue = 4
-                                Dim temps As String = Crypt.Decrypt(file.Users.Users(i).PWD)
-                                split = temps.Split(CChar("|"))
+                                split = Crypt.Decrypt(file.Users.Users(i).PWD).Split(CChar("|"))
                                 If split.GetUpperBound(0) = 0 Then
                                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PWDOK(LangID), Messages.MessageTypes.Notice)
                                 Else
