@@ -1,5 +1,3 @@
-Imports Microsoft.Win32
-
 Partial Public Class frmmain
     Inherits System.Windows.Forms.Form
 
@@ -12,7 +10,7 @@ Partial Public Class frmmain
             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Errors.NoFileSelected(LangID), Messages.MessageTypes.Error)
         Else
             Select Case DetectFile(txtpath.Text)
-                Case FileTypes.Lists1_0
+                Case FileTypes.List1_0
                     Dim file As New List1_0
                     Dim problems As Boolean = True
                     FileOpen(1, txtpath.Text, OpenMode.Binary)
@@ -28,10 +26,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -43,7 +41,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = CType(tempfile1_1.Users(0), User1_0)
@@ -55,7 +53,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = CType(tempfile1_1.Users(0), User1_0)
@@ -67,7 +65,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = CType(f.Users(0), User1_0)
@@ -108,10 +106,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -123,7 +121,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = CType(tempfile1_1.Users(0), User1_0)
@@ -135,7 +133,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = CType(tempfile1_1.Users(0), User1_0)
@@ -147,7 +145,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = CType(f.Users(0), User1_0)
@@ -176,7 +174,7 @@ Partial Public Class frmmain
                         End If
                         Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
                     Next
-                Case FileTypes.Lists1_1
+                Case FileTypes.List1_1
                     Dim file As New List1_1
                     Dim problems As Boolean = True
                     FileOpen(1, txtpath.Text, OpenMode.Binary)
@@ -192,10 +190,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -207,7 +205,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -219,7 +217,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -231,7 +229,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = CType(f.Users(0), User1_1)
@@ -270,10 +268,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -285,7 +283,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -297,7 +295,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -309,7 +307,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = CType(f.Users(0), User1_1)
@@ -338,7 +336,7 @@ Partial Public Class frmmain
                         End If
                         Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
                     Next
-                Case FileTypes.Lists1_2
+                Case FileTypes.List1_2
                     Dim file As New List1_1
                     Dim problems As Boolean = True
                     FileOpen(1, txtpath.Text, OpenMode.Binary)
@@ -354,10 +352,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -369,7 +367,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -381,7 +379,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -393,7 +391,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = CType(f.Users(0), User1_1)
@@ -432,10 +430,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -447,7 +445,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -459,7 +457,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -471,7 +469,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = CType(f.Users(0), User1_1)
@@ -500,7 +498,7 @@ Partial Public Class frmmain
                         End If
                         Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
                     Next
-                Case FileTypes.Lists2_0
+                Case FileTypes.List2_0
                     Dim file As New List2_0
                     Dim problems As Boolean = True
                     FileOpen(1, txtpath.Text, OpenMode.Binary)
@@ -516,10 +514,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -531,7 +529,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -543,7 +541,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -555,7 +553,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = f.Users(0)
@@ -594,10 +592,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -609,7 +607,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -621,7 +619,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -633,7 +631,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = f.Users(0)
@@ -728,7 +726,7 @@ Partial Public Class frmmain
                         End If
                         Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
                     Next
-                Case FileTypes.Users2_0
+                Case FileTypes.UsersList2_0
                     Dim users As New UsersList2_0
                     Dim Crypt As New Crypt
                     Dim split As String() = New String() {}
@@ -786,8 +784,7 @@ Partial Public Class frmmain
                                 Crypt.DValue = i + 2
                                 Crypt.MValue = 5
                                 Crypt.QValue = 4
-                                Dim temps As String = Crypt.Decrypt(users.Users(i).PWD)
-                                split = temps.Split(CChar("|"))
+                                split = Crypt.Decrypt(users.Users(i).PWD).Split(CChar("|"))
                                 If split.GetUpperBound(0) = 0 Then
                                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PWDOK(LangID), Messages.MessageTypes.Notice)
                                 Else
@@ -836,10 +833,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -851,7 +848,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = CType(tempfile1_1.Users(0), User1_0)
@@ -863,7 +860,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = CType(tempfile1_1.Users(0), User1_0)
@@ -875,7 +872,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = CType(f.Users(0), User1_0)
@@ -914,10 +911,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -929,7 +926,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = CType(tempfile1_1.Users(0), User1_0)
@@ -941,7 +938,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = CType(tempfile1_1.Users(0), User1_0)
@@ -953,7 +950,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = CType(f.Users(0), User1_0)
@@ -999,10 +996,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -1014,7 +1011,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -1026,7 +1023,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -1038,7 +1035,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = CType(f.Users(0), User1_1)
@@ -1077,10 +1074,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -1092,7 +1089,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -1104,7 +1101,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -1116,7 +1113,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = CType(f.Users(0), User1_1)
@@ -1162,10 +1159,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -1177,7 +1174,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -1189,7 +1186,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -1201,7 +1198,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = CType(f.Users(0), User1_1)
@@ -1240,10 +1237,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -1255,7 +1252,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -1267,7 +1264,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -1279,7 +1276,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = CType(f.Users(0), User1_1)
@@ -1327,10 +1324,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -1342,7 +1339,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -1354,7 +1351,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -1366,7 +1363,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = f.Users(0)
@@ -1405,10 +1402,10 @@ Partial Public Class frmmain
                             Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PathNotFound(LangID), Messages.MessageTypes.Error)
                         End If
                         Dim TempAdder As Object = Nothing
-                        Select Case DetectUsersFileVer(CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA") - 5
+                        Select Case DetectUsersFileVer(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA") - FileTypes.UsersList1_0
                             Case 0
                                 Dim tempfile1_0 As New UsersList1_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_0)
                                 FileClose(1)
                                 TempAdder = tempfile1_0.Users(0)
@@ -1420,7 +1417,7 @@ Partial Public Class frmmain
                                 Next
                             Case 1
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -1432,7 +1429,7 @@ Partial Public Class frmmain
                                 Next
                             Case 2
                                 Dim tempfile1_1 As New UsersList1_1
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, tempfile1_1)
                                 FileClose(1)
                                 TempAdder = tempfile1_1.Users(0)
@@ -1444,7 +1441,7 @@ Partial Public Class frmmain
                                 Next
                             Case 3
                                 Dim f As New UsersList2_0
-                                FileOpen(1, CType(CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access"), RegistryKey).GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
+                                FileOpen(1, CType(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\TelriVio\Files&Folders Access").GetValue("FFAPath"), String) + "\Users.FFA", OpenMode.Binary)
                                 FileGet(1, f)
                                 FileClose(1)
                                 TempAdder = f.Users(0)
@@ -1512,8 +1509,7 @@ Partial Public Class frmmain
                                 Crypt.DValue = i + 2
                                 Crypt.MValue = 5
                                 Crypt.QValue = 4
-                                Dim temps As String = Crypt.Decrypt(file.Users.Users(i).PWD)
-                                split = temps.Split(CChar("|"))
+                                split = Crypt.Decrypt(file.Users.Users(i).PWD).Split(CChar("|"))
                                 If split.GetUpperBound(0) = 0 Then
                                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Check.PWDOK(LangID), Messages.MessageTypes.Notice)
                                 Else
@@ -1546,15 +1542,15 @@ Partial Public Class frmmain
                         End If
                         Msg.AddMesage("        ---", Messages.MessageTypes.Notice)
                     Next
-                Case 13
+                Case FileTypes.ACL1_0
                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Messges.NoInfo(LangID), Messages.MessageTypes.Error)
-                Case 14
+                Case FileTypes.Library1_0
                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Messges.NoInfo(LangID), Messages.MessageTypes.Error)
-                Case 15
+                Case FileTypes.Library1_1
                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Messges.NoInfo(LangID), Messages.MessageTypes.Error)
-                Case 16
+                Case FileTypes.Sid1_0
                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Messges.NoInfo(LangID), Messages.MessageTypes.Error)
-                Case FileTypes.NoFFAFile
+                Case FileTypes.Unknown
                     Msg.AddMesage(Languages.FileTools.Main.MsgLog.Errors.NotFFAFile(LangID), Messages.MessageTypes.Error)
             End Select
         End If
