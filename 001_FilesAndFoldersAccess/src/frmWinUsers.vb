@@ -189,14 +189,14 @@ Public Class frmwinusers
         Exit Sub
 Err:
         frmmain.AddLog(MsgLog.General.ErrorOcc(frmmain.LangID))
-        ' Ignore resumes at the statement after the one that failed. IgnoreAll leaves the handler.
-        ' Quit saves the log and ends the whole process.
+        ' Nxt resumes at the statement after the one that failed. Same leaves the handler.
+        ' Exi saves the log and ends the whole process.
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.Ignore
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.IgnoreAll
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case MsgError.Quit
+            Case MsgError.Resume.Exi
                 frmMain.DoSaveLog()
                 End
         End Select
@@ -232,11 +232,11 @@ Err:
 err:
         frmmain.AddLog(MsgLog.General.ErrorOcc(frmmain.LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.Ignore
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.IgnoreAll
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case MsgError.Quit
+            Case MsgError.Resume.Exi
                 frmMain.DoSaveLog()
                 End
         End Select
@@ -264,12 +264,12 @@ err:
 Err:
         frmmain.AddLog(MsgLog.General.ErrorOcc(frmmain.LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.Ignore
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.IgnoreAll
+            Case MsgError.Resume.Same
                 FileClose(1)
                 Exit Sub
-            Case MsgError.Quit
+            Case MsgError.Resume.Exi
                 frmMain.DoSaveLog()
                 End
         End Select
@@ -303,11 +303,11 @@ Err:
 Err:
         frmmain.AddLog(MsgLog.General.ErrorOcc(frmmain.LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.Ignore
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.IgnoreAll
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case MsgError.Quit
+            Case MsgError.Resume.Exi
                 frmMain.DoSaveLog()
                 End
         End Select
@@ -363,11 +363,11 @@ Err:
 err:
         frmmain.AddLog(MsgLog.General.ErrorOcc(frmmain.LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.Ignore
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.IgnoreAll
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case MsgError.Quit
+            Case MsgError.Resume.Exi
                 frmMain.DoSaveLog()
                 End
         End Select

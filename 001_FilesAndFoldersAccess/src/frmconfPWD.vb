@@ -18,11 +18,11 @@ Public Class frmconfPWD
 err_err:
         frmmain.AddLog(Languages.FilesAndFoldersAccess.MsgLog.General.ErrorOcc(frmmain.LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.Err_Action.Resume_Next
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.Err_Action.Exit_Sub
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case MsgError.Err_Action.End_App
+            Case MsgError.Resume.Exi
                 ' The log is saved first because End stops the program without running any further
                 ' code.
                 frmmain.DoSaveLog()
@@ -49,11 +49,11 @@ err_err:
 err_err:
         frmmain.AddLog(Languages.FilesAndFoldersAccess.MsgLog.General.ErrorOcc(frmmain.LangID))
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.Err_Action.Resume_Next
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.Err_Action.Exit_Sub
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case MsgError.Err_Action.End_App
+            Case MsgError.Resume.Exi
                 frmmain.DoSaveLog()
                 End
         End Select

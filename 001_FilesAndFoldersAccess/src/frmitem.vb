@@ -25,11 +25,11 @@ Public Class frmitem
 
 err_err:
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.Err_Action.Resume_Next
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.Err_Action.Exit_Sub
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case MsgError.Err_Action.End_App
+            Case MsgError.Resume.Exi
                 End
         End Select
 

@@ -14,10 +14,10 @@ Public Class frmlogwin
         Exit Sub
 ErrHandler:    'User defined error handler
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.Response.Ignore
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.Response.Retry
-            Case MsgError.Response.Quit
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub
@@ -36,10 +36,10 @@ ErrHandler:    'User defined error handler
         Exit Sub
 ErrHandler:    'User defined error handler
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.Response.Ignore
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.Response.Retry
-            Case MsgError.Response.Quit
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub
@@ -100,11 +100,11 @@ ErrHandler:    'User defined error handler
         Exit Sub
 ErrHandler:    'User defined error handler
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.Response.Ignore
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.Response.Retry
+            Case MsgError.Resume.Same
                 Resume
-            Case MsgError.Response.Quit
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub

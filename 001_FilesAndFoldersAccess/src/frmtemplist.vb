@@ -1,4 +1,3 @@
-Imports MsgError.MsgError
 Imports Languages.FilesAndFoldersAccess
 
 Public Class frmtemplist
@@ -83,12 +82,12 @@ ErrorHandler:
         frmmain.AddLog(MsgLog.General.ErrorOcc(frmmain.LangID))
         FileClose(1)
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.MsgError.GetAResult.Resume
+            Case MsgError.Resume.Nxt
                 ' Resume Next carries on with the statement after the one that raised the error.
                 Resume Next
-            Case MsgError.MsgError.GetAResult.Cancel
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case MsgError.MsgError.GetAResult.Terminate
+            Case MsgError.Resume.Exi
                 frmmain.DoSaveLog()
                 End
         End Select

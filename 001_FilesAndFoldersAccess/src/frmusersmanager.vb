@@ -56,10 +56,10 @@ ErrorHandler:
         frmmain.AddLog(Languages.FilesAndFoldersAccess.MsgLog.General.ErrorOcc(frmmain.LangID))
 
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.FFAMsgError.Resume
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.FFAMsgError.Canc
-            Case MsgError.FFAMsgError.Exit
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 frmmain.DoSaveLog()
                 End
         End Select
@@ -101,10 +101,10 @@ ErrorHandler:
         frmmain.AddLog(Languages.FilesAndFoldersAccess.MsgLog.General.ErrorOcc(frmmain.LangID))
 
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.FFAMsgError.Resume
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.FFAMsgError.Canc
-            Case MsgError.FFAMsgError.Exit
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 frmmain.DoSaveLog()
                 End
         End Select
@@ -187,10 +187,10 @@ ErrorHandler:
         frmmain.AddLog(Languages.FilesAndFoldersAccess.MsgLog.General.ErrorOcc(frmmain.LangID))
 
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.FFAMsgError.Resume
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.FFAMsgError.Canc
-            Case MsgError.FFAMsgError.Exit
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 frmmain.DoSaveLog()
                 End
         End Select
@@ -299,10 +299,10 @@ ErrorHandler:
         frmmain.AddLog(Languages.FilesAndFoldersAccess.MsgLog.General.ErrorOcc(frmmain.LangID))
 
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.FFAMsgError.Resume
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.FFAMsgError.Canc
-            Case MsgError.FFAMsgError.Exit
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 frmmain.DoSaveLog()
                 End
         End Select
@@ -341,10 +341,10 @@ ErrorHandler:
         frmmain.AddLog(Languages.FilesAndFoldersAccess.MsgLog.General.ErrorOcc(frmmain.LangID))
 
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.FFAMsgError.Resume
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.FFAMsgError.Canc
-            Case MsgError.FFAMsgError.Exit
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 frmmain.DoSaveLog()
                 End
         End Select
@@ -419,10 +419,10 @@ ErrorHandler:
         frmmain.AddLog(Languages.FilesAndFoldersAccess.MsgLog.General.ErrorOcc(frmmain.LangID))
 
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.FFAMsgError.Resume
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.FFAMsgError.Canc
-            Case MsgError.FFAMsgError.Exit
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 frmmain.DoSaveLog()
                 End
         End Select
@@ -486,10 +486,10 @@ ErrorHandler:
         FileClose(1)
 
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.FFAMsgError.Resume
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.FFAMsgError.Canc
-            Case MsgError.FFAMsgError.Exit
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 frmmain.DoSaveLog()
                 End
         End Select
@@ -508,10 +508,10 @@ ErrorHandler:
         frmmain.AddLog(Languages.FilesAndFoldersAccess.MsgLog.General.ErrorOcc(frmmain.LangID))
 
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.FFAMsgError.Resume
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.FFAMsgError.Canc
-            Case MsgError.FFAMsgError.Exit
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 frmmain.DoSaveLog()
                 End
         End Select

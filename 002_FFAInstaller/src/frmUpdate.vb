@@ -27,12 +27,12 @@ Partial Public Class frmupdate
 Exit Sub
 Errore:
 Select Case MsgError.MsgError.MsgError(Me, Err)
-    Case MsgError.Err_Action.Resume_Next
+    Case MsgError.Resume.Nxt
         ' Resume Next carries on after the failing statement; it does not run that statement
         ' again.
         Resume Next
-    Case MsgError.Err_Action.Exit_Sub
-    Case MsgError.Err_Action.End_App
+    Case MsgError.Resume.Same
+    Case MsgError.Resume.Exi
         End
 End Select
     End Sub
@@ -64,10 +64,10 @@ End Select
         Exit Sub
 err:
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.Err_Action.Resume_Next
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.Err_Action.Exit_Sub
-            Case MsgError.Err_Action.End_App
+            Case MsgError.Resume.Same
+            Case MsgError.Resume.Exi
                 End
         End Select
     End Sub
@@ -83,10 +83,10 @@ err:
 Exit Sub
 Errore:
 Select Case MsgError.MsgError.MsgError(Me, Err)
-    Case MsgError.Err_Action.Resume_Next
+    Case MsgError.Resume.Nxt
         Resume Next
-    Case MsgError.Err_Action.Exit_Sub
-    Case MsgError.Err_Action.End_App
+    Case MsgError.Resume.Same
+    Case MsgError.Resume.Exi
         End
 End Select
     End Sub
@@ -101,10 +101,10 @@ End Select
 Exit Sub
 Errore:
 Select Case MsgError.MsgError.MsgError(Me, Err)
-    Case MsgError.Err_Action.Resume_Next
+    Case MsgError.Resume.Nxt
         Resume Next
-    Case MsgError.Err_Action.Exit_Sub
-    Case MsgError.Err_Action.End_App
+    Case MsgError.Resume.Same
+    Case MsgError.Resume.Exi
         End
 End Select
     End Sub
@@ -195,10 +195,10 @@ End Select
 Exit Sub
 Errore:
 Select Case MsgError.MsgError.MsgError(Me, Err)
-    Case MsgError.Err_Action.Resume_Next
+    Case MsgError.Resume.Nxt
         Resume Next
-    Case MsgError.Err_Action.Exit_Sub
-    Case MsgError.Err_Action.End_App
+    Case MsgError.Resume.Same
+    Case MsgError.Resume.Exi
         End
 End Select
 End Sub

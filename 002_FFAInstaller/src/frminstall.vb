@@ -1,6 +1,5 @@
 Imports IWshRuntimeLibrary
 Imports Microsoft.Win32
-Imports MsgError
 Imports FFAInstaller.frminstall
 
 ''' <summary>
@@ -65,14 +64,14 @@ Public Class frminstall
 
         Exit Sub
 err_Renamed:
-        ' Exit ends the process. Retry falls out of the Select and leaves the method without
-        ' repeating the failed line. Continue resumes at the statement after the one that failed.
+        ' Exi ends the process. Same falls out of the Select and leaves the method without
+        ' repeating the failed line. Nxt resumes at the statement after the one that failed.
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgErrorResult.Exit_Renamed
+            Case MsgError.Resume.Exi
                 End
-            Case MsgErrorResult.Retry
+            Case MsgError.Resume.Same
 
-            Case MsgErrorResult.Continue_Renamed
+            Case MsgError.Resume.Nxt
                 Resume Next
         End Select
     End Sub
@@ -87,11 +86,11 @@ err_Renamed:
         Exit Sub
 err_Renamed:
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgErrorResult.Exit_Renamed
+            Case MsgError.Resume.Exi
                 End
-            Case MsgErrorResult.Retry
+            Case MsgError.Resume.Same
 
-            Case MsgErrorResult.Continue_Renamed
+            Case MsgError.Resume.Nxt
                 Resume Next
         End Select
     End Sub
@@ -541,11 +540,11 @@ err_Renamed:
         Exit Sub
 err_Renamed:
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgErrorResult.Exit_Renamed
+            Case MsgError.Resume.Exi
                 End
-            Case MsgErrorResult.Retry
+            Case MsgError.Resume.Same
                 Resume
-            Case MsgErrorResult.Continue_Renamed
+            Case MsgError.Resume.Nxt
                 Resume Next
         End Select
     End Sub

@@ -20,11 +20,11 @@ Err_:
         ' failing one, 1 leaves this handler, and 2 ends the whole process. Every handler in this
         ' form uses the same rule.
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.Err_Action.Resume_Next
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.Err_Action.Exit_Sub
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case MsgError.Err_Action.End_App
+            Case MsgError.Resume.Exi
                 End
 
         End Select
@@ -64,11 +64,11 @@ Err_:
         Exit Sub
 Err_:
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.Err_Action.Resume_Next
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.Err_Action.Exit_Sub
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case MsgError.Err_Action.End_App
+            Case MsgError.Resume.Exi
                 End
 
 
@@ -85,11 +85,11 @@ Err_:
         Exit Sub
 Err_:
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.Err_Action.Resume_Next
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.Err_Action.Exit_Sub
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case MsgError.Err_Action.End_App
+            Case MsgError.Resume.Exi
                 End
 
 
@@ -105,11 +105,11 @@ Err_:
         Exit Sub
 Err_:
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.Err_Action.Resume_Next
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.Err_Action.Exit_Sub
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case MsgError.Err_Action.End_App
+            Case MsgError.Resume.Exi
                 End
 
 
@@ -125,11 +125,11 @@ Err_:
         Exit Sub
 Err_:
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.Err_Action.Resume_Next
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.Err_Action.Exit_Sub
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case MsgError.Err_Action.End_App
+            Case MsgError.Resume.Exi
                 End
 
 
@@ -162,11 +162,11 @@ Err_:
         Exit Sub
 Err_:
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.Err_Action.Resume_Next
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.Err_Action.Exit_Sub
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case MsgError.Err_Action.End_App
+            Case MsgError.Resume.Exi
                 End
 
 
@@ -200,11 +200,11 @@ Err_:
         Exit Sub
 Err_:
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.Err_Action.Resume_Next
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.Err_Action.Exit_Sub
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case MsgError.Err_Action.End_App
+            Case MsgError.Resume.Exi
                 End
 
 
@@ -236,11 +236,11 @@ Err_:
         Exit Sub
 Err_:
         Select Case MsgError.MsgError.MsgError(Me, Err)
-            Case MsgError.Err_Action.Resume_Next
+            Case MsgError.Resume.Nxt
                 Resume Next
-            Case MsgError.Err_Action.Exit_Sub
+            Case MsgError.Resume.Same
                 Exit Sub
-            Case MsgError.Err_Action.End_App
+            Case MsgError.Resume.Exi
                 End
 
 

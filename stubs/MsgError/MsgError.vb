@@ -11,15 +11,6 @@ Public Class MsgError
     Inherits Form
 
     ''' <summary>
-    ''' The three answers under the name that frmtemplist gives them.
-    ''' </summary>
-    Public Enum GetAResult
-        [Resume] = 0
-        Cancel = 1
-        Terminate = 2
-    End Enum
-
-    ''' <summary>
     ''' Shows the error and returns 0 (Continue), 1 (Cancel; also when the dialog is closed) or 2 (Quit).
     ''' </summary>
     ''' <param name="Owner">The form whose routine failed.</param>
@@ -60,39 +51,10 @@ Public Class MsgError
     End Sub
 End Class
 
-' The same three answers under the names that the other callers give them.
+' The three answers, as the callers compare them: Nxt goes on after the failing statement, Same
+' leaves the routine (or retries it, where the caller does so), Exi ends the program.
 Public Enum [Resume]
     Nxt = 0
     Same = 1
     Exi = 2
 End Enum
-
-Public Enum Response
-    Ignore = 0
-    Retry = 1
-    Quit = 2
-End Enum
-
-Public Enum Err_Action
-    Resume_Next = 0
-    Exit_Sub = 1
-    End_App = 2
-End Enum
-
-Public Enum FFAMsgError
-    [Resume] = 0
-    Canc = 1
-    [Exit] = 2
-End Enum
-
-Public Enum MsgErrorResult
-    Continue_Renamed = 0
-    Retry = 1
-    Exit_Renamed = 2
-End Enum
-
-Public Module Results
-    Public Const Ignore As Integer = 0
-    Public Const IgnoreAll As Integer = 1
-    Public Const Quit As Integer = 2
-End Module
