@@ -155,14 +155,14 @@ Partial Public Class frmmain
                     v1_0.Files(i).Adder.LoadList = v2_0.Files(i).Adder.LoadList
                     v1_0.Files(i).Adder.LoadUser = v2_0.Files(i).Adder.LoadUser
                     v1_0.Files(i).Adder.Name = v2_0.Files(i).Adder.Name
-                    Dim pastecrypt As New Crypt
-                    pastecrypt.AValue = 1
-                    pastecrypt.BValue = 86
-                    pastecrypt.CValue = 15
-                    pastecrypt.DValue = i + 2
-                    pastecrypt.MValue = 5
-                    pastecrypt.QValue = 4
-                    v1_0.Files(i).Adder.PWD = pastecrypt.Decrypt(v2_0.Files(i).Adder.PWD)
+                    Dim Crypt As New Crypt
+                    Crypt.AValue = 1
+                    Crypt.BValue = 86
+                    Crypt.CValue = 15
+                    Crypt.DValue = i + 2
+                    Crypt.MValue = 5
+                    Crypt.QValue = 4
+                    v1_0.Files(i).Adder.PWD = Crypt.Decrypt(v2_0.Files(i).Adder.PWD)
                     v1_0.Files(i).Adder.RemoveItems = v2_0.Files(i).Adder.RemoveItems
                     v1_0.Files(i).Adder.SaveList = v2_0.Files(i).Adder.SaveList
                     v1_0.Files(i).Adder.SaveUser = v2_0.Files(i).Adder.SaveUser
@@ -178,14 +178,14 @@ Partial Public Class frmmain
                     v1_0.Folders(i).Adder.LoadList = v2_0.Folders(i).Adder.LoadList
                     v1_0.Folders(i).Adder.LoadUser = v2_0.Folders(i).Adder.LoadUser
                     v1_0.Folders(i).Adder.Name = v2_0.Folders(i).Adder.Name
-                    Dim pastecrypt As New Crypt
-                    pastecrypt.AValue = 1
-                    pastecrypt.BValue = 86
-                    pastecrypt.CValue = 15
-                    pastecrypt.DValue = i + 2
-                    pastecrypt.MValue = 5
-                    pastecrypt.QValue = 4
-                    v1_0.Folders(i).Adder.PWD = pastecrypt.Decrypt(v2_0.Folders(i).Adder.PWD)
+                    Dim Crypt As New Crypt
+                    Crypt.AValue = 1
+                    Crypt.BValue = 86
+                    Crypt.CValue = 15
+                    Crypt.DValue = i + 2
+                    Crypt.MValue = 5
+                    Crypt.QValue = 4
+                    v1_0.Folders(i).Adder.PWD = Crypt.Decrypt(v2_0.Folders(i).Adder.PWD)
                     v1_0.Folders(i).Adder.RemoveItems = v2_0.Folders(i).Adder.RemoveItems
                     v1_0.Folders(i).Adder.SaveList = v2_0.Folders(i).Adder.SaveList
                     v1_0.Folders(i).Adder.SaveUser = v2_0.Folders(i).Adder.SaveUser
@@ -350,14 +350,14 @@ ErrorHandler:
                     v1_1.Files(i).Adder.LoadList = v2_0.Files(i).Adder.LoadList
                     v1_1.Files(i).Adder.LoadUser = v2_0.Files(i).Adder.LoadUser
                     v1_1.Files(i).Adder.Name = v2_0.Files(i).Adder.Name
-                    Dim pastecrypt As New Crypt
-                    pastecrypt.AValue = 1
-                    pastecrypt.BValue = 86
-                    pastecrypt.CValue = 15
-                    pastecrypt.DValue = i + 2
-                    pastecrypt.MValue = 5
-                    pastecrypt.QValue = 4
-                    v1_1.Files(i).Adder.PWD = pastecrypt.Decrypt(v2_0.Files(i).Adder.PWD)
+                    Dim Crypt As New Crypt
+                    Crypt.AValue = 1
+                    Crypt.BValue = 86
+                    Crypt.CValue = 15
+                    Crypt.DValue = i + 2
+                    Crypt.MValue = 5
+                    Crypt.QValue = 4
+                    v1_1.Files(i).Adder.PWD = Crypt.Decrypt(v2_0.Files(i).Adder.PWD)
                     v1_1.Files(i).Adder.RemoveItems = v2_0.Files(i).Adder.RemoveItems
                     v1_1.Files(i).Adder.SaveList = v2_0.Files(i).Adder.SaveList
                     v1_1.Files(i).Adder.SaveUser = v2_0.Files(i).Adder.SaveUser
@@ -373,14 +373,14 @@ ErrorHandler:
                     v1_1.Folders(i).Adder.LoadList = v2_0.Folders(i).Adder.LoadList
                     v1_1.Folders(i).Adder.LoadUser = v2_0.Folders(i).Adder.LoadUser
                     v1_1.Folders(i).Adder.Name = v2_0.Folders(i).Adder.Name
-                    Dim pastecrypt As New Crypt
-                    pastecrypt.AValue = 1
-                    pastecrypt.BValue = 86
-                    pastecrypt.CValue = 15
-                    pastecrypt.DValue = i + 2
-                    pastecrypt.MValue = 5
-                    pastecrypt.QValue = 4
-                    v1_1.Folders(i).Adder.PWD = pastecrypt.Decrypt(v2_0.Folders(i).Adder.PWD)
+                    Dim Crypt As New Crypt
+                    Crypt.AValue = 1
+                    Crypt.BValue = 86
+                    Crypt.CValue = 15
+                    Crypt.DValue = i + 2
+                    Crypt.MValue = 5
+                    Crypt.QValue = 4
+                    v1_1.Folders(i).Adder.PWD = Crypt.Decrypt(v2_0.Folders(i).Adder.PWD)
                     v1_1.Folders(i).Adder.RemoveItems = v2_0.Folders(i).Adder.RemoveItems
                     v1_1.Folders(i).Adder.SaveList = v2_0.Folders(i).Adder.SaveList
                     v1_1.Folders(i).Adder.SaveUser = v2_0.Folders(i).Adder.SaveUser
